@@ -1,0 +1,433 @@
+Imports ctlIng
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' The enabled state is reset at the start of each click. Every rule after that only disables,
+    ''' so the role, root, configuration and calendar checks add up and none of them undoes another.
+    ''' </summary>
+    Private Sub tvMnuIzq_NodeMouseClick(sender As Object, e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles tvMnuIzq.NodeMouseClick
+        deshabilitarBotonesMenuContextual()
+        habilitarLinkLabels()
+
+        Dim name As String
+        'mostrar menu contextual ante click derecho de mouse
+        If e.Button = Windows.Forms.MouseButtons.Right And seccionActiva <> 4 Then
+            If e.Node.Tag.ToString.Split(":").Length = 1 Then
+                name = e.Node.Tag.ToString
+            ElseIf seccionActiva = 1 Then
+                name = e.Node.Tag.ToString.Split(":")(1)
+            Else
+                ' For sections other than 1 the node key is the second Tag segment followed by the
+                ' first, so a Tag of "User:12:3:9" is looked up as "12User". A Tag with no colon
+                ' is used whole. Every node's Name must match this derived key, or Find returns an
+                ' empty array and the (0) index throws.
+                name = e.Node.Tag.ToString.Split(":")(1) + e.Node.Tag.ToString.Split(":")(0)
+            End If
+            'marcar en el menú el nodo al cual se esta haciendo click derecho
+            tvMnuIzq.SelectedNode = tvMnuIzq.Nodes.Find(name, True)(0)
+            'mostrar menu contextual en la posicion del mouse
+            cmsArbol.Show(System.Windows.Forms.Control.MousePosition)
+
+        End If
+
+        'acciones segun tab activado
+        If (e.Button = Windows.Forms.MouseButtons.Right) Then
+            'control de objetos visibles del menú contextual
+            Select Case seccionActiva
+                ' The item positions carry the meaning, as the existing comments pair them: 0 is
+                ' create, 1 modify and 2 delete. Reordering the cmsArbol items changes which
+                ' action each rule blocks.
+                Case 0 'usuarios
+                    habilitarBotonesMenuContextual()
+                    If Rol = 3 Then
+                        'el operador no puede crear ni borrar empleados
+                        cmsArbol.Items(0).Enabled = False
+                        cmsArbol.Items(2).Enabled = False
+                    End If
+                    ' Root nodes are recognised by their localized text, not by a fixed tag. This
+                    ' test therefore depends on LANG returning the same string that was used when
+                    ' the tree was built.
+                    If e.Node.Tag = LANG.GetTextoLang("tndUsuario") Then
+                        'no se puede crear ni borrar empleados
+                        cmsArbol.Items(1).Enabled = False
+                        cmsArbol.Items(2).Enabled = False
+                    End If
+                    'control de objetos visibles segun al tipo de configuración
+                    If configInput = eConfigInput.Suprema Then
+                        'sistema integrado de terceros
+                        cmsArbol.Items(0).Enabled = False
+                        cmsArbol.Items(2).Enabled = False
+                    End If
+                ' Devices can never be created or deleted from the tree. Modify is blocked as well
+                ' on the individual device node types listed below.
+                Case 1 'dispositivos
+                    habilitarBotonesMenuContextual()
+                    cmsArbol.Items(0).Enabled = False
+                    cmsArbol.Items(2).Enabled = False
+                    Select Case e.Node.Tag.ToString.Split(":")(0)
+                        Case "Dispositivo"
+                            'no puede crear ni borrar dispositivos
+                            cmsArbol.Items(1).Enabled = False
+                        Case "CSV"
+                            'no puede crear ni borrar archivos CSV
+                            cmsArbol.Items(1).Enabled = False
+                        Case "Biomini"
+                            'no puede crear ni borrar lectores biométricos
+                            cmsArbol.Items(1).Enabled = False
+                        Case "Teclado"
+                            'no puede crear ni borrar teclados
+                            cmsArbol.Items(1).Enabled = False
+                    End Select
+
+                Case 2 'turnos
+                    habilitarBotonesMenuContextual()
+                    If Rol = 3 Then
+                        'operador no puede crear ni borrar turnos
+                        cmsArbol.Items(0).Enabled = False
+                        cmsArbol.Items(2).Enabled = False
+                    End If
+                    If e.Node.Tag = LANG.GetTextoLang("tndTurno") Then
+                        'no se puede modificar ni borrar la raiz de turnos
+                        cmsArbol.Items(1).Enabled = False
+                        cmsArbol.Items(2).Enabled = False
+                    End If
+                Case 3 'calendario
+                    habilitarBotonesMenuContextual()
+                    If Rol = 3 Then
+                        'operador no puede crear ni borrar calendarios
+                        cmsArbol.Items(0).Enabled = False
+                        cmsArbol.Items(2).Enabled = False
+                    End If
+                    If e.Node.Tag = LANG.GetTextoLang("tndCalendario") Then
+                        'no puede borrar el calendario
+                        cmsArbol.Items(1).Enabled = False
+                        cmsArbol.Items(2).Enabled = False
+                        ' On the calendar root, create depends on whether a calendar already
+                        ' exists for the current clock year, not for any year shown in the tree.
+                        Dim dt As Date = Now
+                        If (ExisteCalendarioAño(dt.Year)) Then
+                            cmsArbol.Items(0).Enabled = False
+                            'no puede crear el calendario
+                        End If
+                    End If
+
+                    ' Tag layouts are Anyo:a, Dept:d:a and User:u:x:a. The last segment is the
+                    ' value ExisteCalendarioAño receives for Anyo nodes, and the Dept and User
+                    ' calls pass it first. A missing segment or a non-numeric segment throws here.
+                    If e.Node.Tag.ToString.Split(":")(0) = "Anyo" Then
+                        ' If a calendar exists, create is blocked; if none exists, modify and
+                        ' delete are blocked. For these nodes exactly one of the two groups is
+                        ' left available.
+                        If (ExisteCalendarioAño(CInt(e.Node.Tag.ToString.Split(":")(1)))) Then
+                            cmsArbol.Items(0).Enabled = False
+                            'no puede crear el calendario
+                        Else
+                            cmsArbol.Items(1).Enabled = False
+                            cmsArbol.Items(2).Enabled = False
+                        End If
+                    ElseIf e.Node.Tag.ToString.Split(":")(0) = "Dept" Then
+                        ' The arguments are the third segment, then the second, which is the
+                        ' reverse of their order in the Tag.
+                        If (ExisteCalendarioDept(CInt(e.Node.Tag.ToString.Split(":")(2)), CInt(e.Node.Tag.ToString.Split(":")(1)))) Then
+                            cmsArbol.Items(0).Enabled = False
+                            'no puede crear el calendario
+                        Else
+                            cmsArbol.Items(1).Enabled = False
+                            cmsArbol.Items(2).Enabled = False
+                        End If
+                    ElseIf e.Node.Tag.ToString.Split(":")(0) = "User" Then
+                        If (ExisteCalendarioUser(CInt(e.Node.Tag.ToString.Split(":")(3)), CInt(e.Node.Tag.ToString.Split(":")(1)))) Then
+                            cmsArbol.Items(0).Enabled = False
+                            'no puede crear el calendario
+                        Else
+                            cmsArbol.Items(1).Enabled = False
+                            cmsArbol.Items(2).Enabled = False
+                        End If
+                    End If
+                Case 4
+                    'informes
+
+                Case 5
+                    'otros
+            End Select
+        End If
+
+        'si es un nodo del menu se saca del tag el tipo de id_elem
+        Select Case seccionActiva
+            Case 0 'usuarios
+                ' The tree Tag carries the selection as "tag|text" for the action links. A root
+                ' click leaves it holding the previous selection.
+                If e.Node.Tag <> LANG.GetTextoLang("tndUsuario") Then
+                    tvMnuIzq.Tag = e.Node.Tag + "|" + e.Node.Text
+
+                    Select Case Rol
+                        Case 3 'operador
+                            lklbAccion1.Enabled = False
+                            pbAccion1.Enabled = False
+                            lklbAccion3.Enabled = False
+                            pbAccion3.Enabled = False
+                            lklbAccion4.Enabled = False
+                            pbAccion4.Enabled = False
+                            lklbAccion5.Enabled = False
+                            pbAccion5.Enabled = False
+                        Case Else
+                            habilitarLinkLabels()
+                    End Select
+
+                    'control de objetos visibles segun al tipo de configuración
+                    If configInput = eConfigInput.Suprema Then
+                        'sistema integrado de terceros
+                        lklbAccion1.Enabled = False
+                        pbAccion1.Enabled = False
+                        lklbAccion3.Enabled = False
+                        pbAccion3.Enabled = False
+                    End If
+                Else
+                    ' On the root, operators lose actions 1 to 3, and other roles keep only action
+                    ' 1.
+                    Select Case Rol
+                        Case 3 'operador
+                            lklbAccion1.Enabled = False
+                            pbAccion1.Enabled = False
+                            lklbAccion2.Enabled = False
+                            pbAccion2.Enabled = False
+                            lklbAccion3.Enabled = False
+                            pbAccion3.Enabled = False
+                        Case Else
+                            lklbAccion2.Enabled = False
+                            pbAccion2.Enabled = False
+                            lklbAccion3.Enabled = False
+                            pbAccion3.Enabled = False
+                            lklbAccion4.Enabled = False
+                            pbAccion4.Enabled = False
+                            lklbAccion5.Enabled = False
+                            pbAccion5.Enabled = False
+                    End Select
+                End If
+            Case 1 'dispositivos
+                If e.Node.Tag = LANG.GetTextoLang("tndDispositivo") Then
+                    ' The root passes -1 instead of an eTipoDisp value.
+                    fDispositivo.cargarGrid(-1)
+                End If
+
+                ' Leaf device tags have the form TAG_type:p:q, and the tree Tag receives only p|q.
+                ' Group nodes, matched by localized text, reload the grid but leave the tree Tag
+                ' as it was.
+                Select Case e.Node.Tag.ToString.Split(":")(0)
+                    Case "TAG_CSV"
+                        fDispositivo.cargarGrid(eTipoDisp.CSV)
+                        tvMnuIzq.Tag = e.Node.Tag.ToString.Split(":")(1) + "|" + e.Node.Tag.ToString.Split(":")(2)
+                    Case LANG.GetTextoLang("tndCSV")
+                        fDispositivo.cargarGrid(eTipoDisp.CSV)
+                    Case "TAG_Biomini"
+                        fDispositivo.cargarGrid(eTipoDisp.Biomini)
+                        tvMnuIzq.Tag = e.Node.Tag.ToString.Split(":")(1) + "|" + e.Node.Tag.ToString.Split(":")(2)
+                    Case LANG.GetTextoLang("tndBiomini")
+                        fDispositivo.cargarGrid(eTipoDisp.Biomini)
+                    Case "TAG_Teclado"
+                        fDispositivo.cargarGrid(eTipoDisp.Teclado)
+                        tvMnuIzq.Tag = e.Node.Tag.ToString.Split(":")(1) + "|" + e.Node.Tag.ToString.Split(":")(2)
+                    Case LANG.GetTextoLang("tndTeclado")
+                        fDispositivo.cargarGrid(eTipoDisp.Teclado)
+                End Select
+
+
+            Case 2 'turnos
+                If e.Node.Tag <> LANG.GetTextoLang("tndTurno") Then
+                    tvMnuIzq.Tag = e.Node.Tag + "|" + e.Node.Text
+
+                    Select Case Rol
+                        Case 3 'operador
+                            lklbAccion1.Enabled = False
+                            pbAccion1.Enabled = False
+                            lklbAccion3.Enabled = False
+                            pbAccion3.Enabled = False
+                        Case Else
+                            habilitarLinkLabels()
+                    End Select
+                Else
+                    Select Case Rol
+                        Case 3 'operador
+                            lklbAccion1.Enabled = False
+                            pbAccion1.Enabled = False
+                            lklbAccion2.Enabled = False
+                            pbAccion2.Enabled = False
+                            lklbAccion3.Enabled = False
+                            pbAccion3.Enabled = False
+                        Case Else
+                            lklbAccion2.Enabled = False
+                            pbAccion2.Enabled = False
+                            lklbAccion3.Enabled = False
+                            pbAccion3.Enabled = False
+                    End Select
+                End If
+            Case 3 'calendario
+                If Rol = 3 Then
+                    'operador no puede crear ni borrar
+                    lklbAccion1.Enabled = False
+                    pbAccion1.Enabled = False
+                    lklbAccion3.Enabled = False
+                    pbAccion3.Enabled = False
+                End If
+
+                If e.Node.Tag = LANG.GetTextoLang("tndCalendario") Then
+                    lklbAccion2.Enabled = False
+                    pbAccion2.Enabled = False
+                    lklbAccion3.Enabled = False
+                    pbAccion3.Enabled = False
+                End If
+
+                If e.Node.Tag.ToString.Split(":")(0) = "Anyo" Then
+                    tvMnuIzq.Tag = 0
+                    fCalendario.cargarGrid(Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), -1, -1)
+                    If (ExisteCalendarioAño(CInt(e.Node.Tag.ToString.Split(":")(1)))) Then
+                        lklbAccion1.Enabled = False
+                        pbAccion1.Enabled = False
+                    Else
+                        lklbAccion2.Enabled = False
+                        pbAccion2.Enabled = False
+                        lklbAccion3.Enabled = False
+                        pbAccion3.Enabled = False
+                    End If
+                ElseIf e.Node.Tag.ToString.Split(":")(0) = "Dept" Then
+                    tvMnuIzq.Tag = 1
+                    fCalendario.cargarGrid(Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), -1)
+                    If (ExisteCalendarioDept(CInt(e.Node.Tag.ToString.Split(":")(2)), CInt(e.Node.Tag.ToString.Split(":")(1)))) Then
+                        lklbAccion1.Enabled = False
+                        pbAccion1.Enabled = False
+                    Else
+                        lklbAccion2.Enabled = False
+                        pbAccion2.Enabled = False
+                        lklbAccion3.Enabled = False
+                        pbAccion3.Enabled = False
+                    End If
+                ElseIf e.Node.Tag.ToString.Split(":")(0) = "User" Then
+                    tvMnuIzq.Tag = 2
+                    ' The grid receives segments 3, 2 and 1, but the existence check uses only 3
+                    ' and 1.
+                    fCalendario.cargarGrid(Integer.Parse(e.Node.Tag.ToString.Split(":")(3)), Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), Integer.Parse(e.Node.Tag.ToString.Split(":")(1)))
+                    If (ExisteCalendarioUser(CInt(e.Node.Tag.ToString.Split(":")(3)), CInt(e.Node.Tag.ToString.Split(":")(1)))) Then
+                        lklbAccion1.Enabled = False
+                        pbAccion1.Enabled = False
+                    Else
+                        lklbAccion2.Enabled = False
+                        pbAccion2.Enabled = False
+                        lklbAccion3.Enabled = False
+                        pbAccion3.Enabled = False
+                    End If
+                End If
+                ' In the calendar section this runs for every node, the root included. It replaces
+                ' whatever value the tree Tag was given above.
+                tvMnuIzq.Tag = e.Node.Tag + "|" + e.Node.Text
+        End Select
+    End Sub
+
+    Private Sub tvMnuIzq_NodeMouseDoubleClick(sender As Object, e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles tvMnuIzq.NodeMouseDoubleClick
+        ' A double-click does nothing outside the shift and calendar sections, or on their roots.
+        Select Case seccionActiva
+            'doble click abre el correspondiente dialog si no se está en la raiz
+            Case -1
+            Case 0
+            Case 1
+            Case 2
+                If e.Node.Tag = LANG.GetTextoLang("tndTurno") Then
+                Else
+                    ' The first argument is 0 for operators and 1 for every other role.
+                    Dim fTM As frmTurnosMod_BAK
+                    If Rol = 3 Then
+                        'operador
+                        fTM = New frmTurnosMod_BAK(0, e.Node.Tag)
+                    Else
+                        'administrador
+                        fTM = New frmTurnosMod_BAK(1, e.Node.Tag)
+                    End If
+
+                    ' The wait cursor stays on for the whole modal session and is restored only
+                    ' once the dialog closes.
+                    Me.Cursor = Cursors.WaitCursor
+                    fTM.ShowDialog()
+                    Me.Cursor = Cursors.Default
+                    ' Closing the dialog with its close box also gives Cancel, so only an explicit
+                    ' non-Cancel result triggers the refresh.
+                    If fTM.DialogResult <> Windows.Forms.DialogResult.Cancel Then
+                        SetTreeview(seccionActiva)
+                        fTurnos.cargarGrid()
+                    End If
+
+                End If
+            Case 3
+                If e.Node.Tag = LANG.GetTextoLang("tndCalendario") Then
+                Else
+                    ' fCM stays Nothing unless the Tag starts with Anyo, Dept or User, so every
+                    ' non-root calendar node must use one of these prefixes before ShowDialog is
+                    ' reached.
+                    Dim fCM As frmCalendarioMod
+
+                    If e.Node.Tag.ToString.Split(":")(0) = "Anyo" Then
+                        If (ExisteCalendarioAño(Integer.Parse(e.Node.Tag.ToString.Split(":")(1)))) Then
+                            If Rol = 3 Then
+                                'operador
+                                fCM = New frmCalendarioMod(0, -1, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), 0)
+                            Else
+                                'administrador
+                                fCM = New frmCalendarioMod(1, -1, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), 0)
+                            End If
+                        Else
+                            ' When no calendar exists, mode 2 is passed whatever the role. Modes 0
+                            ' and 1 only separate operator from other roles for an existing
+                            ' calendar.
+                            fCM = New frmCalendarioMod(2, -1, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), 0)
+                        End If
+                    ElseIf e.Node.Tag.ToString.Split(":")(0) = "Dept" Then
+                        If (ExisteCalendarioDept(Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), Integer.Parse(e.Node.Tag.ToString.Split(":")(1)))) Then
+                            If Rol = 3 Then
+                                'operador
+                                fCM = New frmCalendarioMod(0, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), 1)
+                            Else
+                                'administrador
+                                fCM = New frmCalendarioMod(1, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), 1)
+                            End If
+                        Else
+                            fCM = New frmCalendarioMod(2, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), 1)
+                        End If
+                    ElseIf e.Node.Tag.ToString.Split(":")(0) = "User" Then
+                        If (ExisteCalendarioUser(Integer.Parse(e.Node.Tag.ToString.Split(":")(3)), Integer.Parse(e.Node.Tag.ToString.Split(":")(1)))) Then
+                            If Rol = 3 Then
+                                'operador
+                                fCM = New frmCalendarioMod(0, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(3)), 2)
+                            Else
+                                'administrador
+                                fCM = New frmCalendarioMod(1, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(3)), 2)
+                            End If
+                        Else
+                            fCM = New frmCalendarioMod(2, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(3)), 2)
+                        End If
+                    End If
+
+
+                    Me.Cursor = Cursors.WaitCursor
+                    fCM.ShowDialog()
+                    Me.Cursor = Cursors.Default
+                    If fCM.DialogResult <> Windows.Forms.DialogResult.Cancel Then
+                        SetTreeview(seccionActiva)
+                        ' The grid is reloaded from the clicked node's Tag, so the same scope that
+                        ' was edited is shown again.
+                        Select Case e.Node.Tag.ToString.Split(":")(0)
+                            Case "Anyo"
+                                fCalendario.cargarGrid(Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), -1, -1)
+                            Case "Dept"
+                                fCalendario.cargarGrid(Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), -1)
+                            Case "User"
+                                fCalendario.cargarGrid(Integer.Parse(e.Node.Tag.ToString.Split(":")(3)), Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), Integer.Parse(e.Node.Tag.ToString.Split(":")(1)))
+                        End Select
+                    End If
+                End If
+            Case 4
+            Case 5
+
+        End Select
+    End Sub
+
+End Class

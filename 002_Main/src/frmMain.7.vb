@@ -1,0 +1,617 @@
+Partial Public Class frmMain
+  Inherits System.Windows.Forms.Form
+
+  'Variables para guardar instancias a formularios
+
+#Region "Metodos"
+
+#Region "Carga Botones Menu"
+
+  Private Sub CrearBotones()
+    btnMnuAccion1.Image = My.Resources.personal
+    btnMnuAccion1.ImageAlign = ContentAlignment.MiddleLeft
+    btnMnuAccion1.ForeColor = Color.FromArgb(35, 68, 111)
+    ' All five buttons share the same colour and an 8.25 pt bold font. The final 0 is the GDI
+    ' character set.
+    btnMnuAccion1.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+
+    btnMnuAccion2.Image = My.Resources.device
+    btnMnuAccion2.ImageAlign = ContentAlignment.MiddleLeft
+    btnMnuAccion2.ForeColor = Color.FromArgb(35, 68, 111)
+    btnMnuAccion2.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+
+    btnMnuAccion3.Image = My.Resources.turnos
+    btnMnuAccion3.ImageAlign = ContentAlignment.MiddleLeft
+    btnMnuAccion3.ForeColor = Color.FromArgb(35, 68, 111)
+    btnMnuAccion3.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+
+    btnMnuAccion4.Image = My.Resources.informe
+    btnMnuAccion4.ImageAlign = ContentAlignment.MiddleLeft
+    btnMnuAccion4.ForeColor = Color.FromArgb(35, 68, 111)
+    btnMnuAccion4.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+
+    btnMnuAccion5.Image = My.Resources.edit
+    btnMnuAccion5.ImageAlign = ContentAlignment.MiddleLeft
+    btnMnuAccion5.ForeColor = Color.FromArgb(35, 68, 111)
+    btnMnuAccion5.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+  End Sub
+
+#End Region
+
+#Region "Click en Botones Menu"
+
+  Private Sub btnMnuAccion1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMnuAccion1.Click
+
+    habilitarLinkLabels()
+
+    ' A later click reuses the kept form, refreshing its language and focusing it. The first click
+    ' creates it as an MDI child that fills the client area.
+    If Not fUsuarios Is Nothing Then
+      fUsuarios.iniLang()
+      fUsuarios.Focus()
+    Else
+      fUsuarios = New frmUsuarios
+      fUsuarios.MdiParent = Me
+      fUsuarios.Dock = DockStyle.Fill
+      fUsuarios.Show()
+    End If
+
+    lbTitMnuIzq.Text = LANG.GetTextoLang("titMnuIzqUsu")
+
+    ' seccionActiva decides what the tree context menu's add, edit and delete do, so it is set
+    ' before the tree and links are rebuilt for the new section.
+    seccionActiva = eSeccion.Usuarios
+
+    SetTreeview(seccionActiva)
+    CrearLinkLabels(seccionActiva)
+
+    'Utilizando la interfaz Suprema no se podrá acceder a la carga del personal, ya que de ésto se encarga el portal Web
+    If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
+      pbAccion1.Enabled = False
+      lklbAccion1.Enabled = False
+      pbAccion3.Enabled = False
+      lklbAccion3.Enabled = False
+    End If
+
+    DeseleccionarTodos()
+    ' All buttons are cleared first, so only the clicked one stays marked as selected.
+    btnMnuAccion1.Seleccionado = True
+
+    'Seccion de ayuda Contextual
+    Aplicacion.seccionAyuda = Aplicacion.eIDAyuda.frmUsuarios
+    ' Contextual help follows the section opened last.
+    Aplicacion.subSeccionAyuda = Aplicacion.eIDAyudaDefecto.frmUsuarios
+
+  End Sub
+
+  '-------------------------------------------------------------------------------------------------------
+
+  Private Sub btnMnuAccion2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMnuAccion2.Click
+
+    habilitarLinkLabels()
+
+    If Not fDispositivo Is Nothing Then
+      ' On reuse, the device grid is reloaded with -1 before the language refresh.
+      fDispositivo.cargarGrid(-1)
+      fDispositivo.iniLang()
+      fDispositivo.Focus()
+    Else
+      fDispositivo = New frmDispositivo
+      fDispositivo.MdiParent = Me
+      fDispositivo.Dock = DockStyle.Fill
+      fDispositivo.Show()
+    End If
+
+    lbTitMnuIzq.Text = LANG.GetTextoLang("titMnuIzqDisp")
+
+    seccionActiva = eSeccion.Dispositivos
+
+    SetTreeview(seccionActiva)
+    CrearLinkLabels(seccionActiva)
+
+    DeseleccionarTodos()
+    btnMnuAccion2.Seleccionado = True
+
+    'Seccion de ayuda Contextual
+    Aplicacion.seccionAyuda = Aplicacion.eIDAyuda.frmDispositivos
+    Aplicacion.subSeccionAyuda = Aplicacion.eIDAyudaDefecto.frmDispositivos
+
+  End Sub
+
+  '-------------------------------------------------------------------------------------------------------
+
+  Private Sub btnMnuAccion3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMnuAccion3.Click
+
+    habilitarLinkLabels()
+
+    If Not fTurnos Is Nothing Then
+      fTurnos.iniLang()
+      fTurnos.Focus()
+    Else
+      fTurnos = New frmTurnos
+      fTurnos.MdiParent = Me
+      fTurnos.Dock = DockStyle.Fill
+      fTurnos.Show()
+    End If
+
+    lbTitMnuIzq.Text = LANG.GetTextoLang("titMnuIzqTurno")
+
+    seccionActiva = eSeccion.Turnos
+
+    SetTreeview(seccionActiva)
+    CrearLinkLabels(seccionActiva)
+
+    DeseleccionarTodos()
+    btnMnuAccion3.Seleccionado = True
+
+    'Seccion de ayuda Contextual
+    Aplicacion.seccionAyuda = Aplicacion.eIDAyuda.frmTurnos
+    Aplicacion.subSeccionAyuda = Aplicacion.eIDAyudaDefecto.frmTurnos
+
+  End Sub
+
+  '-------------------------------------------------------------------------------------------------------
+
+  Private Sub btnAccion4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMnuAccion4.Click
+
+    habilitarLinkLabels()
+
+    If Not fCalendario Is Nothing Then
+      ' On reuse, the calendar grid is reloaded for the current year, with -1 for the other two
+      ' arguments.
+      fCalendario.cargarGrid(System.DateTime.Now.Year, -1, -1)
+      fCalendario.iniLang()
+      fCalendario.Focus()
+    Else
+      fCalendario = New frmCalendario
+      fCalendario.MdiParent = Me
+      fCalendario.Dock = DockStyle.Fill
+      fCalendario.Show()
+    End If
+
+    lbTitMnuIzq.Text = LANG.GetTextoLang("titMnuIzqCal")
+
+    seccionActiva = eSeccion.Calendario
+
+    SetTreeview(seccionActiva)
+    CrearLinkLabels(seccionActiva)
+
+    DeseleccionarTodos()
+    btnMnuAccion4.Seleccionado = True
+
+    'Seccion de ayuda Contextual
+    Aplicacion.seccionAyuda = Aplicacion.eIDAyuda.frmCalendario
+    Aplicacion.subSeccionAyuda = Aplicacion.eIDAyudaDefecto.frmCalendario
+
+  End Sub
+
+  '-------------------------------------------------------------------------------------------------------
+
+  Private Sub btnMnuAccion5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMnuAccion5.Click
+
+    habilitarLinkLabels()
+
+    If Not fControlPresencia Is Nothing Then
+      fControlPresencia.iniLang()
+      ' On reuse, the combos are reloaded after the language refresh.
+      fControlPresencia.cargarCombos()
+      fControlPresencia.Focus()
+    Else
+      fControlPresencia = New frmControlPresencia
+      fControlPresencia.MdiParent = Me
+      fControlPresencia.Dock = DockStyle.Fill
+      fControlPresencia.Show()
+    End If
+
+    lbTitMnuIzq.Text = LANG.GetTextoLang("titMnuIzqControlPresencia")
+
+    seccionActiva = eSeccion.Presencia
+
+    SetTreeview(seccionActiva)
+    CrearLinkLabels(seccionActiva)
+
+    DeseleccionarTodos()
+    btnMnuAccion5.Seleccionado = True
+
+    'Seccion de ayuda Contextual
+    Aplicacion.seccionAyuda = Aplicacion.eIDAyuda.frmControlPresencia
+    Aplicacion.subSeccionAyuda = Aplicacion.eIDAyudaDefecto.frmControlPresencia
+
+  End Sub
+
+  '-------------------------------------------------------------------------------------------------------
+
+  Private Sub DeseleccionarTodos()
+    Dim ctl As Control
+    For Each ctl In spltAbajo.Panel2.Controls
+      If TypeOf ctl Is Button Then
+        ' Every Button in Panel2 is cast to ctlIng.btnMnu, so a plain Button placed there would
+        ' make the cast fail.
+        Dim btnTmp As ctlIng.btnMnu = ctl
+        btnTmp.Seleccionado = False
+      End If
+    Next
+  End Sub
+
+#End Region
+
+#Region "Botones Menu Contextual"
+
+  Private Sub habilitarBotonesMenuContextual()
+    ' Items are addressed by position: 0 is add, 1 edit and 2 delete. Reordering cmsArbol's items
+    ' changes which one is toggled.
+    cmsArbol.Items.Item(0).Enabled = True 'btnAnyadir
+    cmsArbol.Items.Item(1).Enabled = True 'btnEditar
+    cmsArbol.Items.Item(2).Enabled = True 'btnBorrar
+  End Sub
+
+  Private Sub deshabilitarBotonesMenuContextual()
+    ' This uses the same positions as habilitarBotonesMenuContextual and must stay in step with
+    ' it.
+    cmsArbol.Items.Item(0).Enabled = False 'btnAnyadir
+    cmsArbol.Items.Item(1).Enabled = False 'btnEditar
+    cmsArbol.Items.Item(2).Enabled = False 'btnBorrar
+  End Sub
+
+
+  Private Sub tsmiAnyadir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAnyadirArbol.Click
+    Select Case seccionActiva
+
+      Case eSeccion.Usuarios
+        Dim fUsuariosMod As New frmUsuariosMod(ConfigAPP.eModo.Anyadir)
+
+        fUsuariosMod.ShowDialog()
+        ' After the modal dialog closes, the tree and grid are rebuilt so a new staff member
+        ' appears in both.
+        SetTreeview(eSeccion.Usuarios)
+        fUsuarios.cargarGrid()
+
+      Case eSeccion.Dispositivos
+
+      Case eSeccion.Turnos
+        Dim fTurnosMod As New frmTurnosMod_BAK(ConfigAPP.eModo.Anyadir)
+
+        fTurnosMod.ShowDialog()
+        SetTreeview(eSeccion.Turnos)
+        fTurnos.cargarGrid()
+
+      Case eSeccion.Calendario
+        Dim fCalendarioMod As frmCalendarioMod
+        If Not tvMnuIzq.Tag Is Nothing Then
+          ' The tree tag holds fields separated by "|", and the first field is a code whose parts
+          ' are separated by ":". The calendar codes read here are "Anyo:year",
+          ' "Dept:department:year" and "User:user:…:year", with the year at index 3. A bare
+          ' "Calendario" adds a company calendar for the current year.
+          Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
+          Dim sCodigo As String = sValue(0)
+          Dim sValue2 As String() = sCodigo.ToString.Split(":")
+          Dim Datos As String = sValue2(0)
+          If Datos = "Anyo" Then
+            ' The company year uses "-1" in place of an id.
+            fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Anyadir, "-1", Convert.ToInt32(sCodigo.ToString.Split(":")(1)), ConfigAPP.eTipoVentanaCalendario.AnyoEmpresa)
+          ElseIf Datos = "Dept" Then
+            fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Anyadir, Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Convert.ToInt32(sCodigo.ToString.Split(":")(2)), ConfigAPP.eTipoVentanaCalendario.AnyoDepartamento)
+          ElseIf Datos = "User" Then
+            fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Anyadir, Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Convert.ToInt32(sCodigo.ToString.Split(":")(3)), ConfigAPP.eTipoVentanaCalendario.AnyoTrabajador)
+          ElseIf Datos = "Calendario" Then
+            fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Anyadir, "-1", System.DateTime.Now.Year, ConfigAPP.eTipoVentanaCalendario.AnyoEmpresa)
+          End If
+          ' The tag is cleared once read, so each selection serves one action. A second action
+          ' without a new selection gets the error message instead.
+          tvMnuIzq.Tag = Nothing
+        Else
+          Dim sMsgErrorAdd As String = "sMsgErrorAdd"
+          MessageBox.Show(LANG.GetTextoLang(sMsgErrorAdd), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+          Exit Sub
+        End If
+        ' fCalendarioMod is assigned only by the branches above, so the first part of the code
+        ' must match one of them.
+        fCalendarioMod.ShowDialog()
+        SetTreeview(eSeccion.Calendario)
+        fCalendario.cargarGrid(System.DateTime.Now.Year, -1, -1)
+
+      Case eSeccion.Presencia
+        'No se pueden añadir registros aqui
+
+      Case eSeccion.Informes
+        'Nunca se puede llegar aqui
+        'No se pueden añadir registros aqui
+    End Select
+  End Sub
+
+  '-------------------------------------------------------------------------------------------------------
+
+  Private Sub tsmiEditar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiEditarArbol.Click
+    Select Case seccionActiva
+
+      Case eSeccion.Usuarios
+        Dim sCodigo As String = ""
+        If Not tvMnuIzq.Tag Is Nothing Then
+          Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
+          sCodigo = sValue(0)
+          tvMnuIzq.Tag = Nothing
+        Else
+          Dim sMsgErrorEditar As String = "sMsgErrorEditar"
+          MessageBox.Show(LANG.GetTextoLang(sMsgErrorEditar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+          Exit Sub
+        End If
+
+        Dim fUsuariosMod As frmUsuariosMod
+        ' Administrators open the editor in Editar mode, where the ID is visible. Every other role
+        ' gets EditarSinID.
+        Select Case Aplicacion.Rol
+          Case ConfigAPP.eRoles.Administrador
+            ' Puede ver el ID del usuario
+            fUsuariosMod = New frmUsuariosMod(ConfigAPP.eModo.Editar, sCodigo)
+          Case Else
+            ' On the demo database, a non-administrator editing a demo user still gets the full
+            ' Editar mode, the same as an administrator.
+            If ConfigBD.BDDemo() AndAlso Usuarios.EsUsuarioDemo(Usuarios.ObtenerSUserId(sCodigo)) Then   ' Caso especial, publicado online como demo
+              fUsuariosMod = New frmUsuariosMod(ConfigAPP.eModo.Editar, sCodigo)
+            Else
+              ' No puede ver el ID del usuario
+              fUsuariosMod = New frmUsuariosMod(ConfigAPP.eModo.EditarSinID, sCodigo)
+            End If
+        End Select
+
+        Me.Cursor = Cursors.WaitCursor
+        fUsuariosMod.ShowDialog()
+        ' The cursor is reset only after the modal dialog closes.
+        Me.Cursor = Cursors.Default
+
+        fUsuarios.cargarGrid()
+        SetTreeview(eSeccion.Usuarios)
+
+      Case eSeccion.Dispositivos
+
+        Dim sCodigo As Integer
+        Dim sDNS As String
+        If Not tvMnuIzq.Tag Is Nothing Then
+          Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
+          ' sCodigo is an Integer, so the first field must be numeric. The tag also needs a second
+          ' field, the DNS, or the index fails. No tree or grid reload follows this dialog.
+          sCodigo = sValue(0)
+          sDNS = tvMnuIzq.Tag.ToString().Split("|")(1)
+          tvMnuIzq.Tag = Nothing
+        Else
+          Dim sMsgErrorEditar As String = "sMsgErrorEditar"
+          MessageBox.Show(LANG.GetTextoLang(sMsgErrorEditar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+          Exit Sub
+        End If
+
+        Dim fDispositivosMod As frmDipositivosMod
+        Select Case Aplicacion.Rol
+          Case ConfigAPP.eRoles.Administrador
+            ' Puede ver el ID del dispositivo
+            fDispositivosMod = New frmDipositivosMod(ConfigAPP.eModo.Editar, sCodigo, sDNS)
+          Case Else
+            ' No puede ver el ID del dispositivo
+            fDispositivosMod = New frmDipositivosMod(ConfigAPP.eModo.EditarSinID, sCodigo, sDNS)
+        End Select
+
+        fDispositivosMod.ShowDialog()
+
+      Case eSeccion.Turnos
+        Dim sCodigo As String
+        If Not tvMnuIzq.Tag Is Nothing Then
+          Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
+          sCodigo = sValue(0)
+          tvMnuIzq.Tag = Nothing
+        Else
+          Dim sMsgErrorEditar As String = "sMsgErrorEditar"
+          MessageBox.Show(LANG.GetTextoLang(sMsgErrorEditar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+          Exit Sub
+        End If
+
+        Dim fTurnosMod As frmTurnosMod_BAK
+        Select Case Aplicacion.Rol
+          Case ConfigAPP.eRoles.Administrador
+            ' Puede ver el ID del turno
+            fTurnosMod = New frmTurnosMod_BAK(ConfigAPP.eModo.Editar, sCodigo)
+          Case Else
+            ' No puede ver el ID del turno
+            fTurnosMod = New frmTurnosMod_BAK(ConfigAPP.eModo.EditarSinID, sCodigo)
+        End Select
+
+        Me.Cursor = Cursors.WaitCursor
+        fTurnosMod.ShowDialog()
+        Me.Cursor = Cursors.Default
+        fTurnos.cargarGrid()
+        SetTreeview(eSeccion.Turnos)
+
+      Case eSeccion.Calendario
+        Dim fCalendarioMod As frmCalendarioMod
+        Dim sCodigo As String
+        Dim sCodigoEditar As Integer
+        If Not tvMnuIzq.Tag Is Nothing Then
+          Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
+          sCodigo = sValue(0)
+          Dim sValue2 As String() = sCodigo.ToString.Split(":")
+          Dim Datos As String = sValue2(0)
+          If Datos = "Anyo" Then
+            If Aplicacion.Rol = ConfigAPP.eRoles.Administrador Then
+              fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Editar, "-1", Convert.ToInt32(sCodigo.ToString.Split(":")(1)), ConfigAPP.eTipoVentanaCalendario.AnyoEmpresa)
+            Else
+              fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.EditarSinID, "-1", Convert.ToInt32(sCodigo.ToString.Split(":")(1)), ConfigAPP.eTipoVentanaCalendario.AnyoEmpresa)
+            End If
+          ElseIf Datos = "Dept" Then
+            ' The department id comes from field 1 and the year from field 2.
+            sCodigoEditar = Convert.ToInt32(sCodigo.ToString.Split(":")(1))
+            If Aplicacion.Rol = ConfigAPP.eRoles.Administrador Then
+              fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Editar, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(2)), ConfigAPP.eTipoVentanaCalendario.AnyoDepartamento)
+            Else
+              fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.EditarSinID, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(2)), ConfigAPP.eTipoVentanaCalendario.AnyoDepartamento)
+            End If
+          ElseIf Datos = "User" Then
+            ' The employee id comes from field 1 and the year from field 3.
+            sCodigoEditar = Convert.ToInt32(sCodigo.ToString.Split(":")(1))
+            If Aplicacion.Rol = ConfigAPP.eRoles.Administrador Then
+              fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Editar, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(3)), ConfigAPP.eTipoVentanaCalendario.AnyoTrabajador)
+            Else
+              fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.EditarSinID, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(3)), ConfigAPP.eTipoVentanaCalendario.AnyoTrabajador)
+            End If
+          End If
+          tvMnuIzq.Tag = Nothing
+        Else
+          Dim sMsgErrorEditar As String = "sMsgErrorEditar"
+          MessageBox.Show(LANG.GetTextoLang(sMsgErrorEditar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+          Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        fCalendarioMod.ShowDialog()
+        Me.Cursor = Cursors.Default
+        If fCalendarioMod.DialogResult <> Windows.Forms.DialogResult.Cancel Then
+          SetTreeview(eSeccion.Calendario)
+          ' The reload year is read from the second "|" field of the calendar grid's tag, so that
+          ' tag must hold at least two fields, the second an integer year. The tree and grid are
+          ' refreshed only when the dialog was not cancelled.
+          fCalendario.cargarGrid(CInt(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1)), -1, -1)
+        End If
+
+      Case eSeccion.Presencia
+        ' No esta permitido editar registros de seccion control de presencia
+        ' Los registros se actualizan de forma automática
+
+      Case eSeccion.Informes
+        ' No se permite editar registros
+        ' Los informes no se guardan en datos
+    End Select
+  End Sub
+
+  '-------------------------------------------------------------------------------------------------------
+
+  Private Sub tsmiBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiBorrarArbol.Click
+    Select Case seccionActiva
+      Case eSeccion.Usuarios
+        Dim sCodigo As String
+        Dim sDescripcion As String
+        If Not tvMnuIzq.Tag Is Nothing Then
+          Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
+          sCodigo = sValue(0)
+          sDescripcion = tvMnuIzq.Tag.ToString().Split("|")(1)
+          tvMnuIzq.Tag = Nothing
+        Else
+          Dim sMsgErrorBorrar As String = "sMsgErrorBorrar"
+          MsgBox(LANG.GetTextoLang(sMsgErrorBorrar), MsgBoxStyle.Exclamation)
+          Exit Sub
+        End If
+
+        ' On the demo database, demo users cannot be deleted. The check runs before the
+        ' confirmation, so no prompt is shown for them.
+        If ConfigBD.BDDemo() AndAlso Usuarios.EsUsuarioDemo(Usuarios.ObtenerSUserId(sCodigo)) Then
+          MessageBox.Show("El usuario " & sDescripcion & " es un usuario especial de la demo online y no se puede eliminar.", Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+          Exit Sub
+        End If
+
+        ' This form only carries BorrarRegistroPorPK and is never shown. Users are deleted from
+        ' the CynoLin database list.
+        Dim fUsuariosMod As New frmUsuariosMod(ConfigAPP.eModo.Anyadir)
+        Dim sMsgBorrar As String = "sMsgBorrar"
+        If (MessageBox.Show(LANG.GetTextoLang(sMsgBorrar) & " " & sDescripcion & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
+          fUsuariosMod.BorrarRegistroPorPK(sCodigo, Nothing, myADO.tBDLista.CynoLin)
+        End If
+        ' The tree and grid are reloaded whether or not the deletion was confirmed.
+        SetTreeview(eSeccion.Usuarios)
+        fUsuarios.cargarGrid()
+      Case eSeccion.Dispositivos
+        'No se puede borrar desde aqui
+      Case eSeccion.Turnos
+        Dim sCodigo As String
+        Dim sDescripcion As String
+        If Not tvMnuIzq.Tag Is Nothing Then
+          Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
+          sCodigo = sValue(0)
+          sDescripcion = tvMnuIzq.Tag.ToString().Split("|")(1)
+          tvMnuIzq.Tag = Nothing
+        Else
+          Dim sMsgErrorBorrar As String = "sMsgErrorBorrar"
+          MessageBox.Show(LANG.GetTextoLang(sMsgErrorBorrar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+          Exit Sub
+        End If
+        ' Shifts are deleted from the Biostar database list, and only after puedoBorrarTurno
+        ' allows it. Otherwise an information message replaces the prompt.
+        Dim fTurnosMod As New frmTurnosMod_BAK(ConfigAPP.eModo.Anyadir)
+        If Turnos.puedoBorrarTurno(CInt(sCodigo)) Then
+          Dim sMsgBorrar As String = "sMsgBorrar"
+          If (MessageBox.Show(LANG.GetTextoLang(sMsgBorrar) & " " & sDescripcion & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
+            fTurnosMod.BorrarRegistroPorPK(sCodigo, Nothing, myADO.tBDLista.Biostar)
+          End If
+        Else
+          Dim sMsgNoBorrarTurno As String = "sMsgNoBorrarTurno"
+          MessageBox.Show(LANG.GetTextoLang(sMsgNoBorrarTurno), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+        SetTreeview(eSeccion.Turnos)
+        fTurnos.cargarGrid()
+      Case eSeccion.Calendario
+        Dim sCodigo As String
+        Dim sDescripcion As String
+        Dim cual As String
+        Dim anyo As Integer
+        Dim sDepartamento As Integer
+        Dim sUsuario As Integer
+        Dim filtros As DataTable
+        Dim Usuario As String
+        Dim Departamento As String
+        If Not tvMnuIzq.Tag Is Nothing Then
+          Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
+          sCodigo = sValue(0)
+          Dim sValue2 As String() = sCodigo.ToString.Split(":")
+          Dim Datos As String = sValue2(0)
+          If Datos = "Anyo" Then
+            sDescripcion = sCodigo.Split(":")(1)
+            anyo = Convert.ToInt32(sCodigo.Split(":")(1))
+            cual = "0"
+          ElseIf Datos = "Dept" Then
+            ' Rows(0) needs the department to exist, because an empty result throws before the
+            ' confirmation is shown. The name is used only in the prompt text.
+            filtros = Departamentos.CargarNombrePorPK(Convert.ToInt32(sCodigo.Split(":")(1)))
+            Departamento = filtros.Rows(0)(0)
+            sDescripcion = Departamento & " " & sCodigo.Split(":")(2)
+            anyo = Convert.ToInt32(sCodigo.Split(":")(2))
+            sDepartamento = Convert.ToInt32(sCodigo.Split(":")(1))
+            cual = "1"
+          ElseIf Datos = "User" Then
+            ' The employee lookup must also return a row. The year is field 3 of the code, not
+            ' field 2.
+            filtros = Usuarios.CargarNombreUsuarioPorPK(Convert.ToInt32(sCodigo.Split(":")(1)))
+            Usuario = filtros.Rows(0)(0)
+            sDescripcion = Usuario & " " & sCodigo.Split(":")(3)
+            anyo = Convert.ToInt32(sCodigo.Split(":")(3))
+            sUsuario = Convert.ToInt32(sCodigo.Split(":")(1))
+            cual = "2"
+          End If
+        Else
+          Dim sMsgErrorBorrar As String = "sMsgErrorBorrar"
+          MessageBox.Show(LANG.GetTextoLang(sMsgErrorBorrar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+          Exit Sub
+        End If
+        Dim fCalendarioMod As New frmCalendarioMod(ConfigAPP.eModo.Anyadir)
+        Dim sMsgBorrar As String = "sMsgBorrar"
+        If (MessageBox.Show(LANG.GetTextoLang(sMsgBorrar) & " " & sDescripcion & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
+          ' cual picks the calendar level: "0" is the company year, "1" a department and "2" an
+          ' employee. Ids that do not apply to the level are passed as -1, and the same 0, 1 or 2
+          ' goes as the last argument.
+          Select Case cual
+            Case "0"
+              fCalendarioMod.borrarRegistro(anyo, -1, -1, 0)
+            Case "1"
+              fCalendarioMod.borrarRegistro(anyo, sDepartamento, -1, 1)
+            Case "2"
+              fCalendarioMod.borrarRegistro(anyo, -1, sUsuario, 2)
+          End Select
+        End If
+        SetTreeview(eSeccion.Calendario)
+        ' The grid reloads for the year of the deleted calendar, not the current year.
+        fCalendario.cargarGrid(anyo, -1, -1)
+      Case eSeccion.Presencia
+        'Nunca se puede llegar aqui
+      Case eSeccion.Informes
+        'Nunca se puede llegar aqui
+    End Select
+  End Sub
+
+#End Region
+
+#End Region
+
+End Class
