@@ -1,132 +1,285 @@
+Imports Microsoft.VisualBasic
+Imports System.Data
+
 Public Class Calendarios
 
-  ''' <summary>
-  ''' Returns one year's rows as COL1, COL2 and COL3, where COL3 holds the level as text: '0'
-  ''' general, '1' department, '2' user. Rows come out as users, then departments, then general,
-  ''' each sorted by name.
-  ''' </summary>
-  Public Shared Function CargarGridCalendarios(tBD As myADO.tBDLista, nAnyo As Integer, nDeptId As Integer, nUserId As Integer) As DataTable
+    Public Shared Function CargarCalendarioGeneral() As DataTable
+        Dim SQL As String
 
+        SQL = "SELECT Anyo"
+        SQL = SQL & " FROM CALENDARIO_GENERAL"
+        SQL = SQL & " ORDER BY Anyo DESC"
 
-    Dim dtRet As New DataTable("CalendariosAnyo")
+        Return (myADO.getSQL(SQL, myADO.tBDLista.CynoLin))
+    End Function
 
-    Dim sSQL As String
-    Dim sFiltroAnyo As String
-    Dim sFiltroDept As String
-    Dim sFiltroUser As String
+    Public Shared Function CargarGridCalendarios(ByVal BDConexion As myADO.tBDLista, ByVal anyo As Integer, Optional ByVal nDeptId As Integer = 0, Optional ByVal nUserId As Integer = 0) As DataTable
+        Dim Parameters As New System.Collections.Hashtable
 
-    ' -1 means the latest year stored. If CalendarioAnual is empty, the maximum is NULL and the
-    ' conversion to Integer throws.
-    If nAnyo = -1 Then
-      nAnyo = Calendarios.CargarCalendarioGeneral().Rows(0)(0)
-    End If
+        Parameters.Add("@anyo", anyo)
+        Parameters.Add("@nDeptId", nDeptId)
+        Parameters.Add("@nUserId", nUserId)
 
-    sFiltroAnyo = " (S.Year = " & nAnyo & ") "
+        If BDConexion = myADO.tBDLista.Biostar Then
+            Parameters.Add("@BDConexion", "[Biostar].[dbo].")
+        ElseIf BDConexion = myADO.tBDLista.CynoLin Then
+            Parameters.Add("@BDConexion", "[" + ConfigBD.BDCynoLin + "].[dbo].")
+        End If
 
-    ' A negative id leaves the filter out. The filter text starts with AND because it is appended
-    ' to a join condition or WHERE clause.
-    If nDeptId < 0 Then
-      sFiltroDept = " "
-    Else
-      sFiltroDept = " AND (Dept.Id = " & nDeptId & ") "
-    End If
+        Return myADO.ReturnDataTableStoreProcedure("CargarGridCalendarios", Parameters, myADO.tBDLista.CynoLin)
+    End Function
 
-    If nUserId < 0 Then
-      sFiltroUser = " "
-    Else
-      sFiltroUser = " AND (U.Id = " & nUserId & ") "
-    End If
+    Public Shared Function ExisteCalendarioAño(ByVal Anyo As Integer) As Boolean
+        Dim rdoDatos As DataTable
+        Dim SQL As String
 
-    sSQL = _
-    "SELECT	COL1, COL2, col3 " & _
-    "FROM	" & _
-    "(" & _
-      "SELECT	S.Year AS COL1, CONVERT(VARCHAR(20), S.Year) AS COL2, CONVERT(VARCHAR(4000), '0') AS COL3" & _
-      " FROM	CalendarioAnual S " & _
-      " WHERE	" & sFiltroAnyo & " AND " & _
-      " NOT EXISTS (SELECT C.ShiftId, H.Year FROM CalendarioAnual H WHERE Year = " & CStr(nAnyo) & ")" & _
-      " UNION " & _
-      " SELECT s.year AS COL1," & _
-      " dept.Name AS COL2," & _
-      " CONVERT(VARCHAR(4000), '1') AS COL3" & _
-      " FROM departement dept " & _
-      " INNER JOIN CalendarioAnual S " & _
-      " ON s.DepartmentId = dept.Id AND S.Year = " & CStr(nAnyo) & sFiltroDept & _
-      " WHERE   NOT EXISTS (SELECT C.DepartmentId, H.Year " & _
-        "   FROM CalendarioAnual H WHERE c.departmentid = dept.id and Year = " & CStr(nAnyo) & ")" & _
-      " UNION" & _
-      " SELECT u.id as col1, U.Name as col2, '2' as col3 FROM userinformation as u " & _
-      " WHERE(NOT(EXISTS(SELECT* FROM USERSHIFTHISTORY H WHERE ByShift = 0 AND H.YEAR = " & CStr(nAnyo) & " AND H.USERID = U.ID))) " & _
-      sFiltroUser & _
-      " UNION SELECT S.UserId AS COL1," & _
-      " U.Name   AS COL2," & _
-      " CONVERT(VARCHAR(4000), '2') AS COL3" & _
-      " FROM   CalendarioAnual S" & _
-      " INNER JOIN UserInformation U" & _
-      " ON S.UserId = U.Id AND S.Year = " & CStr(nAnyo) & sFiltroUser & _
-      " WHERE    NOT EXISTS (SELECT C.DepartmentId, H.Year" & _
-                       " FROM   CalendarioAnual H WHERE  c.userid = u.id and Year = " & CStr(nAnyo) & ")" & _
-      ") DT" & _
-" ORDER BY COL3 DESC, COL2 ASC"
+        SQL = "SELECT 1 as existeAnyo"
+        SQL = SQL & " FROM CALENDARIO_GENERAL"
+        SQL = SQL & " WHERE Anyo= " & Anyo
 
+        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.CynoLin)
 
-    myADO.FillDtFromSQL(sSQL, dtRet, tBD, myADO.tSQLLan.SQLBiostar, True)
+        Return (rdoDatos.Rows.Count > 0)
+    End Function
 
-    Return dtRet
+    Public Shared Function ExisteCalendarioDept(ByVal Anyo As Integer, ByVal idDept As Integer) As Boolean
+        Dim rdoDatos As DataTable
+        Dim SQL As String
 
-  End Function
+        SQL = "SELECT 1 as existeCalDept"
+        SQL = SQL & " FROM CALENDARIO_DEPT"
+        SQL = SQL & " WHERE Anyo= " & Anyo
+        SQL = SQL & " AND codDept= " & idDept
 
-  ''' <summary>
-  ''' True when any row for the year exists, whatever its level. This always queries the Biostar
-  ''' database, even when the grid was filled from another one.
-  ''' </summary>
-  Public Shared Function ExisteCalendarioAño(ByVal nAnyo As Integer) As Boolean
-    Dim sSQL As String
+        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.CynoLin)
 
-    sSQL = "SELECT shiftid FROM dbo.CalendarioAnual WHERE year = " & CStr(nAnyo)
-    Return myADO.Exists(sSQL, myADO.tBDLista.Biostar, myADO.tSQLLan.SQLBiostar)
+        Return (rdoDatos.Rows.Count > 0)
+    End Function
 
-  End Function
+    Public Shared Function ExisteCalendarioUser(ByVal Anyo As Integer, ByVal idUser As Integer) As Boolean
+        Dim rdoDatos As DataTable
+        Dim SQL As String
 
-  Public Shared Function ExisteCalendarioDept(ByVal nAnyo As Integer, ByVal nDeptId As Integer) As Boolean
-    Dim sSQL As String
+        SQL = "SELECT 1 as existeCalUser"
+        SQL = SQL & " FROM CALENDARIO_USUARIOS"
+        SQL = SQL & " WHERE Anyo= " & Anyo
+        SQL = SQL & " AND codUsu= " & idUser
 
-    sSQL = "SELECT	ShiftId FROM	CalendarioAnual " & _
-           "WHERE	year = " & CStr(nAnyo) & " AND DepartmentId = '" & nDeptId & "'"
+        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.CynoLin)
 
-    Return myADO.Exists(sSQL, myADO.tBDLista.Biostar, myADO.tSQLLan.SQLBiostar)
+        Return (rdoDatos.Rows.Count > 0)
+    End Function
 
-  End Function
+    Public Shared Function cargarCalendarioGeneralPorPK(ByVal Anyo As Integer) As DataTable
+        Dim SQL As String
 
-  Public Shared Function ExisteCalendarioUser(nAnyo As Integer, nUserId As Integer) As Boolean
-    Dim sSQL As String
+        SQL = "SELECT Anyo, CadLab, nDiasVac, nDiasVacDisfrutadas, nDiasVacPendientes, nHorasConv, nHorasConvAsignadas, Comentario"
+        SQL = SQL & " FROM CALENDARIO_GENERAL"
+        SQL = SQL & " WHERE Anyo = " & Anyo
 
-    sSQL = "SELECT	shiftId FROM CalendarioAnual WHERE   year = " & CStr(nAnyo) & _
-           " AND UserId = " & nUserId
+        Return (myADO.getSQL(SQL, myADO.tBDLista.CynoLin))
+    End Function
 
-    Return myADO.Exists(sSQL, myADO.tBDLista.Biostar, myADO.tSQLLan.SQLBiostar)
+    Public Shared Function cargarCalendarioDeptPorPK(ByVal Anyo As Integer, ByVal DeptIdn As Integer) As DataTable
+        Dim SQL As String
 
-  End Function
+        SQL = "SELECT codDept, Anyo, CadLab, nDiasVac, nDiasVacDisfrutadas, nDiasVacPendientes, nHorasConv, nHorasConvAsignadas, Comentario"
+        SQL = SQL & " FROM CALENDARIO_DEPT"
+        SQL = SQL & " WHERE Anyo = " & Anyo
+        SQL = SQL & " AND codDept = " & DeptIdn
 
-  ''' <summary>
-  ''' Returns one row and one column: the highest year in CalendarioAnual, or NULL when the table is
-  ''' empty.
-  ''' </summary>
-  Public Shared Function CargarCalendarioGeneral() As DataTable
+        Return (myADO.getSQL(SQL, myADO.tBDLista.CynoLin))
+    End Function
 
-    Dim dtRet As New DataTable("CalendarioGeneral")
-    Dim sSQL As String
+    Public Shared Function cargarCalendarioUserPorPK(ByVal Anyo As Integer, ByVal UserIdn As Integer) As DataTable
+        Dim SQL As String
 
-    sSQL = _
-    "SELECT MAX(COL1) as col1 from (" & _
-      "SELECT	S.Year AS COL1" & _
-      " FROM	CalendarioAnual S " & _
-      ") dt"
+        SQL = "SELECT codUsu, Anyo, CadLab, nDiasVac, nDiasVacDisfrutadas, nDiasVacPendientes, nHorasConv, nHorasConvAsignadas, Comentario"
+        SQL = SQL & " FROM CALENDARIO_USUARIOS"
+        SQL = SQL & " WHERE Anyo = " & Anyo
+        SQL = SQL & " AND codUsu = " & UserIdn
 
-    myADO.FillDtFromSQL(sSQL, dtRet, myADO.tBDLista.Biostar, myADO.tSQLLan.SQLBiostar, True)
+        Return (myADO.getSQL(SQL, myADO.tBDLista.CynoLin))
+    End Function
 
-    Return dtRet
+    Public Shared Function getIdTurnoVacaciones() As Integer
+        Dim rdoDatos As DataTable
+        Dim SQL As String
 
-  End Function
+        SQL = "SELECT idTurno"
+        SQL = SQL & " FROM TURNOS"
+        SQL = SQL & " WHERE especial = 'V'"
 
+        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.CynoLin)
+
+        Return (rdoDatos.Rows(0).Item(0))
+    End Function
+
+    Public Shared Function getIdTurnoLaboral() As Integer
+        Dim rdoDatos As DataTable
+        Dim SQL As String
+
+        SQL = "SELECT idTurno"
+        SQL = SQL & " FROM TURNOS"
+        SQL = SQL & " WHERE especial = 'L'"
+
+        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.CynoLin)
+
+        Return (rdoDatos.Rows(0).Item(0))
+    End Function
+
+    Public Shared Function getIdTurnoFinSemana() As Integer
+        Dim rdoDatos As DataTable
+        Dim SQL As String
+
+        SQL = "SELECT idTurno"
+        SQL = SQL & " FROM TURNOS"
+        SQL = SQL & " WHERE especial = 'FS'"
+
+        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.CynoLin)
+
+        Return (rdoDatos.Rows(0).Item(0))
+    End Function
+
+    Public Shared Function getIdCalendarioGeneral(ByVal anyo As Integer) As Integer
+        Dim rdoDatos As DataTable
+        Dim SQL As String
+
+        SQL = "SELECT id"
+        SQL = SQL & " FROM CALENDARIO_GENERAL"
+        SQL = SQL & " WHERE Anyo = " & anyo
+
+        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.CynoLin)
+
+        If rdoDatos.Rows.Count > 0 Then
+            Return (rdoDatos.Rows(0).Item(0))
+        End If
+
+        Return (-1)
+    End Function
+
+    Public Shared Function getIdCalendarioDept(ByVal codDept As Integer, ByVal anyo As Integer) As Integer
+        Dim rdoDatos As DataTable
+        Dim SQL As String
+
+        SQL = "SELECT id"
+        SQL = SQL & " FROM CALENDARIO_DEPT"
+        SQL = SQL & " WHERE codDept = " & codDept
+        SQL = SQL & " AND Anyo = " & anyo
+
+        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.CynoLin)
+
+        If rdoDatos.Rows.Count > 0 Then
+            Return (rdoDatos.Rows(0).Item(0))
+        End If
+
+        Return (-1)
+    End Function
+
+    Public Shared Function getIdCalendarioUser(ByVal codUsu As Integer, ByVal anyo As Integer) As Integer
+        Dim rdoDatos As DataTable
+        Dim SQL As String
+
+        SQL = "SELECT id"
+        SQL = SQL & " FROM CALENDARIO_USUARIOS"
+        SQL = SQL & " WHERE codUsu = " & codUsu
+        SQL = SQL & " AND Anyo = " & anyo
+
+        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.CynoLin)
+
+        If rdoDatos.Rows.Count > 0 Then
+            Return (rdoDatos.Rows(0).Item(0))
+        End If
+
+        Return (-1)
+    End Function
+
+    Public Shared Function existeCalendarioTurno(ByVal idTurno As Integer, ByVal nivel As Integer, ByVal id As Integer) As Boolean
+        Dim rdoDatos As DataTable
+        Dim SQL As String
+
+        SQL = "SELECT 1"
+        SQL = SQL & " FROM CALENDARIO_TURNO"
+        SQL = SQL & " WHERE idTurno = " & idTurno
+        SQL = SQL & " AND nivel = " & nivel
+        SQL = SQL & " AND id = " & id
+
+        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.CynoLin)
+
+        Return (rdoDatos.Rows.Count > 0)
+    End Function
+
+    Public Shared Function CalcularProrrata(ByVal anyo As Integer, ByVal userId As Integer) As Double
+        Dim FechaInicioAnyo As Date
+        Dim FechaFinAnyo As Date
+        Dim FechaAltaUser As Date
+        Dim FechaBajaUser As Date
+        Dim nDiasUser As Integer
+        Dim nAnyo As Integer = 365
+        Dim SQL As String
+        Dim rdoDatos As DataTable
+
+        FechaInicioAnyo = New Date(anyo, 1, 1)
+        FechaFinAnyo = New Date(anyo, 12, 31)
+
+        If Date.IsLeapYear(anyo) Then
+            nAnyo = nAnyo + 1
+        End If
+
+        SQL = "SELECT * FROM TB_USER"
+        SQL = SQL & " WHERE nUserIdn = " & userId
+        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.Biostar)
+
+        FechaAltaUser = Convert.ToDateTime(rdoDatos.Rows(0).Item("nStartDate"))
+        If FechaAltaUser.CompareTo(FechaInicioAnyo) < 0 Then
+            FechaAltaUser = FechaInicioAnyo
+        End If
+
+        If IsDBNull(rdoDatos.Rows(0).Item("nEndDate")) Then
+            FechaBajaUser = FechaFinAnyo
+        Else
+            FechaBajaUser = Convert.ToDateTime(rdoDatos.Rows(0).Item("nEndDate"))
+            If FechaBajaUser.CompareTo(FechaFinAnyo) > 0 Then
+                FechaBajaUser = FechaFinAnyo
+            End If
+        End If
+
+        nDiasUser = FechaBajaUser.DayOfYear - FechaAltaUser.DayOfYear
+
+        Return nDiasUser / nAnyo
+    End Function
+
+    Public Shared Function ObtenerDiasVacacionesUser(ByVal anyo As Integer, ByVal userId As Integer) As Integer
+        Dim iDeptId As Integer
+        Dim rdoDatos As DataTable
+        Dim nDiasVacUser As Integer
+
+        iDeptId = Usuarios.ObtenerDepartamentoUsuario(userId)
+        If ExisteCalendarioDept(anyo, iDeptId) Then
+            rdoDatos = cargarCalendarioDeptPorPK(anyo, iDeptId)
+            nDiasVacUser = rdoDatos.Rows(0).Item("nDiasVac")
+        ElseIf ExisteCalendarioAño(anyo) Then
+            rdoDatos = cargarCalendarioGeneralPorPK(anyo)
+            nDiasVacUser = rdoDatos.Rows(0).Item("nDiasVac")
+        Else
+            nDiasVacUser = 30
+        End If
+
+        Return nDiasVacUser
+    End Function
+
+    Public Shared Function ActualizarProrrataVacaciones(ByVal anyo As Integer, ByVal userId As Integer) As Boolean
+        Dim nProrrata As Double
+        Dim SQL As String
+        Dim nDiasProrrata As Integer
+
+        nProrrata = CalcularProrrata(anyo, userId)
+        nDiasProrrata = -Int(-(ObtenerDiasVacacionesUser(anyo, userId) * nProrrata))
+
+        SQL = "UPDATE CALENDARIO_USUARIOS SET nDiasVac = " & nDiasProrrata
+        SQL = SQL & " WHERE CodUsu = " & userId
+        SQL = SQL & " AND Anyo = " & anyo
+
+        Return (myADO.RunSQL(SQL, myADO.tBDLista.Biostar))
+    End Function
 End Class
