@@ -195,7 +195,7 @@ Module BDInterfazLink
                 If Not rb.BDCampo Is Nothing Then
                     ' BDValue 1 marks the button for a true column, any other value the button for
                     ' a false one. A NULL column gives "", so neither button is checked.
-                    If rb.BDTipo = rbBD.tBDTipo.Bool Then
+                    If rb.BDTipo = rbBD.tBDTipo.Booleano Then
                         If rb.BDValue = 1 Then
                             rb.Checked = (dt.Rows(0)(rb.BDCampo).ToString = "True")
                         Else
@@ -386,7 +386,7 @@ Module BDInterfazLink
             If tb.value <> "NULL" Then
                 Select Case tb.tipo
                     Case tBDTipo.Numérico : sSQL &= LiteralNumerico(tb.value)
-                    Case tBDTipo.Text : sSQL &= "'" & Replace(tb.value, "'", "''") & "'"
+                    Case tBDTipo.Texto : sSQL &= "'" & Replace(tb.value, "'", "''") & "'"
                     ' The date text is parsed with the current culture, then written as yyyyMMdd
                     ' HH:mm:ss. SQL Server reads that form the same way under any language or
                     ' date-format setting.
@@ -439,10 +439,10 @@ Module BDInterfazLink
                     sSQL &= entry.Key & "="
                     Select Case tb.tipo
                         Case tBDTipo.Numérico : sSQL &= LiteralNumerico(tb.value)
-                        Case tBDTipo.Text : sSQL &= "'" & Replace(tb.value, "'", "''") & "'"
+                        Case tBDTipo.Texto : sSQL &= "'" & Replace(tb.value, "'", "''") & "'"
                         Case tBDTipo.Fecha : sSQL &= "'" & Format(Convert.ToDateTime(tb.value), "yyyyMMdd HH:mm:ss") & "'"
                         ' A chkBD value of 0 or 1 is written as a bare number.
-                        Case tBDTipo.Bool : sSQL &= LiteralNumerico(tb.value)
+                        Case tBDTipo.Booleano : sSQL &= LiteralNumerico(tb.value)
                     End Select
                 Else
                     sSQL &= entry.Key & "=Null"

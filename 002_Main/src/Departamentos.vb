@@ -3,6 +3,12 @@ Imports System.Data
 
 Public Class Departamentos
 
+    Public Enum Nivel
+        EMPRESA
+        DEPARTAMENTO
+        USUARIO
+    End Enum
+
     Public Shared Function CargarNombreDepartamentos() As DataTable
         Dim SQL As String
 

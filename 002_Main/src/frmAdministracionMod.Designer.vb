@@ -81,7 +81,7 @@ Partial Class frmAdministracionMod
         Me.tbPK.BDAutonumeric = False
         Me.tbPK.BDCampo = "sUserID"
         Me.tbPK.BDDefaultValue = Nothing
-        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.cText
+        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbPK.BDValidated = True
         Me.tbPK.BDValorModificado = True
         Me.tbPK.BDValue = Nothing
@@ -126,7 +126,7 @@ Partial Class frmAdministracionMod
         Me.tbPrivilege.BDAutonumeric = False
         Me.tbPrivilege.BDCampo = "nPrivilegeIdn"
         Me.tbPrivilege.BDDefaultValue = Nothing
-        Me.tbPrivilege.BDTipo = ctlIng.All.tBDTipo.cText
+        Me.tbPrivilege.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbPrivilege.BDValidated = True
         Me.tbPrivilege.BDValorModificado = True
         Me.tbPrivilege.BDValue = Nothing
@@ -156,7 +156,7 @@ Partial Class frmAdministracionMod
         Me.tbPass.BDAutonumeric = False
         Me.tbPass.BDCampo = "sPassword"
         Me.tbPass.BDDefaultValue = Nothing
-        Me.tbPass.BDTipo = ctlIng.All.tBDTipo.cText
+        Me.tbPass.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbPass.BDValidated = True
         Me.tbPass.BDValorModificado = True
         Me.tbPass.BDValue = Nothing

@@ -45,7 +45,7 @@ Public Class frmCalendario
     If Not Calendarios.ExisteCalendarioAño(Now.Year) Then
       MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-      Dim frmCalendarioMod As New frmCalendarioMod(frmCalendarioMod.eMode.AddYear, -1, Now.Year, 0)
+      Dim frmCalendarioMod As New frmCalendarioMod(Modo.Nuevo, -1, Now.Year, 0)
       Call frmCalendarioMod.ShowDialog()
       ' If the dialog was cancelled and the year still has no rows, cargarGrid falls back to the
       ' latest stored year.
@@ -270,24 +270,24 @@ Public Class frmCalendario
 
     nivel = CStr(dgvCalendario.Rows(e.RowIndex).Cells(gCols.Nivel).Value)
 
-    ' OperadorVisitante always gets Edit mode. Other roles get AddYear when PK2 was missing and
-    ' Add otherwise.
+    ' The gestor role always gets Vista mode. Other roles get Nuevo when PK2 was missing and
+    ' Edicion otherwise.
     If PK1 <> "" And PK2 <> "" Then
       Dim frmCalendarioMod As frmCalendarioMod
 
       If PK2 = -1 Then
-        If Aplicacion.Rol = Aplicacion.eRol.OperadorVisitante Then
-          frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.Edit, PK1, dgvCalendario.Tag.ToString.Split("|".ToCharArray())(1), nivel)
+        If Aplicacion.Rol = Aplicacion.roles.gestor Then
+          frmCalendarioMod = New frmCalendarioMod(Modo.Vista, PK1, dgvCalendario.Tag.ToString.Split("|".ToCharArray())(1), nivel)
         Else
-          frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.AddYear, PK1, dgvCalendario.Tag.ToString.Split("|".ToCharArray())(1), nivel)
+          frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, dgvCalendario.Tag.ToString.Split("|".ToCharArray())(1), nivel)
 
         End If
 
       Else
-        If Aplicacion.Rol = Aplicacion.eRol.OperadorVisitante Then
-          frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.Edit, PK1, PK2, nivel)
+        If Aplicacion.Rol = Aplicacion.roles.gestor Then
+          frmCalendarioMod = New frmCalendarioMod(Modo.Vista, PK1, PK2, nivel)
         Else
-          frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.Add, PK1, PK2, nivel)
+          frmCalendarioMod = New frmCalendarioMod(Modo.Edicion, PK1, PK2, nivel)
         End If
 
       End If
@@ -377,9 +377,9 @@ Public Class frmCalendario
 
     nRol = Aplicacion.Rol
 
-    ' OperadorVisitante loses actions 1 and 3 on any click. Add and delete in the menu are only
+    ' The gestor role loses actions 1 and 3 on any click. Add and delete in the menu are only
     ' disabled on a right click.
-    If nRol = Aplicacion.eRol.OperadorVisitante Then
+    If nRol = Aplicacion.roles.gestor Then
       frmMain.lklbAccion1.Enabled = False
       frmMain.pbAccion1.Enabled = False
       frmMain.lklbAccion3.Enabled = False
@@ -400,7 +400,7 @@ Public Class frmCalendario
 
     If e.Button = MouseButtons.Right Then
       nRol = Aplicacion.Rol
-      If nRol = Aplicacion.eRol.OperadorVisitante Then
+      If nRol = Aplicacion.roles.gestor Then
         cmsGrid.Items(itemsCmsGrid.Añadir).Enabled = False
         cmsGrid.Items(itemsCmsGrid.Borrar).Enabled = False
       End If
@@ -489,7 +489,7 @@ Public Class frmCalendario
   End Sub
 
   ''' <summary>
-  ''' This always opens in AddYear mode, whatever the role. When PK2 is missing, the year comes from
+  ''' This always opens in Nuevo mode, whatever the role. When PK2 is missing, the year comes from
   ''' Tag. Any Nivel other than 0, 1 or 2 leaves frmCalendarioMod as Nothing.
   ''' </summary>
   Private Sub tsmiAñadirGrid_Click(sender As Object, e As EventArgs) Handles tsmiAñadirGrid.Click
@@ -514,23 +514,23 @@ Public Class frmCalendario
 
         Case "0"
           If PK2 = CInt(-1) Then
-            frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.AddYear, CInt(-1), Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), CInt(0))
+            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, CInt(-1), Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), CInt(0))
           Else
-            frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.AddYear, CInt(-1), PK2, CInt(0))
+            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, CInt(-1), PK2, CInt(0))
           End If
 
         Case "1"
           If PK2 = CInt(-1) Then
-            frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.AddYear, PK1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), CInt(1))
+            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), CInt(1))
           Else
-            frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.AddYear, PK1, PK2, CInt(1))
+            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, PK2, CInt(1))
           End If
 
         Case "2"
           If PK2 = CInt(-1) Then
-            frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.AddYear, PK1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), CInt(2))
+            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), CInt(2))
           Else
-            frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.AddYear, PK1, PK2, CInt(2))
+            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, PK2, CInt(2))
           End If
       End Select
 
@@ -551,7 +551,7 @@ Public Class frmCalendario
   End Sub
 
   ''' <summary>
-  ''' The role split is the same as on double-click: OperadorVisitante edits, other roles add.
+  ''' The role split is the same as on double-click: the gestor role views, other roles add or edit.
   ''' </summary>
   Private Sub tsmiEditarGrid_Click(sender As Object, e As EventArgs) Handles tsmiEditarGrid.Click
 
@@ -572,17 +572,17 @@ Public Class frmCalendario
 
       Dim frmCalendarioMod As frmCalendarioMod
       If PK2 = CInt(-1) Then
-        If Aplicacion.Rol = Aplicacion.eRol.OperadorVisitante Then
-          frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.Edit, PK1, dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1), nivel)
+        If Aplicacion.Rol = Aplicacion.roles.gestor Then
+          frmCalendarioMod = New frmCalendarioMod(Modo.Vista, PK1, dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1), nivel)
         Else
-          frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.AddYear, PK1, dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1), nivel)
+          frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1), nivel)
         End If
 
       Else
-        If Aplicacion.Rol = Aplicacion.eRol.OperadorVisitante Then
-          frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.Edit, PK1, PK2, nivel)
+        If Aplicacion.Rol = Aplicacion.roles.gestor Then
+          frmCalendarioMod = New frmCalendarioMod(Modo.Vista, PK1, PK2, nivel)
         Else
-          frmCalendarioMod = New frmCalendarioMod(frmCalendarioMod.eMode.Add, PK1, PK2, nivel)
+          frmCalendarioMod = New frmCalendarioMod(Modo.Edicion, PK1, PK2, nivel)
         End If
       End If
 
@@ -651,7 +651,7 @@ Public Class frmCalendario
     End Select
 
     ' Created only to call borrarRegistro. It is never shown.
-    Dim frmCalendarioMod As New frmCalendarioMod(frmCalendarioMod.eMode.AddYear)
+    Dim frmCalendarioMod As New frmCalendarioMod(Modo.Nuevo)
     Dim sMsgBorrar As String = LANG.GetTextoLang("sMsgBorrar")
 
     If MessageBox.Show(sMsgBorrar & " " & sMsg & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then

@@ -270,7 +270,7 @@ Partial Class frmConfiguracion
         Me.tbPK.BDAutonumeric = False
         Me.tbPK.BDCampo = "id"
         Me.tbPK.BDDefaultValue = Nothing
-        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.BDTNumero
+        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.tbPK.BDValidated = False
         Me.tbPK.BDValorModificado = True
         Me.tbPK.BDValue = Nothing
@@ -339,7 +339,7 @@ Partial Class frmConfiguracion
         Me.tbPassword2.BDAutonumeric = False
         Me.tbPassword2.BDCampo = "password2"
         Me.tbPassword2.BDDefaultValue = Nothing
-        Me.tbPassword2.BDTipo = ctlIng.All.tBDTipo.BDTString
+        Me.tbPassword2.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbPassword2.BDValidated = True
         Me.tbPassword2.BDValorModificado = True
         Me.tbPassword2.BDValue = Nothing
@@ -358,7 +358,7 @@ Partial Class frmConfiguracion
         Me.tbPassword.BDAutonumeric = False
         Me.tbPassword.BDCampo = "password"
         Me.tbPassword.BDDefaultValue = Nothing
-        Me.tbPassword.BDTipo = ctlIng.All.tBDTipo.BDTString
+        Me.tbPassword.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbPassword.BDValidated = True
         Me.tbPassword.BDValorModificado = True
         Me.tbPassword.BDValue = Nothing
@@ -377,7 +377,7 @@ Partial Class frmConfiguracion
         Me.tbEmail.BDAutonumeric = False
         Me.tbEmail.BDCampo = "email"
         Me.tbEmail.BDDefaultValue = Nothing
-        Me.tbEmail.BDTipo = ctlIng.All.tBDTipo.BDTString
+        Me.tbEmail.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbEmail.BDValidated = True
         Me.tbEmail.BDValorModificado = True
         Me.tbEmail.BDValue = Nothing
@@ -395,7 +395,7 @@ Partial Class frmConfiguracion
         Me.tbUsuario.BDAutonumeric = False
         Me.tbUsuario.BDCampo = "usuario"
         Me.tbUsuario.BDDefaultValue = Nothing
-        Me.tbUsuario.BDTipo = ctlIng.All.tBDTipo.BDTString
+        Me.tbUsuario.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbUsuario.BDValidated = True
         Me.tbUsuario.BDValorModificado = True
         Me.tbUsuario.BDValue = Nothing
@@ -413,7 +413,7 @@ Partial Class frmConfiguracion
         Me.tbServidor.BDAutonumeric = False
         Me.tbServidor.BDCampo = "servidor"
         Me.tbServidor.BDDefaultValue = Nothing
-        Me.tbServidor.BDTipo = ctlIng.All.tBDTipo.BDTString
+        Me.tbServidor.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbServidor.BDValidated = True
         Me.tbServidor.BDValorModificado = True
         Me.tbServidor.BDValue = Nothing

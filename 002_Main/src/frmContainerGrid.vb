@@ -56,7 +56,7 @@ Public Class frmContainerGrid
                 sFiltro += " OR "
             End If
             Select Case mCampo.Value.TipoCampo
-                Case myADO.tBDTipo.tNumerico
+                Case myADO.tBDTipo.Numérico
                     Dim dNumero As Double
                     ' A number field only joins in when the whole text parses as an
                     ' invariant-culture number. Otherwise "1 = 0" keeps the OR chain valid while
@@ -66,9 +66,9 @@ Public Class frmContainerGrid
                     Else
                         sFiltro += "1 = 0"
                     End If
-                Case myADO.tBDTipo.tDatetime
+                Case myADO.tBDTipo.Fecha
                     sFiltro += mCampo.Value.NombreCampo & " LIKE '*" & sTexto & "*'"
-                Case myADO.tBDTipo.tString
+                Case myADO.tBDTipo.Texto
                     sFiltro += mCampo.Value.NombreCampo & " LIKE '*" & sTexto & "*'"
             End Select
         Next

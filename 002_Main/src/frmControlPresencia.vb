@@ -330,9 +330,9 @@ Public Class frmControlPresencia
         End Select
 
         ' F3, F5 and F6 work in both modes. The editing keys below work only in marcaje mode and
-        ' never for the Operador role.
+        ' never for the gestor role.
         If modoCP <> modosCP.marcaje Then Exit Sub
-        If Rol = tRoles.Operador Then Exit Sub
+        If Rol = roles.gestor Then Exit Sub
         ' selectedRow may point past the end after a reload returned fewer rows.
         If selectedRow > dgvMarcajes.Rows.Count - 1 Then Exit Sub
 

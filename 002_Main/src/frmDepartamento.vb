@@ -17,9 +17,9 @@ Public Class frmDepartamento
         CargarTextoControles(Me, diccLANG, Nothing)
         Text = LANG.GetTextoLang("frmDepartamento")
 
-        ' Only the lector role loses the add, modify and delete buttons.
+        ' Only the gestor role loses the add, modify and delete buttons.
         Select Case Rol
-            Case Aplicacion.tRol.lector
+            Case Aplicacion.roles.gestor
                 btAnyadirDept.Enabled = False
                 btModificarDept.Enabled = False
                 btBorrarDept.Enabled = False

@@ -40,7 +40,7 @@ Partial Class frmDepartamentoMod
         Me.tbNombre.BDAutonumeric = False
         Me.tbNombre.BDCampo = "sName"
         Me.tbNombre.BDDefaultValue = Nothing
-        Me.tbNombre.BDTipo = ctlIng.All.tBDTipo.Char
+        Me.tbNombre.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbNombre.BDValidated = True
         Me.tbNombre.BDValorModificado = True
         Me.tbNombre.BDValue = Nothing
@@ -86,7 +86,7 @@ Partial Class frmDepartamentoMod
         Me.tbPK.BDAutonumeric = True
         Me.tbPK.BDCampo = "nDepartmentIdn"
         Me.tbPK.BDDefaultValue = Nothing
-        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.Int
+        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.tbPK.BDValidated = True
         Me.tbPK.BDValorModificado = True
         Me.tbPK.BDValue = Nothing
@@ -106,7 +106,7 @@ Partial Class frmDepartamentoMod
         Me.tbDepartment.BDAutonumeric = False
         Me.tbDepartment.BDCampo = "sDepartment"
         Me.tbDepartment.BDDefaultValue = Nothing
-        Me.tbDepartment.BDTipo = ctlIng.All.tBDTipo.[Char]
+        Me.tbDepartment.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbDepartment.BDValidated = True
         Me.tbDepartment.BDValorModificado = False
         Me.tbDepartment.BDValue = Nothing
@@ -126,7 +126,7 @@ Partial Class frmDepartamentoMod
         Me.tbDepth.BDAutonumeric = False
         Me.tbDepth.BDCampo = "nDepth"
         Me.tbDepth.BDDefaultValue = "0"
-        Me.tbDepth.BDTipo = ctlIng.All.tBDTipo.Int
+        Me.tbDepth.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.tbDepth.BDValidated = True
         Me.tbDepth.BDValorModificado = False
         Me.tbDepth.BDValue = Nothing
@@ -146,7 +146,7 @@ Partial Class frmDepartamentoMod
         Me.tbParentId.BDAutonumeric = False
         Me.tbParentId.BDCampo = "nParentIdn"
         Me.tbParentId.BDDefaultValue = "0"
-        Me.tbParentId.BDTipo = ctlIng.All.tBDTipo.Int
+        Me.tbParentId.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.tbParentId.BDValidated = True
         Me.tbParentId.BDValorModificado = False
         Me.tbParentId.BDValue = Nothing
@@ -169,7 +169,7 @@ Partial Class frmDepartamentoMod
         'cmbResponsableDept
         '
         Me.cmbResponsableDept.BDCampo = "idUserRespDept"
-        Me.cmbResponsableDept.BDTipo = ctlIng.All.tBDTipo.Int
+        Me.cmbResponsableDept.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.cmbResponsableDept.BDValue = Nothing
         Me.cmbResponsableDept.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbResponsableDept.FormattingEnabled = True

@@ -45,10 +45,10 @@ Public Class frmDepartamentoMod
         Call cargarComboBox()
 
         Select Case modoForm
-            Case Aplicacion.modoform.modificar
+            Case Modo.Edicion
                 Me.Text = LANG.GetTextoLang("titModificarDept")
                 BDInterfazLink.ShowRegistroBD(Me, ObtenerRegistroPorPK(Nothing, myADO.tBDLista.Biostar), Nothing)
-            Case Aplicacion.modoform.annyadir
+            Case Modo.Nuevo
                 Me.Text = LANG.GetTextoLang("titAnyadirDept")
         End Select
 
@@ -57,7 +57,7 @@ Public Class frmDepartamentoMod
         Dim dtNotificables As DataTable
         Dim sUserNameResposableDepartamento As String
 
-        If modoForm = Aplicacion.modoform.annyadir Then
+        If modoForm = Modo.Nuevo Then
             dtNotificables = Usuarios.CargarComboUsuarios(-1)
         Else
             ' Val turns the text key into a number. Text that is not a number gives 0.
@@ -68,7 +68,7 @@ Public Class frmDepartamentoMod
         cmbResponsableDept.DisplayMember = "sUserName"
         cmbResponsableDept.ValueMember = "nUserIdn"
 
-        If modoForm = Aplicacion.modoform.modificar Then
+        If modoForm = Modo.Edicion Then
             sUserNameResposableDepartamento = Departamentos.ObtenerResposableDepartamento(valorPK)
 
             If sUserNameResposableDepartamento = "" Then
@@ -89,7 +89,7 @@ Public Class frmDepartamentoMod
             Return False
         Else
 
-            If modoForm = Aplicacion.modoform.annyadir Then
+            If modoForm = Modo.Nuevo Then
                 ' When adding there is no own key yet, so -1 is passed to the duplicate check.
                 ' When editing, the record's own key is passed.
                 nombrePK = "-1"
@@ -112,13 +112,13 @@ Public Class frmDepartamentoMod
 
         If validaForm() Then
             Select Case modoForm
-                Case Aplicacion.modoform.modificar
+                Case Modo.Edicion
                     If cmbResponsableDept.SelectedValue <> 0 Then Usuarios.asignarDepartamentoUsuario(Me.cmbResponsableDept.SelectedValue, Val(tbPK.Text))
                     ActualizarRegistroPorPK(Nothing, myADO.tBDLista.Biostar)
                     MessageBox.Show(LANG.GetTextoLang("sMsgRegAct"), APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me.Close()
 
-                Case Aplicacion.modoform.annyadir
+                Case Modo.Nuevo
                     ' The record is inserted first because the department has no key to assign a
                     ' user to until then.
                     InsertarRegistro(Nothing, myADO.tBDLista.Biostar)

@@ -47,7 +47,7 @@ Partial Class frmDipositivosMod
         '
         Me.rbInactivo.AutoSize = True
         Me.rbInactivo.BDCampo = "incluir"
-        Me.rbInactivo.BDTipo = ctlIng.rbBD.tBDTipo.tBoolean
+        Me.rbInactivo.BDTipo = ctlIng.rbBD.tBDTipo.Booleano
         Me.rbInactivo.BDValue = "0"
         Me.rbInactivo.Location = New System.Drawing.Point(100, 19)
         Me.rbInactivo.Name = "rbInactivo"
@@ -61,7 +61,7 @@ Partial Class frmDipositivosMod
         '
         Me.rbActivo.AutoSize = True
         Me.rbActivo.BDCampo = "incluir"
-        Me.rbActivo.BDTipo = ctlIng.rbBD.tBDTipo.tBoolean
+        Me.rbActivo.BDTipo = ctlIng.rbBD.tBDTipo.Booleano
         Me.rbActivo.BDValue = "1"
         Me.rbActivo.Location = New System.Drawing.Point(15, 19)
         Me.rbActivo.Name = "rbActivo"
@@ -86,7 +86,7 @@ Partial Class frmDipositivosMod
         '
         Me.chkSalida.AutoSize = True
         Me.chkSalida.BDCampo = "salida"
-        Me.chkSalida.BDTipo = ctlIng.All.tBDTipo.tBoolean
+        Me.chkSalida.BDTipo = ctlIng.All.tBDTipo.Booleano
         Me.chkSalida.BDValue = Nothing
         Me.chkSalida.Location = New System.Drawing.Point(100, 19)
         Me.chkSalida.Name = "chkSalida"
@@ -99,7 +99,7 @@ Partial Class frmDipositivosMod
         '
         Me.chkEntrada.AutoSize = True
         Me.chkEntrada.BDCampo = "entrada"
-        Me.chkEntrada.BDTipo = ctlIng.All.tBDTipo.tBoolean
+        Me.chkEntrada.BDTipo = ctlIng.All.tBDTipo.Booleano
         Me.chkEntrada.BDValue = Nothing
         Me.chkEntrada.Location = New System.Drawing.Point(15, 19)
         Me.chkEntrada.Name = "chkEntrada"
@@ -126,7 +126,7 @@ Partial Class frmDipositivosMod
         Me.tbPK.BDAutonumeric = True
         Me.tbPK.BDCampo = "id"
         Me.tbPK.BDDefaultValue = Nothing
-        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.tCodigo
+        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.tbPK.BDValidated = True
         Me.tbPK.BDValorModificado = False
         Me.tbPK.BDValue = Nothing

@@ -34,15 +34,15 @@ Public Class frmDipositivosMod
             MessageBox.Show("La configuración de dispositivos está deshabilitada en la demo.", Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ' Setting the mode before the Select also makes Guardar close without saving, since
             ' its click handler checks the same mode.
-            Me.modoForm = ctlIng.tModo.tLectura
+            Me.modoForm = Modo.Vista
         End If
 
 
         Select Case Me.modoForm
-            Case ctlIng.tModo.tEjecucion
+            Case Modo.Edicion
                 BDInterfazLink.ShowRegistroBD(Me, Me.ObtenerRegistroPorPK(Nothing, myADO.tBDLista.CynoLin), Nothing)
 
-            Case ctlIng.tModo.tLectura
+            Case Modo.Vista
                 BDInterfazLink.ShowRegistroBD(Me, Me.ObtenerRegistroPorPK(Nothing, myADO.tBDLista.CynoLin), Nothing)
                 BDInterfazLink.ControlesReadOnly(Me, True, Nothing)
 
@@ -55,8 +55,8 @@ Public Class frmDipositivosMod
 
     Private Sub btGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGuardar.Click
         Select Case modoForm
-            ' Only execution mode saves. Every other mode just closes the window.
-            Case ctlIng.tModo.tEjecucion
+            ' Only Edicion mode saves. Every other mode just closes the window.
+            Case Modo.Edicion
                 Me.ActualizarRegistroPorPK(Nothing, myADO.tBDLista.CynoLin)
 
                 MessageBox.Show(LANG.GetTextoLang("sMsgRegAct"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -122,11 +122,11 @@ Public Class frmDispositivo
         Dim nombre As String = dgvDispositivos.Rows(e.RowIndex).Cells(gCols.nombre).Value
         If id <> "" Then
             Dim frmErr As frmDipositivosMod
-            ' Only the TrabajadorFirmas role opens the dialog in EditRegTreeviewFila mode.
-            If Aplicacion.Rol = tRoles.TrabajadorFirmas Then
-                frmErr = New frmDipositivosMod(nIniFrmDispositivo.EditRegTreeviewFila, id, nombre)
+            ' Only the gestor role opens the dialog in Vista mode.
+            If Aplicacion.Rol = roles.gestor Then
+                frmErr = New frmDipositivosMod(Modo.Vista, id, nombre)
             Else
-                frmErr = New frmDipositivosMod(nIniFrmDispositivo.EditRegTreeview, id, nombre)
+                frmErr = New frmDipositivosMod(Modo.Edicion, id, nombre)
             End If
             Cursor = Cursors.WaitCursor
             frmErr.ShowDialog()
@@ -139,7 +139,7 @@ Public Class frmDispositivo
     End Sub
 #Region "cms"
     Private Sub tsmiAñadirGrid_Click(sender As System.Object, e As System.EventArgs) Handles tsmiAñadirGrid.Click
-        Dim frmErr As New frmDipositivosMod(nIniFrmDispositivo.NewReg)
+        Dim frmErr As New frmDipositivosMod(Modo.Nuevo)
         frmErr.ShowDialog()
         cargarGrid()
         Dim frmPadre As frmMain = Me.ParentForm
@@ -152,10 +152,10 @@ Public Class frmDispositivo
         Dim nombre As String = dgvDispositivos.Rows(selectedRow).Cells(gCols.nombre).Value
         If id <> "" Then
             Dim frmErr As frmDipositivosMod
-            If Aplicacion.Rol = tRoles.TrabajadorFirmas Then
-                frmErr = New frmDipositivosMod(nIniFrmDispositivo.EditRegTreeviewFila, id, nombre)
+            If Aplicacion.Rol = roles.gestor Then
+                frmErr = New frmDipositivosMod(Modo.Vista, id, nombre)
             Else
-                frmErr = New frmDipositivosMod(nIniFrmDispositivo.EditRegTreeview, id, nombre)
+                frmErr = New frmDipositivosMod(Modo.Edicion, id, nombre)
             End If
             Cursor = Cursors.WaitCursor
             frmErr.ShowDialog()

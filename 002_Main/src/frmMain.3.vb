@@ -27,7 +27,7 @@ Partial Public Class frmMain
     Private Sub lklbAccion1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lklbAccion1.LinkClicked
         Select Case seccionActiva
             Case 0
-                Dim f As New frmUsuariosMod(eTipoGuardado.nuevoRegistro)
+                Dim f As New frmUsuariosMod(Modo.Nuevo)
                 f.ShowDialog()
                 SetTreeview(0)
                 fUsuarios.cargarGrid()
@@ -50,7 +50,7 @@ Partial Public Class frmMain
                     MessageBox.Show(LANG.GetTextoLang("sMsgErrorEditar"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
-                Dim f As New frmDipositivosMod(eTipoGuardado.actualizarRegistro, CStr(nroControlador), sId)
+                Dim f As New frmDipositivosMod(Modo.Edicion, CStr(nroControlador), sId)
                 f.ShowDialog()
                 SetTreeview(1)
             Case 2
@@ -59,7 +59,7 @@ Partial Public Class frmMain
                     MessageBox.Show("En la demo no se pueden añadir turnos.", Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End If
-                Dim f As New frmTurnosMod_BAK(eTipoGuardado.nuevoRegistro)
+                Dim f As New frmTurnosMod_BAK(Modo.Nuevo)
                 f.ShowDialog()
                 SetTreeview(2)
                 fTurnos.cargarGrid()
@@ -73,14 +73,14 @@ Partial Public Class frmMain
                         ' "Anyo:year" is the general calendar, so the owner id is -1 and the level
                         ' argument is 0.
                         Case "Anyo"
-                            f = New frmCalendarioMod(eTipoGuardado.nuevoRegistro, CStr(-1), CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(0))
+                            f = New frmCalendarioMod(Modo.Nuevo, CStr(-1), CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(0))
                         ' "Dept:depId:year" is a department calendar at level 1.
                         Case "Dept"
-                            f = New frmCalendarioMod(eTipoGuardado.nuevoRegistro, CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(Convert.ToInt32(sID.ToString.Split(":")(2))), CStr(1))
+                            f = New frmCalendarioMod(Modo.Nuevo, CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(Convert.ToInt32(sID.ToString.Split(":")(2))), CStr(1))
                         ' "User:userId:...:year" takes the year from index 3, not index 2, and is
                         ' level 2.
                         Case "User"
-                            f = New frmCalendarioMod(eTipoGuardado.nuevoRegistro, CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(Convert.ToInt32(sID.ToString.Split(":")(3))), CStr(2))
+                            f = New frmCalendarioMod(Modo.Nuevo, CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(Convert.ToInt32(sID.ToString.Split(":")(3))), CStr(2))
                     End Select
                     tvMnuIzq.Tag = Nothing
                 ElseIf Not fCalendario.dgvCalendario.Tag Is Nothing Then
@@ -88,11 +88,11 @@ Partial Public Class frmMain
                     ' passed to frmCalendarioMod.
                     Select Case fCalendario.dgvCalendario.Tag.ToString().Split("|")(2)
                         Case "0"
-                            f = New frmCalendarioMod(eTipoGuardado.nuevoRegistro, CStr(-1), CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1))), CStr(0))
+                            f = New frmCalendarioMod(Modo.Nuevo, CStr(-1), CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1))), CStr(0))
                         Case "1"
-                            f = New frmCalendarioMod(eTipoGuardado.nuevoRegistro, CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(0))), CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1))), CStr(1))
+                            f = New frmCalendarioMod(Modo.Nuevo, CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(0))), CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1))), CStr(1))
                         Case "2"
-                            f = New frmCalendarioMod(eTipoGuardado.nuevoRegistro, CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(0))), CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1))), CStr(2))
+                            f = New frmCalendarioMod(Modo.Nuevo, CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(0))), CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1))), CStr(2))
                     End Select
                 Else
                     MessageBox.Show(LANG.GetTextoLang("sMsgErrorAdd"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -134,15 +134,15 @@ Partial Public Class frmMain
                 ' condition forces view mode.
                 Select Case Aplicacion.Rol
                     Case 3
-                        f = New frmUsuariosMod(eTipoGuardado.consultaRegistro, sId)
+                        f = New frmUsuariosMod(Modo.Vista, sId)
                     Case Else
                         ' With Suprema input configured, users open read-only for every role.
                         If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
-                            f = New frmUsuariosMod(eTipoGuardado.consultaRegistro, sId)
+                            f = New frmUsuariosMod(Modo.Vista, sId)
                         ElseIf ConfigBD.BDDemo = True AndAlso Usuarios.EsUsuarioDemo(Usuarios.ObtenerSUserId(sId)) = True Then
-                            f = New frmUsuariosMod(eTipoGuardado.consultaRegistro, sId)
+                            f = New frmUsuariosMod(Modo.Vista, sId)
                         Else
-                            f = New frmUsuariosMod(eTipoGuardado.actualizarRegistro, sId)
+                            f = New frmUsuariosMod(Modo.Edicion, sId)
                         End If
                 End Select
                 ' The wait cursor covers the dialog's loading time and is put back once ShowDialog
@@ -167,14 +167,14 @@ Partial Public Class frmMain
                 Dim f As frmTurnosMod_BAK
                 Select Case Aplicacion.Rol
                     Case 3
-                        f = New frmTurnosMod_BAK(eTipoGuardado.consultaRegistro, sId)
+                        f = New frmTurnosMod_BAK(Modo.Vista, sId)
                     Case Else
                         If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
-                            f = New frmTurnosMod_BAK(eTipoGuardado.consultaRegistro, sId)
+                            f = New frmTurnosMod_BAK(Modo.Vista, sId)
                         ElseIf ConfigBD.BDDemo = True Then
-                            f = New frmTurnosMod_BAK(eTipoGuardado.consultaRegistro, sId)
+                            f = New frmTurnosMod_BAK(Modo.Vista, sId)
                         Else
-                            f = New frmTurnosMod_BAK(eTipoGuardado.actualizarRegistro, sId)
+                            f = New frmTurnosMod_BAK(Modo.Edicion, sId)
                         End If
                 End Select
                 Me.Cursor = Cursors.WaitCursor
@@ -190,9 +190,9 @@ Partial Public Class frmMain
                         Case "Anyo"
                             Select Case Aplicacion.Rol
                                 Case 3
-                                    f = New frmCalendarioMod(eTipoGuardado.consultaRegistro, CStr(-1), CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(0))
+                                    f = New frmCalendarioMod(Modo.Vista, CStr(-1), CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(0))
                                 Case Else
-                                    f = New frmCalendarioMod(eTipoGuardado.actualizarRegistro, CStr(-1), CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(0))
+                                    f = New frmCalendarioMod(Modo.Edicion, CStr(-1), CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(0))
                             End Select
                         Case "Dept"
                             Dim nullDepId As Integer
@@ -200,9 +200,9 @@ Partial Public Class frmMain
                             nullDepId = Convert.ToInt32(sID.ToString.Split(":")(1))
                             Select Case Aplicacion.Rol
                                 Case 3
-                                    f = New frmCalendarioMod(eTipoGuardado.consultaRegistro, CStr(nullDepId), CStr(Convert.ToInt32(sID.ToString.Split(":")(2))), CStr(1))
+                                    f = New frmCalendarioMod(Modo.Vista, CStr(nullDepId), CStr(Convert.ToInt32(sID.ToString.Split(":")(2))), CStr(1))
                                 Case Else
-                                    f = New frmCalendarioMod(eTipoGuardado.actualizarRegistro, CStr(nullDepId), CStr(Convert.ToInt32(sID.ToString.Split(":")(2))), CStr(1))
+                                    f = New frmCalendarioMod(Modo.Edicion, CStr(nullDepId), CStr(Convert.ToInt32(sID.ToString.Split(":")(2))), CStr(1))
                             End Select
 
                         Case "User"
@@ -212,9 +212,9 @@ Partial Public Class frmMain
                             nullUserId = Convert.ToInt32(sID.ToString.Split(":")(1))
                             Select Case Aplicacion.Rol
                                 Case 3
-                                    f = New frmCalendarioMod(eTipoGuardado.consultaRegistro, CStr(nullUserId), CStr(Convert.ToInt32(sID.ToString.Split(":")(3))), CStr(2))
+                                    f = New frmCalendarioMod(Modo.Vista, CStr(nullUserId), CStr(Convert.ToInt32(sID.ToString.Split(":")(3))), CStr(2))
                                 Case Else
-                                    f = New frmCalendarioMod(eTipoGuardado.actualizarRegistro, CStr(nullUserId), CStr(Convert.ToInt32(sID.ToString.Split(":")(3))), CStr(2))
+                                    f = New frmCalendarioMod(Modo.Edicion, CStr(nullUserId), CStr(Convert.ToInt32(sID.ToString.Split(":")(3))), CStr(2))
                             End Select
                     End Select
                     tvMnuIzq.Tag = Nothing
@@ -228,27 +228,27 @@ Partial Public Class frmMain
                         Case "0"
                             Select Case Aplicacion.Rol
                                 Case 3
-                                    f = New frmCalendarioMod(eTipoGuardado.consultaRegistro, CStr(-1), CStr(idAnyo), CStr(0))
+                                    f = New frmCalendarioMod(Modo.Vista, CStr(-1), CStr(idAnyo), CStr(0))
                                 Case Else
-                                    f = New frmCalendarioMod(eTipoGuardado.actualizarRegistro, CStr(-1), CStr(idAnyo), CStr(0))
+                                    f = New frmCalendarioMod(Modo.Edicion, CStr(-1), CStr(idAnyo), CStr(0))
                             End Select
 
                         Case "1"
                             idDep = CInt(fCalendario.dgvCalendario.Tag.ToString().Split("|")(0))
                             Select Case Aplicacion.Rol
                                 Case 3
-                                    f = New frmCalendarioMod(eTipoGuardado.consultaRegistro, CStr(idDep), CStr(idAnyo), CStr(1))
+                                    f = New frmCalendarioMod(Modo.Vista, CStr(idDep), CStr(idAnyo), CStr(1))
                                 Case Else
-                                    f = New frmCalendarioMod(eTipoGuardado.actualizarRegistro, CStr(idDep), CStr(idAnyo), CStr(1))
+                                    f = New frmCalendarioMod(Modo.Edicion, CStr(idDep), CStr(idAnyo), CStr(1))
                             End Select
 
                         Case "2"
                             idUser = CInt(fCalendario.dgvCalendario.Tag.ToString().Split("|")(0))
                             Select Case Aplicacion.Rol
                                 Case 3
-                                    f = New frmCalendarioMod(eTipoGuardado.consultaRegistro, CStr(idUser), CStr(idAnyo), CStr(2))
+                                    f = New frmCalendarioMod(Modo.Vista, CStr(idUser), CStr(idAnyo), CStr(2))
                                 Case Else
-                                    f = New frmCalendarioMod(eTipoGuardado.actualizarRegistro, CStr(idUser), CStr(idAnyo), CStr(2))
+                                    f = New frmCalendarioMod(Modo.Edicion, CStr(idUser), CStr(idAnyo), CStr(2))
                             End Select
                     End Select
                 Else

@@ -38,7 +38,7 @@ Partial Public Class frmMain
                     Exit Sub
                 End If
 
-                fUsuariosMtoGrav = New frmUsuariosMod(Aplicacion.Modos.moModificar)
+                fUsuariosMtoGrav = New frmUsuariosMod(Modo.Edicion)
                 If MessageBox.Show(LANG.GetTextoLang("sMsgBorrar") & " " & nombre & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     fUsuariosMtoGrav.BorrarRegistroPorPK(id, Nothing, myADO.tBDLista.CynoLin)
                 End If
@@ -66,7 +66,7 @@ Partial Public Class frmMain
                     Exit Sub
                 End If
 
-                fTurnosMtoGrav = New frmTurnosMod_BAK(Aplicacion.Modos.moBorrar)
+                fTurnosMtoGrav = New frmTurnosMod_BAK(Modo.Edicion)
                 ' CInt throws if the id part is not numeric.
                 If Turnos.puedoBorrarTurno(CInt(id)) Then
                     If MessageBox.Show(LANG.GetTextoLang("sMsgBorrar") & " " & nombre & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
@@ -136,7 +136,7 @@ Partial Public Class frmMain
                         Exit Sub
                     End If
                 End If
-                fCalMtoGrav = New frmCalendarioMod(Aplicacion.Modos.moBorrar)
+                fCalMtoGrav = New frmCalendarioMod(Modo.Edicion)
                 If MessageBox.Show(LANG.GetTextoLang("sMsgBorrar") & " " & nombre & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     ' Only the slot for the entry's level gets idGrav. The other owner slot is
                     ' passed as -1.

@@ -208,7 +208,7 @@ Partial Public Class frmMain
                 End If
             Case 1 'dispositivos
                 If e.Node.Tag = LANG.GetTextoLang("tndDispositivo") Then
-                    ' The root passes -1 instead of an eTipoDisp value.
+                    ' The root passes -1 instead of an tiposDispositivos value.
                     fDispositivo.cargarGrid(-1)
                 End If
 
@@ -217,20 +217,20 @@ Partial Public Class frmMain
                 ' as it was.
                 Select Case e.Node.Tag.ToString.Split(":")(0)
                     Case "TAG_CSV"
-                        fDispositivo.cargarGrid(eTipoDisp.CSV)
+                        fDispositivo.cargarGrid(tiposDispositivos.csv)
                         tvMnuIzq.Tag = e.Node.Tag.ToString.Split(":")(1) + "|" + e.Node.Tag.ToString.Split(":")(2)
                     Case LANG.GetTextoLang("tndCSV")
-                        fDispositivo.cargarGrid(eTipoDisp.CSV)
+                        fDispositivo.cargarGrid(tiposDispositivos.csv)
                     Case "TAG_Biomini"
-                        fDispositivo.cargarGrid(eTipoDisp.Biomini)
+                        fDispositivo.cargarGrid(tiposDispositivos.biomini)
                         tvMnuIzq.Tag = e.Node.Tag.ToString.Split(":")(1) + "|" + e.Node.Tag.ToString.Split(":")(2)
                     Case LANG.GetTextoLang("tndBiomini")
-                        fDispositivo.cargarGrid(eTipoDisp.Biomini)
+                        fDispositivo.cargarGrid(tiposDispositivos.biomini)
                     Case "TAG_Teclado"
-                        fDispositivo.cargarGrid(eTipoDisp.Teclado)
+                        fDispositivo.cargarGrid(tiposDispositivos.teclado)
                         tvMnuIzq.Tag = e.Node.Tag.ToString.Split(":")(1) + "|" + e.Node.Tag.ToString.Split(":")(2)
                     Case LANG.GetTextoLang("tndTeclado")
-                        fDispositivo.cargarGrid(eTipoDisp.Teclado)
+                        fDispositivo.cargarGrid(tiposDispositivos.teclado)
                 End Select
 
 

@@ -60,7 +60,7 @@ Partial Public Class frmMain
 
     ' seccionActiva decides what the tree context menu's add, edit and delete do, so it is set
     ' before the tree and links are rebuilt for the new section.
-    seccionActiva = eSeccion.Usuarios
+    seccionActiva = Secciones.Usuario
 
     SetTreeview(seccionActiva)
     CrearLinkLabels(seccionActiva)
@@ -78,9 +78,9 @@ Partial Public Class frmMain
     btnMnuAccion1.Seleccionado = True
 
     'Seccion de ayuda Contextual
-    Aplicacion.seccionAyuda = Aplicacion.eIDAyuda.frmUsuarios
+    Aplicacion.seccionAyuda = Aplicacion.seccionesAyuda.usuarios
     ' Contextual help follows the section opened last.
-    Aplicacion.subSeccionAyuda = Aplicacion.eIDAyudaDefecto.frmUsuarios
+    Aplicacion.subSeccionAyuda = Aplicacion.subSeccionesAyuda.usuario_nuevo
 
   End Sub
 
@@ -104,7 +104,7 @@ Partial Public Class frmMain
 
     lbTitMnuIzq.Text = LANG.GetTextoLang("titMnuIzqDisp")
 
-    seccionActiva = eSeccion.Dispositivos
+    seccionActiva = Secciones.Dispositivo
 
     SetTreeview(seccionActiva)
     CrearLinkLabels(seccionActiva)
@@ -113,8 +113,8 @@ Partial Public Class frmMain
     btnMnuAccion2.Seleccionado = True
 
     'Seccion de ayuda Contextual
-    Aplicacion.seccionAyuda = Aplicacion.eIDAyuda.frmDispositivos
-    Aplicacion.subSeccionAyuda = Aplicacion.eIDAyudaDefecto.frmDispositivos
+    Aplicacion.seccionAyuda = Aplicacion.seccionesAyuda.dispositivos
+    Aplicacion.subSeccionAyuda = Aplicacion.subSeccionesAyuda.dispositivos_
 
   End Sub
 
@@ -136,7 +136,7 @@ Partial Public Class frmMain
 
     lbTitMnuIzq.Text = LANG.GetTextoLang("titMnuIzqTurno")
 
-    seccionActiva = eSeccion.Turnos
+    seccionActiva = Secciones.Turno
 
     SetTreeview(seccionActiva)
     CrearLinkLabels(seccionActiva)
@@ -145,8 +145,8 @@ Partial Public Class frmMain
     btnMnuAccion3.Seleccionado = True
 
     'Seccion de ayuda Contextual
-    Aplicacion.seccionAyuda = Aplicacion.eIDAyuda.frmTurnos
-    Aplicacion.subSeccionAyuda = Aplicacion.eIDAyudaDefecto.frmTurnos
+    Aplicacion.seccionAyuda = Aplicacion.seccionesAyuda.turnos
+    Aplicacion.subSeccionAyuda = Aplicacion.subSeccionesAyuda.turnos_nuevo
 
   End Sub
 
@@ -171,7 +171,7 @@ Partial Public Class frmMain
 
     lbTitMnuIzq.Text = LANG.GetTextoLang("titMnuIzqCal")
 
-    seccionActiva = eSeccion.Calendario
+    seccionActiva = Secciones.Calendario
 
     SetTreeview(seccionActiva)
     CrearLinkLabels(seccionActiva)
@@ -180,8 +180,8 @@ Partial Public Class frmMain
     btnMnuAccion4.Seleccionado = True
 
     'Seccion de ayuda Contextual
-    Aplicacion.seccionAyuda = Aplicacion.eIDAyuda.frmCalendario
-    Aplicacion.subSeccionAyuda = Aplicacion.eIDAyudaDefecto.frmCalendario
+    Aplicacion.seccionAyuda = Aplicacion.seccionesAyuda.calendario
+    Aplicacion.subSeccionAyuda = Aplicacion.subSeccionesAyuda.calendario_nuevo
 
   End Sub
 
@@ -205,7 +205,7 @@ Partial Public Class frmMain
 
     lbTitMnuIzq.Text = LANG.GetTextoLang("titMnuIzqControlPresencia")
 
-    seccionActiva = eSeccion.Presencia
+    seccionActiva = Secciones.ControlPresencia
 
     SetTreeview(seccionActiva)
     CrearLinkLabels(seccionActiva)
@@ -214,8 +214,8 @@ Partial Public Class frmMain
     btnMnuAccion5.Seleccionado = True
 
     'Seccion de ayuda Contextual
-    Aplicacion.seccionAyuda = Aplicacion.eIDAyuda.frmControlPresencia
-    Aplicacion.subSeccionAyuda = Aplicacion.eIDAyudaDefecto.frmControlPresencia
+    Aplicacion.seccionAyuda = Aplicacion.seccionesAyuda.controlPresencia
+    Aplicacion.subSeccionAyuda = Aplicacion.subSeccionesAyuda.controlPresencia_
 
   End Sub
 
@@ -257,25 +257,25 @@ Partial Public Class frmMain
   Private Sub tsmiAnyadir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAnyadirArbol.Click
     Select Case seccionActiva
 
-      Case eSeccion.Usuarios
-        Dim fUsuariosMod As New frmUsuariosMod(ConfigAPP.eModo.Anyadir)
+      Case Secciones.Usuario
+        Dim fUsuariosMod As New frmUsuariosMod(Modo.Nuevo)
 
         fUsuariosMod.ShowDialog()
         ' After the modal dialog closes, the tree and grid are rebuilt so a new staff member
         ' appears in both.
-        SetTreeview(eSeccion.Usuarios)
+        SetTreeview(Secciones.Usuario)
         fUsuarios.cargarGrid()
 
-      Case eSeccion.Dispositivos
+      Case Secciones.Dispositivo
 
-      Case eSeccion.Turnos
-        Dim fTurnosMod As New frmTurnosMod_BAK(ConfigAPP.eModo.Anyadir)
+      Case Secciones.Turno
+        Dim fTurnosMod As New frmTurnosMod_BAK(Modo.Nuevo)
 
         fTurnosMod.ShowDialog()
-        SetTreeview(eSeccion.Turnos)
+        SetTreeview(Secciones.Turno)
         fTurnos.cargarGrid()
 
-      Case eSeccion.Calendario
+      Case Secciones.Calendario
         Dim fCalendarioMod As frmCalendarioMod
         If Not tvMnuIzq.Tag Is Nothing Then
           ' The tree tag holds fields separated by "|", and the first field is a code whose parts
@@ -288,13 +288,13 @@ Partial Public Class frmMain
           Dim Datos As String = sValue2(0)
           If Datos = "Anyo" Then
             ' The company year uses "-1" in place of an id.
-            fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Anyadir, "-1", Convert.ToInt32(sCodigo.ToString.Split(":")(1)), ConfigAPP.eTipoVentanaCalendario.AnyoEmpresa)
+            fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, "-1", Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Departamentos.Nivel.EMPRESA)
           ElseIf Datos = "Dept" Then
-            fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Anyadir, Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Convert.ToInt32(sCodigo.ToString.Split(":")(2)), ConfigAPP.eTipoVentanaCalendario.AnyoDepartamento)
+            fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Convert.ToInt32(sCodigo.ToString.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
           ElseIf Datos = "User" Then
-            fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Anyadir, Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Convert.ToInt32(sCodigo.ToString.Split(":")(3)), ConfigAPP.eTipoVentanaCalendario.AnyoTrabajador)
+            fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Convert.ToInt32(sCodigo.ToString.Split(":")(3)), Departamentos.Nivel.USUARIO)
           ElseIf Datos = "Calendario" Then
-            fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Anyadir, "-1", System.DateTime.Now.Year, ConfigAPP.eTipoVentanaCalendario.AnyoEmpresa)
+            fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, "-1", System.DateTime.Now.Year, Departamentos.Nivel.EMPRESA)
           End If
           ' The tag is cleared once read, so each selection serves one action. A second action
           ' without a new selection gets the error message instead.
@@ -307,13 +307,13 @@ Partial Public Class frmMain
         ' fCalendarioMod is assigned only by the branches above, so the first part of the code
         ' must match one of them.
         fCalendarioMod.ShowDialog()
-        SetTreeview(eSeccion.Calendario)
+        SetTreeview(Secciones.Calendario)
         fCalendario.cargarGrid(System.DateTime.Now.Year, -1, -1)
 
-      Case eSeccion.Presencia
+      Case Secciones.ControlPresencia
         'No se pueden añadir registros aqui
 
-      Case eSeccion.Informes
+      Case Secciones.Informes
         'Nunca se puede llegar aqui
         'No se pueden añadir registros aqui
     End Select
@@ -324,7 +324,7 @@ Partial Public Class frmMain
   Private Sub tsmiEditar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiEditarArbol.Click
     Select Case seccionActiva
 
-      Case eSeccion.Usuarios
+      Case Secciones.Usuario
         Dim sCodigo As String = ""
         If Not tvMnuIzq.Tag Is Nothing Then
           Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
@@ -337,20 +337,19 @@ Partial Public Class frmMain
         End If
 
         Dim fUsuariosMod As frmUsuariosMod
-        ' Administrators open the editor in Editar mode, where the ID is visible. Every other role
-        ' gets EditarSinID.
+        ' Every role opens the editor in Edicion mode.
         Select Case Aplicacion.Rol
-          Case ConfigAPP.eRoles.Administrador
+          Case roles.administrador
             ' Puede ver el ID del usuario
-            fUsuariosMod = New frmUsuariosMod(ConfigAPP.eModo.Editar, sCodigo)
+            fUsuariosMod = New frmUsuariosMod(Modo.Edicion, sCodigo)
           Case Else
             ' On the demo database, a non-administrator editing a demo user still gets the full
-            ' Editar mode, the same as an administrator.
+            ' Edicion mode, the same as an administrator.
             If ConfigBD.BDDemo() AndAlso Usuarios.EsUsuarioDemo(Usuarios.ObtenerSUserId(sCodigo)) Then   ' Caso especial, publicado online como demo
-              fUsuariosMod = New frmUsuariosMod(ConfigAPP.eModo.Editar, sCodigo)
+              fUsuariosMod = New frmUsuariosMod(Modo.Edicion, sCodigo)
             Else
               ' No puede ver el ID del usuario
-              fUsuariosMod = New frmUsuariosMod(ConfigAPP.eModo.EditarSinID, sCodigo)
+              fUsuariosMod = New frmUsuariosMod(Modo.Edicion, sCodigo)
             End If
         End Select
 
@@ -360,9 +359,9 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.Default
 
         fUsuarios.cargarGrid()
-        SetTreeview(eSeccion.Usuarios)
+        SetTreeview(Secciones.Usuario)
 
-      Case eSeccion.Dispositivos
+      Case Secciones.Dispositivo
 
         Dim sCodigo As Integer
         Dim sDNS As String
@@ -381,17 +380,17 @@ Partial Public Class frmMain
 
         Dim fDispositivosMod As frmDipositivosMod
         Select Case Aplicacion.Rol
-          Case ConfigAPP.eRoles.Administrador
+          Case roles.administrador
             ' Puede ver el ID del dispositivo
-            fDispositivosMod = New frmDipositivosMod(ConfigAPP.eModo.Editar, sCodigo, sDNS)
+            fDispositivosMod = New frmDipositivosMod(Modo.Edicion, sCodigo, sDNS)
           Case Else
             ' No puede ver el ID del dispositivo
-            fDispositivosMod = New frmDipositivosMod(ConfigAPP.eModo.EditarSinID, sCodigo, sDNS)
+            fDispositivosMod = New frmDipositivosMod(Modo.Edicion, sCodigo, sDNS)
         End Select
 
         fDispositivosMod.ShowDialog()
 
-      Case eSeccion.Turnos
+      Case Secciones.Turno
         Dim sCodigo As String
         If Not tvMnuIzq.Tag Is Nothing Then
           Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
@@ -405,21 +404,21 @@ Partial Public Class frmMain
 
         Dim fTurnosMod As frmTurnosMod_BAK
         Select Case Aplicacion.Rol
-          Case ConfigAPP.eRoles.Administrador
+          Case roles.administrador
             ' Puede ver el ID del turno
-            fTurnosMod = New frmTurnosMod_BAK(ConfigAPP.eModo.Editar, sCodigo)
+            fTurnosMod = New frmTurnosMod_BAK(Modo.Edicion, sCodigo)
           Case Else
             ' No puede ver el ID del turno
-            fTurnosMod = New frmTurnosMod_BAK(ConfigAPP.eModo.EditarSinID, sCodigo)
+            fTurnosMod = New frmTurnosMod_BAK(Modo.Edicion, sCodigo)
         End Select
 
         Me.Cursor = Cursors.WaitCursor
         fTurnosMod.ShowDialog()
         Me.Cursor = Cursors.Default
         fTurnos.cargarGrid()
-        SetTreeview(eSeccion.Turnos)
+        SetTreeview(Secciones.Turno)
 
-      Case eSeccion.Calendario
+      Case Secciones.Calendario
         Dim fCalendarioMod As frmCalendarioMod
         Dim sCodigo As String
         Dim sCodigoEditar As Integer
@@ -429,26 +428,26 @@ Partial Public Class frmMain
           Dim sValue2 As String() = sCodigo.ToString.Split(":")
           Dim Datos As String = sValue2(0)
           If Datos = "Anyo" Then
-            If Aplicacion.Rol = ConfigAPP.eRoles.Administrador Then
-              fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Editar, "-1", Convert.ToInt32(sCodigo.ToString.Split(":")(1)), ConfigAPP.eTipoVentanaCalendario.AnyoEmpresa)
+            If Aplicacion.Rol = roles.administrador Then
+              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, "-1", Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Departamentos.Nivel.EMPRESA)
             Else
-              fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.EditarSinID, "-1", Convert.ToInt32(sCodigo.ToString.Split(":")(1)), ConfigAPP.eTipoVentanaCalendario.AnyoEmpresa)
+              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, "-1", Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Departamentos.Nivel.EMPRESA)
             End If
           ElseIf Datos = "Dept" Then
             ' The department id comes from field 1 and the year from field 2.
             sCodigoEditar = Convert.ToInt32(sCodigo.ToString.Split(":")(1))
-            If Aplicacion.Rol = ConfigAPP.eRoles.Administrador Then
-              fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Editar, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(2)), ConfigAPP.eTipoVentanaCalendario.AnyoDepartamento)
+            If Aplicacion.Rol = roles.administrador Then
+              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
             Else
-              fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.EditarSinID, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(2)), ConfigAPP.eTipoVentanaCalendario.AnyoDepartamento)
+              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
             End If
           ElseIf Datos = "User" Then
             ' The employee id comes from field 1 and the year from field 3.
             sCodigoEditar = Convert.ToInt32(sCodigo.ToString.Split(":")(1))
-            If Aplicacion.Rol = ConfigAPP.eRoles.Administrador Then
-              fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.Editar, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(3)), ConfigAPP.eTipoVentanaCalendario.AnyoTrabajador)
+            If Aplicacion.Rol = roles.administrador Then
+              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(3)), Departamentos.Nivel.USUARIO)
             Else
-              fCalendarioMod = New frmCalendarioMod(ConfigAPP.eModo.EditarSinID, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(3)), ConfigAPP.eTipoVentanaCalendario.AnyoTrabajador)
+              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(3)), Departamentos.Nivel.USUARIO)
             End If
           End If
           tvMnuIzq.Tag = Nothing
@@ -461,18 +460,18 @@ Partial Public Class frmMain
         fCalendarioMod.ShowDialog()
         Me.Cursor = Cursors.Default
         If fCalendarioMod.DialogResult <> Windows.Forms.DialogResult.Cancel Then
-          SetTreeview(eSeccion.Calendario)
+          SetTreeview(Secciones.Calendario)
           ' The reload year is read from the second "|" field of the calendar grid's tag, so that
           ' tag must hold at least two fields, the second an integer year. The tree and grid are
           ' refreshed only when the dialog was not cancelled.
           fCalendario.cargarGrid(CInt(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1)), -1, -1)
         End If
 
-      Case eSeccion.Presencia
+      Case Secciones.ControlPresencia
         ' No esta permitido editar registros de seccion control de presencia
         ' Los registros se actualizan de forma automática
 
-      Case eSeccion.Informes
+      Case Secciones.Informes
         ' No se permite editar registros
         ' Los informes no se guardan en datos
     End Select
@@ -482,7 +481,7 @@ Partial Public Class frmMain
 
   Private Sub tsmiBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiBorrarArbol.Click
     Select Case seccionActiva
-      Case eSeccion.Usuarios
+      Case Secciones.Usuario
         Dim sCodigo As String
         Dim sDescripcion As String
         If Not tvMnuIzq.Tag Is Nothing Then
@@ -505,17 +504,17 @@ Partial Public Class frmMain
 
         ' This form only carries BorrarRegistroPorPK and is never shown. Users are deleted from
         ' the CynoLin database list.
-        Dim fUsuariosMod As New frmUsuariosMod(ConfigAPP.eModo.Anyadir)
+        Dim fUsuariosMod As New frmUsuariosMod(Modo.Nuevo)
         Dim sMsgBorrar As String = "sMsgBorrar"
         If (MessageBox.Show(LANG.GetTextoLang(sMsgBorrar) & " " & sDescripcion & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
           fUsuariosMod.BorrarRegistroPorPK(sCodigo, Nothing, myADO.tBDLista.CynoLin)
         End If
         ' The tree and grid are reloaded whether or not the deletion was confirmed.
-        SetTreeview(eSeccion.Usuarios)
+        SetTreeview(Secciones.Usuario)
         fUsuarios.cargarGrid()
-      Case eSeccion.Dispositivos
+      Case Secciones.Dispositivo
         'No se puede borrar desde aqui
-      Case eSeccion.Turnos
+      Case Secciones.Turno
         Dim sCodigo As String
         Dim sDescripcion As String
         If Not tvMnuIzq.Tag Is Nothing Then
@@ -530,7 +529,7 @@ Partial Public Class frmMain
         End If
         ' Shifts are deleted from the Biostar database list, and only after puedoBorrarTurno
         ' allows it. Otherwise an information message replaces the prompt.
-        Dim fTurnosMod As New frmTurnosMod_BAK(ConfigAPP.eModo.Anyadir)
+        Dim fTurnosMod As New frmTurnosMod_BAK(Modo.Nuevo)
         If Turnos.puedoBorrarTurno(CInt(sCodigo)) Then
           Dim sMsgBorrar As String = "sMsgBorrar"
           If (MessageBox.Show(LANG.GetTextoLang(sMsgBorrar) & " " & sDescripcion & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
@@ -540,9 +539,9 @@ Partial Public Class frmMain
           Dim sMsgNoBorrarTurno As String = "sMsgNoBorrarTurno"
           MessageBox.Show(LANG.GetTextoLang(sMsgNoBorrarTurno), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
-        SetTreeview(eSeccion.Turnos)
+        SetTreeview(Secciones.Turno)
         fTurnos.cargarGrid()
-      Case eSeccion.Calendario
+      Case Secciones.Calendario
         Dim sCodigo As String
         Dim sDescripcion As String
         Dim cual As String
@@ -585,7 +584,7 @@ Partial Public Class frmMain
           MessageBox.Show(LANG.GetTextoLang(sMsgErrorBorrar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
           Exit Sub
         End If
-        Dim fCalendarioMod As New frmCalendarioMod(ConfigAPP.eModo.Anyadir)
+        Dim fCalendarioMod As New frmCalendarioMod(Modo.Nuevo)
         Dim sMsgBorrar As String = "sMsgBorrar"
         If (MessageBox.Show(LANG.GetTextoLang(sMsgBorrar) & " " & sDescripcion & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
           ' cual picks the calendar level: "0" is the company year, "1" a department and "2" an
@@ -600,12 +599,12 @@ Partial Public Class frmMain
               fCalendarioMod.borrarRegistro(anyo, -1, sUsuario, 2)
           End Select
         End If
-        SetTreeview(eSeccion.Calendario)
+        SetTreeview(Secciones.Calendario)
         ' The grid reloads for the year of the deleted calendar, not the current year.
         fCalendario.cargarGrid(anyo, -1, -1)
-      Case eSeccion.Presencia
+      Case Secciones.ControlPresencia
         'Nunca se puede llegar aqui
-      Case eSeccion.Informes
+      Case Secciones.Informes
         'Nunca se puede llegar aqui
     End Select
   End Sub

@@ -64,7 +64,7 @@ Partial Class frmMarcajesMod
         Me.tbPK.BDAutonumeric = True
         Me.tbPK.BDCampo = "Id"
         Me.tbPK.BDDefaultValue = Nothing
-        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.BDnumeric
+        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.tbPK.BDValidated = True
         Me.tbPK.BDValorModificado = False
         Me.tbPK.BDValue = Nothing
@@ -140,7 +140,7 @@ Partial Class frmMarcajesMod
         Me.tbFecha.BDAutonumeric = False
         Me.tbFecha.BDCampo = "Fecha"
         Me.tbFecha.BDDefaultValue = Nothing
-        Me.tbFecha.BDTipo = ctlIng.All.tBDTipo.BDFecha
+        Me.tbFecha.BDTipo = ctlIng.All.tBDTipo.Fecha
         Me.tbFecha.BDValidated = True
         Me.tbFecha.BDValorModificado = False
         Me.tbFecha.BDValue = Nothing
@@ -157,7 +157,7 @@ Partial Class frmMarcajesMod
         'cmbUsuario
         '
         Me.cmbUsuario.BDCampo = "CodUsuario"
-        Me.cmbUsuario.BDTipo = ctlIng.All.tBDTipo.BDnumeric
+        Me.cmbUsuario.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.cmbUsuario.BDValue = Nothing
         Me.cmbUsuario.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbUsuario.FormattingEnabled = True
@@ -170,7 +170,7 @@ Partial Class frmMarcajesMod
         'cmbTipoMarcaje
         '
         Me.cmbTipoMarcaje.BDCampo = "CodTipoMarcaje"
-        Me.cmbTipoMarcaje.BDTipo = ctlIng.All.tBDTipo.BDnumeric
+        Me.cmbTipoMarcaje.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.cmbTipoMarcaje.BDValue = Nothing
         Me.cmbTipoMarcaje.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbTipoMarcaje.FormattingEnabled = True

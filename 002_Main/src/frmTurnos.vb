@@ -189,13 +189,13 @@ Public Class frmTurnos
         If codigo = "" Then Exit Sub
 
         '-- Creamos el formulario de modificación.
-        If Aplicacion.Rol = Aplicacion.tRoles.Operador Then
-            formMod = New frmTurnosMod_BAK(frmTurnosMod_BAK.tModo.Solo_lectura, codigo)
+        If Aplicacion.Rol = Aplicacion.roles.gestor Then
+            formMod = New frmTurnosMod_BAK(Modo.Vista, codigo)
         Else
             If ConfigBD.BDDemo Then
-                formMod = New frmTurnosMod_BAK(frmTurnosMod_BAK.tModo.Solo_lectura, codigo)
+                formMod = New frmTurnosMod_BAK(Modo.Vista, codigo)
             Else
-                formMod = New frmTurnosMod_BAK(frmTurnosMod_BAK.tModo.Modificacion, codigo)
+                formMod = New frmTurnosMod_BAK(Modo.Edicion, codigo)
             End If
         End If
 
@@ -222,7 +222,7 @@ Public Class frmTurnos
 
         fMain = Me.ParentForm
         fMain.habilitarLinkLabels()
-        If Aplicacion.Rol = Aplicacion.tRoles.Operador Then
+        If Aplicacion.Rol = Aplicacion.roles.gestor Then
             fMain.lklbAccion1.Enabled = False
             fMain.pbAccion1.Enabled = False
             fMain.lklbAccion3.Enabled = False
@@ -245,7 +245,7 @@ Public Class frmTurnos
         ' Operators keep Edit, which opens read-only, but cannot add or delete.
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Select Case Aplicacion.Rol
-                Case Aplicacion.tRoles.Operador
+                Case Aplicacion.roles.gestor
                     cmsGrid.Items(itemsCmsGrid.Añadir).Enabled = False
                     cmsGrid.Items(itemsCmsGrid.Borrar).Enabled = False
             End Select
@@ -274,7 +274,7 @@ Public Class frmTurnos
             MessageBox.Show("En la demo no se pueden añadir turnos.", Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
-        frmMod = New frmTurnosMod_BAK(frmTurnosMod_BAK.tModo.Alta)
+        frmMod = New frmTurnosMod_BAK(Modo.Nuevo)
         frmMod.ShowDialog()
         cargarGrid()
         Dim fMain As frmMain = Me.ParentForm
@@ -287,13 +287,13 @@ Public Class frmTurnos
         ' by the keyboard.
         Dim codigo As String = dgvTurnos.Rows(selectedRow).Cells(gCols.IdTurno).Value
         If codigo = "" Then Exit Sub
-        If Aplicacion.Rol = Aplicacion.tRoles.Operador Then
-            fMod = New frmTurnosMod_BAK(frmTurnosMod_BAK.tModo.Solo_lectura, codigo)
+        If Aplicacion.Rol = Aplicacion.roles.gestor Then
+            fMod = New frmTurnosMod_BAK(Modo.Vista, codigo)
         Else
             If ConfigBD.BDDemo Then
-                fMod = New frmTurnosMod_BAK(frmTurnosMod_BAK.tModo.Solo_lectura, codigo)
+                fMod = New frmTurnosMod_BAK(Modo.Vista, codigo)
             Else
-                fMod = New frmTurnosMod_BAK(frmTurnosMod_BAK.tModo.Modificacion, codigo)
+                fMod = New frmTurnosMod_BAK(Modo.Edicion, codigo)
             End If
         End If
 
@@ -321,7 +321,7 @@ Public Class frmTurnos
         fClave = dgvTurnos.Rows(selectedRow).Cells(gCols.IdTurno).Value.ToString
         Nombre = dgvTurnos.Rows(selectedRow).Cells(gCols.Nombre).Value.ToString
 
-        fMod = New frmTurnosMod_BAK(frmTurnosMod_BAK.tModo.Alta)
+        fMod = New frmTurnosMod_BAK(Modo.Nuevo)
 
         ' CInt requires the id to be numeric. The shift is deleted only if Turnos.puedoBorrarTurno
         ' allows it and the user answers Yes.

@@ -217,7 +217,7 @@ Public Class frmUsuarios
 
             ' Basic role, Suprema input and demo accounts on a demo database open in mode 0. Every
             ' other case opens in mode 1.
-            If Aplicacion.Rol = Usuarios.eNivelUsuario.Basico Then
+            If Aplicacion.Rol = roles.gestor Then
                 frmUsuariosMod = New frmUsuariosMod(0, sIdUsuario)
             ElseIf ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
                 frmUsuariosMod = New frmUsuariosMod(0, sIdUsuario)
@@ -254,7 +254,7 @@ Public Class frmUsuarios
         ' The action links live on frmMain, so this form has to be hosted inside a frmMain.
         Dim frmParent As frmMain = Me.ParentForm
         Select Case Aplicacion.Rol
-            Case Usuarios.eNivelUsuario.Basico
+            Case roles.gestor
                 frmParent.lklbAccion1.Enabled = False
                 frmParent.pbAccion1.Enabled = False
                 frmParent.lklbAccion3.Enabled = False
@@ -281,7 +281,7 @@ Public Class frmUsuarios
 
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Select Case Aplicacion.Rol
-                Case Usuarios.eNivelUsuario.Basico
+                Case roles.gestor
                     cmsGrid.Items(itemsCmsGrid.Añadir).Enabled = False
                     cmsGrid.Items(itemsCmsGrid.Borrar).Enabled = False
             End Select
@@ -344,7 +344,7 @@ Public Class frmUsuarios
 
             ' This path checks role and demo account only, without the Suprema input check used on
             ' double click.
-            If Aplicacion.Rol = Usuarios.eNivelUsuario.Basico Then
+            If Aplicacion.Rol = roles.gestor Then
                 modo = 0
             ElseIf ConfigBD.BDDemo AndAlso Usuarios.EsUsuarioDemo(Usuarios.ObtenerSUserId(sCodUsuario)) Then
                 modo = 0

@@ -87,7 +87,7 @@ Partial Class frmUsuariosMod
         Me.tbObservaciones.BDAutonumeric = False
         Me.tbObservaciones.BDCampo = "observaciones"
         Me.tbObservaciones.BDDefaultValue = Nothing
-        Me.tbObservaciones.BDTipo = ctlIng.All.tBDTipo.isString
+        Me.tbObservaciones.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbObservaciones.BDValidated = True
         Me.tbObservaciones.BDValorModificado = False
         Me.tbObservaciones.BDValue = Nothing
@@ -167,7 +167,7 @@ Partial Class frmUsuariosMod
         Me.tbStartDate.BDAutonumeric = False
         Me.tbStartDate.BDCampo = "nStartDate"
         Me.tbStartDate.BDDefaultValue = "NULL"
-        Me.tbStartDate.BDTipo = ctlIng.All.tBDTipo.isNumber
+        Me.tbStartDate.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.tbStartDate.BDValidated = True
         Me.tbStartDate.BDValorModificado = False
         Me.tbStartDate.BDValue = "0"
@@ -188,7 +188,7 @@ Partial Class frmUsuariosMod
         Me.tbEndDate.BDAutonumeric = False
         Me.tbEndDate.BDCampo = "nEndDate"
         Me.tbEndDate.BDDefaultValue = "NULL"
-        Me.tbEndDate.BDTipo = ctlIng.All.tBDTipo.isNumber
+        Me.tbEndDate.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.tbEndDate.BDValidated = True
         Me.tbEndDate.BDValorModificado = False
         Me.tbEndDate.BDValue = "0"
@@ -209,7 +209,7 @@ Partial Class frmUsuariosMod
         Me.tbUserId.BDAutonumeric = False
         Me.tbUserId.BDCampo = "sUserID"
         Me.tbUserId.BDDefaultValue = Nothing
-        Me.tbUserId.BDTipo = ctlIng.All.tBDTipo.isString
+        Me.tbUserId.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbUserId.BDValidated = True
         Me.tbUserId.BDValorModificado = False
         Me.tbUserId.BDValue = Nothing
@@ -230,7 +230,7 @@ Partial Class frmUsuariosMod
         Me.tbPassword.BDAutonumeric = False
         Me.tbPassword.BDCampo = "sPassword"
         Me.tbPassword.BDDefaultValue = Nothing
-        Me.tbPassword.BDTipo = ctlIng.All.tBDTipo.isString
+        Me.tbPassword.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbPassword.BDValidated = True
         Me.tbPassword.BDValorModificado = False
         Me.tbPassword.BDValue = Nothing
@@ -263,7 +263,7 @@ Partial Class frmUsuariosMod
         Me.tbTelefono.BDAutonumeric = False
         Me.tbTelefono.BDCampo = "sTelNumber"
         Me.tbTelefono.BDDefaultValue = Nothing
-        Me.tbTelefono.BDTipo = ctlIng.All.tBDTipo.isString
+        Me.tbTelefono.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbTelefono.BDValidated = True
         Me.tbTelefono.BDValorModificado = False
         Me.tbTelefono.BDValue = Nothing
@@ -290,7 +290,7 @@ Partial Class frmUsuariosMod
         Me.tbEmail.BDAutonumeric = False
         Me.tbEmail.BDCampo = "sEmail"
         Me.tbEmail.BDDefaultValue = Nothing
-        Me.tbEmail.BDTipo = ctlIng.All.tBDTipo.isString
+        Me.tbEmail.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbEmail.BDValidated = True
         Me.tbEmail.BDValorModificado = False
         Me.tbEmail.BDValue = Nothing
@@ -318,7 +318,7 @@ Partial Class frmUsuariosMod
         Me.tbAdminLevel.BDAutonumeric = False
         Me.tbAdminLevel.BDCampo = "nAdminLevel"
         Me.tbAdminLevel.BDDefaultValue = "0"
-        Me.tbAdminLevel.BDTipo = ctlIng.All.tBDTipo.isInteger
+        Me.tbAdminLevel.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.tbAdminLevel.BDValidated = True
         Me.tbAdminLevel.BDValorModificado = False
         Me.tbAdminLevel.BDValue = "0"
@@ -358,7 +358,7 @@ Partial Class frmUsuariosMod
         'cmbDepartamento
         '
         Me.cmbDepartamento.BDCampo = "nDepartmentIdn"
-        Me.cmbDepartamento.BDTipo = ctlIng.All.tBDTipo.isInteger
+        Me.cmbDepartamento.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.cmbDepartamento.BDValue = Nothing
         Me.cmbDepartamento.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbDepartamento.FormattingEnabled = True
@@ -411,7 +411,7 @@ Partial Class frmUsuariosMod
         Me.tbNombre.BDAutonumeric = False
         Me.tbNombre.BDCampo = "sUserName"
         Me.tbNombre.BDDefaultValue = Nothing
-        Me.tbNombre.BDTipo = ctlIng.All.tBDTipo.isString
+        Me.tbNombre.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbNombre.BDValidated = True
         Me.tbNombre.BDValorModificado = False
         Me.tbNombre.BDValue = Nothing
@@ -430,7 +430,7 @@ Partial Class frmUsuariosMod
         Me.tbPK.BDAutonumeric = True
         Me.tbPK.BDCampo = "nUserIdn"
         Me.tbPK.BDDefaultValue = Nothing
-        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.isInteger
+        Me.tbPK.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.tbPK.BDValidated = True
         Me.tbPK.BDValorModificado = False
         Me.tbPK.BDValue = Nothing
@@ -453,7 +453,7 @@ Partial Class frmUsuariosMod
         Me.tbAuthMode.BDAutonumeric = False
         Me.tbAuthMode.BDCampo = "nAuthMode"
         Me.tbAuthMode.BDDefaultValue = "0"
-        Me.tbAuthMode.BDTipo = ctlIng.All.tBDTipo.isInteger
+        Me.tbAuthMode.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.tbAuthMode.BDValidated = True
         Me.tbAuthMode.BDValorModificado = False
         Me.tbAuthMode.BDValue = "0"
@@ -474,7 +474,7 @@ Partial Class frmUsuariosMod
         Me.tbAuthLimitCount.BDAutonumeric = False
         Me.tbAuthLimitCount.BDCampo = "nAuthLimitCount"
         Me.tbAuthLimitCount.BDDefaultValue = "0"
-        Me.tbAuthLimitCount.BDTipo = ctlIng.All.tBDTipo.isInteger
+        Me.tbAuthLimitCount.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.tbAuthLimitCount.BDValidated = True
         Me.tbAuthLimitCount.BDValorModificado = False
         Me.tbAuthLimitCount.BDValue = "0"
@@ -495,7 +495,7 @@ Partial Class frmUsuariosMod
         Me.tbTimedAPB.BDAutonumeric = False
         Me.tbTimedAPB.BDCampo = "nTimedAPB"
         Me.tbTimedAPB.BDDefaultValue = "0"
-        Me.tbTimedAPB.BDTipo = ctlIng.All.tBDTipo.isInteger
+        Me.tbTimedAPB.BDTipo = ctlIng.All.tBDTipo.Numérico
         Me.tbTimedAPB.BDValidated = True
         Me.tbTimedAPB.BDValorModificado = False
         Me.tbTimedAPB.BDValue = "0"

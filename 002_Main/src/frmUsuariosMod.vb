@@ -53,7 +53,7 @@ Public Class frmUsuariosMod
     Private Sub cargarValorComboBox()
         Dim dtDatos As DataTable
 
-        If modoForm <> cAPP.tMode.nuevo Then
+        If modoForm <> Modo.Nuevo Then
             dtDatos = ObtenerRegistroPorPK(Nothing, myADO.tBDLista.Biostar)
             ' Rows(0) assumes the record for valorPK exists. New mode is skipped because it has no
             ' key yet.
@@ -102,7 +102,7 @@ Public Class frmUsuariosMod
         End If
 
         Select Case modoForm
-            Case cAPP.tMode.editar
+            Case Modo.Edicion
 
                 'Si estamos en modo edición, obtenemos los valores de los campos para cada control
                 BDInterfazLink.ShowRegistroBD(Me, Me.ObtenerRegistroPorPK(Nothing, myADO.tBDLista.Biostar), Nothing)
@@ -122,7 +122,7 @@ Public Class frmUsuariosMod
                 ' TITULO del formulario
                 Me.Text = LANG.GetTextoLang("titUsuariosModEdicion") ' "Modificación de Usuario"
 
-            Case cAPP.tMode.ver
+            Case Modo.Vista
 
                 BDInterfazLink.ShowRegistroBD(Me, Me.ObtenerRegistroPorPK(Nothing, myADO.tBDLista.Biostar), Nothing)
 
@@ -154,7 +154,7 @@ Public Class frmUsuariosMod
                 ' TITULO del formulario
                 Me.Text = LANG.GetTextoLang("titUsuariosModVista") ' "Consulta de Usuarios"
 
-            Case cAPP.tMode.nuevo
+            Case Modo.Nuevo
                 ' TITULO del formulario
                 Me.Text = LANG.GetTextoLang("titUsuariosModNuevo") ' "Añadir Usuario"
                 ' New users default to a start date of 1 January of the current year.
@@ -174,7 +174,7 @@ Public Class frmUsuariosMod
             ' En modo nuevo no procede, el alta en la BD de la aplicación es posterior a la fecha de alta del
             ' usuario. Una será cuando se cargue la incidencia de vacaciones o al poner en marcha el proceso
             ' de actualización de vacaciones.
-            If modoForm = cAPP.tMode.editar Then
+            If modoForm = Modo.Edicion Then
                 ' These comparisons read the dates as loaded from the record, so they must run
                 ' before tbStartDate and tbEndDate are overwritten from the pickers below.
                 If Me.tbStartDate.Text <> "" And Me.tbStartDate.Text <> Me.dtpFechaAlta.Value.ToString Then
@@ -216,7 +216,7 @@ Public Class frmUsuariosMod
             ' Guardamos cambios en la entidad / o creamos un registro como nueva entidad
             ' ---------------------------------------------------------------
             Select Case modoForm
-                Case cAPP.tMode.editar
+                Case Modo.Edicion
 
                     ' Guardamos a base de datos
                     ActualizarRegistroPorPK(Nothing, myADO.tBDLista.Biostar)
@@ -248,7 +248,7 @@ Public Class frmUsuariosMod
                                     MessageBoxButtons.OK,
                                     MessageBoxIcon.Asterisk)
 
-                Case cAPP.tMode.nuevo
+                Case Modo.Nuevo
 
                     ' Guardamos a base de datos
                     InsertarRegistro(Nothing, myADO.tBDLista.Biostar)
@@ -282,7 +282,7 @@ Public Class frmUsuariosMod
         ' Comprobamos que no existe el código del usuario
         Dim sPK As String
 
-        If modoForm = cAPP.tMode.nuevo Then
+        If modoForm = Modo.Nuevo Then
             ' A new record has no key yet, so -1 is passed in its place.
             sPK = "-1"
         Else

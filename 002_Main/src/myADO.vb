@@ -94,7 +94,7 @@ Public Class myADO
         If Not bConexionPermanente Then CerrarConexion()
         getTable = oDs.Tables("TABLA")
     End Function
-    Public Shared Function getSQL(ByVal sSQL As String, Optional ByVal BDConexion As tBDLista = tBDLista.Biostar) As DataTable
+    Public Shared Function getSQL(ByVal sSQL As String, Optional ByVal BDConexion As tBDLista = tBDLista.Biostar, Optional ByVal params As Hashtable = Nothing) As DataTable
         Dim oDa As New SqlDataAdapter
         Dim oDs As DataSet
 
@@ -102,17 +102,19 @@ Public Class myADO
 
         oDa.SelectCommand = New SqlCommand(sSQL)
         oDa.SelectCommand.Connection = sqlConex
+        AgregarParametros(oDa.SelectCommand, params)
         oDs = New DataSet
         oDa.Fill(oDs, "TABLA")
         If Not bConexionPermanente Then CerrarConexion()
         getSQL = oDs.Tables("TABLA")
     End Function
-    Public Shared Function RunSQL(ByVal sSQL As String, Optional ByVal BDConexion As tBDLista = tBDLista.Biostar) As Boolean
+    Public Shared Function RunSQL(ByVal sSQL As String, Optional ByVal BDConexion As tBDLista = tBDLista.Biostar, Optional ByVal params As Hashtable = Nothing) As Boolean
         ' Any failure is reported only as False. The close is skipped in that case.
         Try
             Dim sqlCmd As New SqlCommand
             If Not bConexionPermanente Then AbrirConexion(BDConexion)
             sqlCmd = New SqlCommand(sSQL, sqlConex)
+            AgregarParametros(sqlCmd, params)
             sqlCmd.ExecuteNonQuery()
             If Not bConexionPermanente Then CerrarConexion()
             RunSQL = True
@@ -132,11 +134,7 @@ Public Class myADO
         sqlCmd.CommandType = CommandType.StoredProcedure
 
         'create the parameter programmatically
-        For Each param As DictionaryEntry In params
-            ' Keys are the procedure's parameter names, e.g. "@id". The SQL type is inferred from
-            ' each value.
-            sqlCmd.Parameters.AddWithValue(CStr(param.Key), param.Value)
-        Next
+        AgregarParametros(sqlCmd, params)
 
         oDa = New SqlDataAdapter(sqlCmd)
         oDa.Fill(ds, "TABLA")
@@ -144,6 +142,15 @@ Public Class myADO
 
         Return ds.Tables("TABLA")
     End Function
+    Private Shared Sub AgregarParametros(ByVal sqlCmd As SqlCommand, ByVal params As Hashtable)
+        If params Is Nothing Then Exit Sub
+        For Each param As DictionaryEntry In params
+            ' Keys are the procedure's parameter names, e.g. "@id". The SQL type is inferred from
+            ' each value.
+            sqlCmd.Parameters.AddWithValue(CStr(param.Key), param.Value)
+        Next
+    End Sub
+
 #Region "AGREGADO"
     Public Shared Function DCount(ByVal tabla As String, Optional ByVal BDConexion As tBDLista = tBDLista.Biostar) As String
         Dim sKey As String
