@@ -5,9 +5,11 @@ cd "$(dirname "$0")"
 bash 002_Main/sql/setup.sh
 dotnet build tests/Main.Tests/Main.Tests.vbproj -nologo -v q
 export LANG=es_ES.UTF-8 MONO_IOMAP=all
-runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
+# The runner runs from the test output, so the program's folder (templates, help, report) is that one.
+out=tests/Main.Tests/bin/Debug/net48
+cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/* "$out"/
 set +e
-xvfb-run -a mono "$runner" tests/Main.Tests/bin/Debug/net48/Main.Tests.dll -noappdomain | tee /tmp/xunit.out
+xvfb-run -a mono "$out"/xunit.console.exe "$out"/Main.Tests.dll -noappdomain | tee /tmp/xunit.out
 rc=${PIPESTATUS[0]}
 set -e
 # The plain closing line: N passed, N failed.
