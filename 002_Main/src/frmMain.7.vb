@@ -269,6 +269,10 @@ Partial Public Class frmMain
       Case Secciones.Dispositivo
 
       Case Secciones.Turno
+        If ConfigBD.BDDemo Then
+          MessageBox.Show("En la demo no se pueden añadir turnos.", Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+          Exit Sub
+        End If
         Dim fTurnosMod As New frmTurnosMod_BAK(Modo.Nuevo)
 
         fTurnosMod.ShowDialog()
@@ -527,13 +531,17 @@ Partial Public Class frmMain
           MessageBox.Show(LANG.GetTextoLang(sMsgErrorBorrar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
           Exit Sub
         End If
-        ' Shifts are deleted from the Biostar database list, and only after puedoBorrarTurno
-        ' allows it. Otherwise an information message replaces the prompt.
+        If ConfigBD.BDDemo Then
+          MessageBox.Show("En la demo no se pueden borrar turnos.", Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+          Exit Sub
+        End If
+        ' Shifts are deleted only after puedoBorrarTurno allows it. Otherwise an information
+        ' message replaces the prompt.
         Dim fTurnosMod As New frmTurnosMod_BAK(Modo.Nuevo)
         If Turnos.puedoBorrarTurno(CInt(sCodigo)) Then
           Dim sMsgBorrar As String = "sMsgBorrar"
           If (MessageBox.Show(LANG.GetTextoLang(sMsgBorrar) & " " & sDescripcion & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
-            fTurnosMod.BorrarRegistroPorPK(sCodigo, Nothing, myADO.tBDLista.Biostar)
+            fTurnosMod.BorrarRegistroPorPK(sCodigo, Nothing, myADO.tBDLista.CynoLin)
           End If
         Else
           Dim sMsgNoBorrarTurno As String = "sMsgNoBorrarTurno"

@@ -327,7 +327,7 @@ Public Class frmTurnos
         ' allows it and the user answers Yes.
         If Turnos.puedoBorrarTurno(CInt(fClave)) Then
             sMsgConfirm = LANG.GetTextoLang("sMsgBorrar")
-            If MessageBox.Show(sMsgConfirm & " " & Nombre & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then fMod.BorrarRegistroPorPK(fClave, Nothing, myADO.tBDLista.Biostar)
+            If MessageBox.Show(sMsgConfirm & " " & Nombre & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then fMod.BorrarRegistroPorPK(fClave, Nothing, myADO.tBDLista.CynoLin)
         Else
             sMsgConfirm = LANG.GetTextoLang("sMsgNoBorrarTurno")
             MessageBox.Show(sMsgConfirm, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
