@@ -42,6 +42,10 @@ Namespace Microsoft.Office.Interop.Excel
         xlNoChange = 1
     End Enum
 
+    Public Enum XlFileFormat
+        xlExcel8 = 56
+    End Enum
+
     Public Class ApplicationClass
         Friend libroActivo As Workbook
         Private ReadOnly libros As New Workbooks(Me)
@@ -62,6 +66,10 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
+        ' Excel would end here; with no Excel running there is nothing to end.
+        Public Sub Quit()
+        End Sub
+
         ' Excel takes "\" and "/" alike.
         Friend Shared Function Ruta(nombre As Object) As String
             Return CStr(nombre).Replace("\"c, Path.DirectorySeparatorChar)
@@ -79,6 +87,14 @@ Namespace Microsoft.Office.Interop.Excel
             Using fs As New FileStream(ApplicationClass.Ruta(Filename), FileMode.Open, FileAccess.Read)
                 app.libroActivo = New Workbook(New HSSFWorkbook(fs))
             End Using
+            Return app.libroActivo
+        End Function
+
+        ' A new workbook with one empty sheet.
+        Public Function Add(Optional Template As Object = Nothing) As Workbook
+            Dim libro As New HSSFWorkbook
+            libro.CreateSheet("Hoja1")
+            app.libroActivo = New Workbook(libro)
             Return app.libroActivo
         End Function
     End Class
@@ -106,6 +122,11 @@ Namespace Microsoft.Office.Interop.Excel
             Using fs As New FileStream(nombre, FileMode.Create, FileAccess.Write)
                 libro.Write(fs)
             End Using
+        End Sub
+
+        ' What was not saved with SaveAs is dropped.
+        Public Sub Close(Optional SaveChanges As Object = Nothing)
+            libro.Close()
         End Sub
     End Class
 
@@ -148,6 +169,13 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property Range(Cell1 As Object, Optional Cell2 As Object = Nothing) As Range
             Get
                 Return New Range(hoja, CellRangeAddress.ValueOf(CStr(Cell1) & If(Cell2 Is Nothing, "", ":" & CStr(Cell2))))
+            End Get
+        End Property
+
+        ' Cells(row, column), both counting from 1.
+        Public ReadOnly Property Cells(RowIndex As Object, ColumnIndex As Object) As Range
+            Get
+                Return New Range(hoja, New CellRangeAddress(CInt(RowIndex) - 1, CInt(RowIndex) - 1, CInt(ColumnIndex) - 1, CInt(ColumnIndex) - 1))
             End Get
         End Property
 
@@ -225,12 +253,24 @@ Namespace Microsoft.Office.Interop.Excel
                 c.SetCellValue(CBool(v))
             ElseIf TypeOf v Is Date Then
                 c.SetCellValue(CDate(v))
+                If Not DateUtil.IsCellDateFormatted(c) Then c.CellStyle = EstiloFecha(c.Sheet.Workbook)
             ElseIf IsNumeric(v) Then
                 c.SetCellValue(CDbl(v))
             Else
                 c.SetCellValue(v.ToString)
             End If
         End Sub
+
+        Private Shared ReadOnly estilosFecha As New Dictionary(Of IWorkbook, ICellStyle)
+
+        ' Excel shows a date it is given as a date.
+        Private Shared Function EstiloFecha(libro As IWorkbook) As ICellStyle
+            If Not estilosFecha.ContainsKey(libro) Then
+                estilosFecha(libro) = libro.CreateCellStyle()
+                estilosFecha(libro).DataFormat = libro.CreateDataFormat().GetFormat("dd/mm/yyyy hh:mm")
+            End If
+            Return estilosFecha(libro)
+        End Function
 
         Public Sub Copy()
             portapapeles = Me

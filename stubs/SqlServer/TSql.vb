@@ -1,7 +1,7 @@
 ' Part of the stand-in for SQL Server (stubs/SqlServer): turns the T-SQL the program sends into
 ' PostgreSQL, construct by construct, on tokens: [names], [Cat].[dbo].T, + on strings, CONVERT,
 ' DATEADD, DATENAME (Spanish, as the server's language), DECLARE / SET variables, END 'alias',
-' TOP n, GETDATE, ISNULL, LEN, SCOPE_IDENTITY.
+' TOP n, GETDATE, SCHEMA_NAME, ISNULL, LEN, SCOPE_IDENTITY.
 Imports System.Text
 Imports System.Text.RegularExpressions
 
@@ -53,7 +53,7 @@ Namespace Global.System.Data.SqlClient
                 Dim j As Integer = Siguiente(t, i + 1, hasta)
                 Dim sSig As String = If(j < hasta, t(j), "")
                 Dim sAnt As String = Anterior(t, i - 1, desde).ToUpperInvariant
-                If sSig = "(" AndAlso {"CONVERT", "DATEADD", "DATENAME", "GETDATE"}.Contains(u) Then
+                If sSig = "(" AndAlso {"CONVERT", "DATEADD", "DATENAME", "GETDATE", "SCHEMA_NAME"}.Contains(u) Then
                     Dim k As Integer = Cierre(t, j, hasta)
                     Dim args As New List(Of String)
                     Dim nInicio As Integer = j + 1, nNivel As Integer = 0
@@ -104,6 +104,8 @@ Namespace Global.System.Data.SqlClient
             Select Case sNombre
                 Case "GETDATE"
                     Return "LOCALTIMESTAMP"
+                Case "SCHEMA_NAME" ' the caller's schema: the catalog's own
+                    Return "current_schema()"
                 Case "CONVERT"
                     Dim m As Match = Regex.Match(args(0), "^n?(var)?char\s*(\(\s*(\d+)\s*\))?$", RegexOptions.IgnoreCase)
                     If Not m.Success Then Return "CAST(" & args(1) & " AS " & Tipo(args(0)) & ")"
