@@ -292,7 +292,7 @@ Public Class frmConfiguracion
                 dt = ObtenerRegistroPorPK(tbpCorreo, myADO.tBDLista.CynoLin)
                 ShowRegistroBD(Me, dt, tbpCorreo)
                 ' Role 3 sees the mail settings read-only and cannot save.
-                ControlesReadOnly(Me, True, Nothing)
+                ControlesReadOnly(Me, True, tbpCorreo)
                 btGuardar.Enabled = False
             Case Else
                 dt = ObtenerRegistroPorPK(tbpCorreo, myADO.tBDLista.CynoLin)
@@ -579,8 +579,19 @@ Public Class frmConfiguracion
         Return myADO.AbrirConexion(myADO.tBDLista.CynoLin)
     End Function
 
+    ''' <summary>
+    ''' Opens the reader's catalog itself: AbrirConexion takes Biostar as the current mode's
+    ''' catalog, which is CynoLin until Suprema is applied.
+    ''' </summary>
     Private Function testConexionBiostar() As Boolean
-        Return myADO.AbrirConexion(myADO.tBDLista.Biostar)
+        Try
+            Using cn As New Data.SqlClient.SqlConnection(ConfigBD.StringConexionBDBiostar)
+                cn.Open()
+            End Using
+            Return True
+        Catch
+            Return False
+        End Try
     End Function
 
 
