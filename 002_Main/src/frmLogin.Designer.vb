@@ -115,6 +115,7 @@ Partial Class frmLogin
         Me.Controls.Add(Me.lbPassword)
         Me.Controls.Add(Me.lbIdUsuario)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmLogin"

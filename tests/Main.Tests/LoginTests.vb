@@ -1,0 +1,113 @@
+''' <summary>
+''' J2 log in, J3 trial and licence, J18 administrator accounts.
+''' </summary>
+Public Class LoginTests
+
+    ''' <summary>LANG texts (the sMsg codes) and literal parts joined with spaces, as the code builds its messages.</summary>
+    Private Shared Function Texto(ParamArray partes() As String) As String
+        Return String.Join(" ", partes.Select(Function(p) If(p.StartsWith("sMsg"), LANG.GetTextoLang(p), p)))
+    End Function
+
+    <Fact>
+    Public Sub J2_LoginRechazaLaContraseñaErroneaYAbreConLaCorrecta()
+        TestBD.Conectar()
+        Dim login As New frmLogin
+        login.Show()
+        login.tbIdUsuario.Text = "admin"
+        login.tbPassword.Text = "nimda"
+        Dim avisos = Mensajes(Sub() login.btnLogin.PerformClick())
+        Assert.Equal({Texto("sMsgLogin")}, avisos)
+        Assert.True(login.Visible)
+
+        login.tbPassword.Text = "admin"
+        Mensajes(Sub() login.btnLogin.PerformClick())
+        Assert.False(login.Visible)
+        Assert.Equal(Aplicacion.roles.administrador, CType(Aplicacion.Rol, Aplicacion.roles))
+        Assert.Equal("admin", Aplicacion.usuarioSesion)
+        Assert.Equal("ES", LANG.LangApp)
+
+        Dim principal As Form = Application.OpenForms.OfType(Of frmMain)().Single()
+        Mensajes(Sub() principal.Close(), DialogResult.Yes)
+        login.Close()
+    End Sub
+
+    <Fact>
+    Public Sub J3_PruebaGuardaClaveYFechaCuentaLosDiasYRechazaContraclaveInvalida()
+        TestBD.Conectar()
+        LANG.CargarIdioma()
+        Global.Main.My.Settings.Key = ""
+        Global.Main.My.Settings.KeyDate = ""
+        Global.Main.My.Settings.ContraKey = ""
+        Dim principal As New frmMain
+
+        Dim avisos = Mensajes(Sub() Assert.False(principal.comprobarRegistroApp(True)))
+        Assert.Equal({Texto("sMsgDemo", "30", "sMsgDia")}, avisos)
+        Assert.Equal(25, Global.Main.My.Settings.Key.Length)
+        Assert.StartsWith(Now.ToString("dd/MM/yyyy"), mdlEncrypt.decryptclue(Global.Main.My.Settings.KeyDate, "pkji"))
+
+        ' Ten days into the trial.
+        Global.Main.My.Settings.KeyDate = mdlEncrypt.cryptclue(Now.AddDays(-10).ToString, "pkji")
+        avisos = Mensajes(Sub() Assert.False(principal.comprobarRegistroApp(True)))
+        Assert.Equal({Texto("sMsgDiasRestantesApp", "20", "sMsgDia")}, avisos)
+
+        Dim licencia As New frmLicencia(False)
+        licencia.Show()
+        Assert.Matches("^.{5}(-.{5}){4}$", licencia.tbClave.Text)
+        licencia.tbContraclave1.Text = "12345"
+        licencia.tbContraclave2.Text = "12345"
+        licencia.tbContraclave3.Text = "12345"
+        licencia.tbContraclave4.Text = "1234"
+        licencia.tbContraclave5.Text = "12345"
+        Assert.Equal({Texto("sMsgContraclaveFormInv")}, Mensajes(Sub() licencia.btValidarContraclave.PerformClick()))
+        Assert.Equal("", Global.Main.My.Settings.ContraKey)
+        licencia.Close()
+        principal.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub J18_AltaModificacionYBajaDeAdministradores()
+        TestBD.Conectar()
+        LANG.CargarIdioma()
+        Dim usuario As String = "prueba" & Now.ToString("HHmmssfff")
+
+        Dim alta As New frmAdministracionMod(2)
+        alta.Show()
+        alta.tbPK.Text = usuario
+        alta.tbPassword.Text = "uno"
+        alta.tbPassword2.Text = "dos"
+        Assert.Equal({Texto("sMsgPassword")}, Mensajes(Sub() alta.btOK.PerformClick()))
+        alta.tbPassword2.Text = "uno"
+        alta.cmbNivelAdmin.SelectedIndex = 1
+        Assert.Equal({Texto("sMsgRegAdd")}, Mensajes(Sub() alta.btOK.PerformClick()))
+        Assert.True(Admin.ComprobarLoginPass(usuario, Admin.getMD5("uno")))
+        Assert.Equal(2, Admin.cargarRol(usuario))
+        Assert.Equal("ES", Idioma.cargarIdiomaUsuario(usuario))
+
+        Dim modificacion As New frmAdministracionMod(1, usuario)
+        modificacion.Show()
+        modificacion.tbPassword.Text = "nueva"
+        modificacion.tbPassword2.Text = "nueva"
+        Assert.Equal({Texto("sMsgRegAct")}, Mensajes(Sub() modificacion.btOK.PerformClick()))
+        Assert.True(Admin.ComprobarLoginPass(usuario, Admin.getMD5("nueva")))
+
+        Dim config As New frmConfiguracion
+        Mensajes(Sub() config.Show())
+        config.tbcConfig.SelectedTab = config.tbpCuentasAdmin
+        Application.DoEvents()
+        Assert.False(config.dgvAdmin.Columns(1).Visible)
+        Assert.False(config.dgvAdmin.Columns(3).Visible)
+        Dim fila = Function(id As String) config.dgvAdmin.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(0).Value) = id)
+
+        config.dgvAdmin.CurrentCell = fila("admin").Cells(0)
+        Assert.Equal({Texto("sMsgNoBorrarAdmin")}, Mensajes(Sub() config.btBorrar.PerformClick()))
+
+        config.dgvAdmin.CurrentCell = fila(usuario).Cells(0)
+        config.btBorrar.Focus()
+        Assert.Equal({Texto("sMsgBorrar", usuario & "?")}, Mensajes(Sub() config.btBorrar.PerformClick()))
+        Assert.False(Admin.ComprobarLoginPass(usuario, Admin.getMD5("nueva")))
+        Assert.True(Admin.ComprobarLoginPass("admin", Admin.getMD5("admin")))
+        Assert.False(Idioma.existeUsuario(usuario))
+        config.Close()
+    End Sub
+
+End Class
