@@ -230,7 +230,8 @@ Public Class Calendarios
         SQL = SQL & " WHERE nUserIdn = " & userId
         rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.Biostar)
 
-        FechaAltaUser = Convert.ToDateTime(rdoDatos.Rows(0).Item("nStartDate"))
+        ' The reader's catalog (Suprema) keeps the dates as seconds since 1970.
+        FechaAltaUser = If(ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema, New Date(1970, 1, 1).AddSeconds(rdoDatos.Rows(0).Item("nStartDate")), Convert.ToDateTime(rdoDatos.Rows(0).Item("nStartDate")))
         If FechaAltaUser.CompareTo(FechaInicioAnyo) < 0 Then
             FechaAltaUser = FechaInicioAnyo
         End If
@@ -238,13 +239,13 @@ Public Class Calendarios
         If IsDBNull(rdoDatos.Rows(0).Item("nEndDate")) Then
             FechaBajaUser = FechaFinAnyo
         Else
-            FechaBajaUser = Convert.ToDateTime(rdoDatos.Rows(0).Item("nEndDate"))
+            FechaBajaUser = If(ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema, New Date(1970, 1, 1).AddSeconds(rdoDatos.Rows(0).Item("nEndDate")), Convert.ToDateTime(rdoDatos.Rows(0).Item("nEndDate")))
             If FechaBajaUser.CompareTo(FechaFinAnyo) > 0 Then
                 FechaBajaUser = FechaFinAnyo
             End If
         End If
 
-        nDiasUser = FechaBajaUser.DayOfYear - FechaAltaUser.DayOfYear
+        nDiasUser = FechaBajaUser.DayOfYear - FechaAltaUser.DayOfYear + 1
 
         Return nDiasUser / nAnyo
     End Function

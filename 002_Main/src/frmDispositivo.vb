@@ -48,6 +48,8 @@ Public Class frmDispositivo
             dvGrid = Dispositivos.cargarGridDispositivos(tipo, -1).DefaultView
         Else 'si es abierto desde el tv, filtra solo si es huella biomini o nada
             If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
+                ' The reader's own devices are brought in first.
+                Dispositivos.ImportarDispositivosBioStar()
                 dvGrid = Dispositivos.cargarGridDispositivos(1, -1).DefaultView
             ElseIf ConfigAPP.configInput = ConfigAPP.eConfigInput.BiominiTeclado Then
                 dvGrid = Dispositivos.cargarGridDispositivos(2, 3).DefaultView

@@ -342,9 +342,10 @@ Public Class frmUsuarios
 
         If sCodUsuario <> "" Then
 
-            ' This path checks role and demo account only, without the Suprema input check used on
-            ' double click.
+            ' As on double click: basic role, Suprema input and demo accounts open read-only.
             If Aplicacion.Rol = roles.gestor Then
+                modo = 0
+            ElseIf ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
                 modo = 0
             ElseIf ConfigBD.BDDemo AndAlso Usuarios.EsUsuarioDemo(Usuarios.ObtenerSUserId(sCodUsuario)) Then
                 modo = 0
