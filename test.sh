@@ -4,6 +4,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 bash 002_Main/sql/setup.sh
 dotnet build tests/Main.Tests/Main.Tests.vbproj -nologo -v q
+dotnet build stubs/BioStar/BioStar.vbproj -nologo -v q
 export LANG=es_ES.UTF-8 MONO_IOMAP=all
 # The runner runs from the test output, so the program's folder (templates, help, report) is that one.
 out=tests/Main.Tests/bin/Debug/net48

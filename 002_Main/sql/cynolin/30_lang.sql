@@ -291,5 +291,12 @@ INSERT INTO LANG (COD, ES, EN, CAT) VALUES
     ('lbTramo1', 'Tramo 1', 'Slot 1', 'Tram 1'),
     ('lbTramo2', 'Tramo 2', 'Slot 2', 'Tram 2'),
     ('lbTramo3', 'Tramo 3', 'Slot 3', 'Tram 3'),
-    ('lbTramo4', 'Tramo 4', 'Slot 4', 'Tram 4')
+    ('lbTramo4', 'Tramo 4', 'Slot 4', 'Tram 4'),
+    ('titCalendariosRpt', 'Informe de calendarios', 'Calendar report', 'Informe de calendaris'),
+    ('sMsgInformeCreado', 'Informe creado en la carpeta InformesExcel.', 'Report created in the InformesExcel folder.', 'Informe creat a la carpeta InformesExcel.'),
+    ('sMsgSinCalendario', 'no tiene calendario para este año', 'has no calendar for this year', 'no té calendari per a aquest any'),
+    ('lbAnyo', 'Año', 'Year', 'Any'),
+    ('lbUsuarios', 'Empleados', 'Employees', 'Empleats'),
+    ('chkEnviarMail', 'Enviar por correo', 'Send by mail', 'Enviar per correu'),
+    ('btGenerar', 'Crear', 'Create', 'Crear')
 ON CONFLICT (COD) DO UPDATE SET ES = EXCLUDED.ES, EN = EXCLUDED.EN, CAT = EXCLUDED.CAT;
