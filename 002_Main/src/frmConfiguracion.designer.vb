@@ -118,6 +118,7 @@ Partial Class frmConfiguracion
         '
         'btConfig
         '
+        Me.btConfig.Enabled = False
         Me.btConfig.Location = New System.Drawing.Point(298, 49)
         Me.btConfig.Name = "btConfig"
         Me.btConfig.Size = New System.Drawing.Size(117, 23)
@@ -497,7 +498,6 @@ Partial Class frmConfiguracion
         Me.gbConfiguracionSuprema.Size = New System.Drawing.Size(428, 97)
         Me.gbConfiguracionSuprema.TabIndex = 1
         Me.gbConfiguracionSuprema.TabStop = False
-        Me.gbConfiguracionSuprema.Visible = False
         '
         'btBuscar
         '

@@ -131,8 +131,12 @@ Public Class frmConfiguracion
 
 #Region "Cuentas administración"
 
-    Private Sub tbpCuentasAdmin_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbpCuentasAdmin.Enter
-        loadCuentasAdmin()
+    ''' <summary>
+    ''' Loads when the tab is chosen. Mono raises the page's Enter on every focus move inside it,
+    ''' which would reload the grid and reset sPK before a button acts on it.
+    ''' </summary>
+    Private Sub tbpCuentasAdmin_Selected(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbcConfig.SelectedIndexChanged
+        If tbcConfig.SelectedTab Is tbpCuentasAdmin Then loadCuentasAdmin()
     End Sub
 
     Private Sub loadCuentasAdmin()
@@ -164,7 +168,7 @@ Public Class frmConfiguracion
         dgvAdmin.DataSource = dt
     End Sub
 
-    Private Sub estiloGridAdmin()
+    Private Sub estiloGridAdmin() Handles dgvAdmin.DataBindingComplete
         dgvAdmin.Columns(gridAdmin.userId).HeaderText = LANG.GetTextoLang("gvcIdAdmin")
         dgvAdmin.Columns(gridAdmin.password).Visible = False
         dgvAdmin.Columns(gridAdmin.privilege).HeaderText = LANG.GetTextoLang("gvcNivelAdmin")
@@ -253,8 +257,12 @@ Public Class frmConfiguracion
 
 #Region "Correo"
 
-    Private Sub tbpCorreo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbpCorreo.Enter
-        loadCorreo()
+    ''' <summary>
+    ''' Loads when the tab is chosen, as the accounts tab does: Mono raises the page's Enter on every
+    ''' focus move inside it, which would reload the record over what the user typed.
+    ''' </summary>
+    Private Sub tbpCorreo_Selected(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbcConfig.SelectedIndexChanged
+        If tbcConfig.SelectedTab Is tbpCorreo Then loadCorreo()
     End Sub
 
     Private Sub loadCorreo()
@@ -389,8 +397,8 @@ Public Class frmConfiguracion
 
 #Region "General"
 
-    Private Sub tbpGeneral_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbpGeneral.Enter
-        loadGeneral()
+    Private Sub tbpGeneral_Selected(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbcConfig.SelectedIndexChanged
+        If tbcConfig.SelectedTab Is tbpGeneral Then loadGeneral()
     End Sub
 
 

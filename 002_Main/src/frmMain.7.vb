@@ -341,7 +341,7 @@ Partial Public Class frmMain
         End If
 
         Dim fUsuariosMod As frmUsuariosMod
-        ' Every role opens the editor in Edicion mode.
+        ' Outside Suprema mode every role opens the editor in Edicion mode.
         Select Case Aplicacion.Rol
           Case roles.administrador
             ' Puede ver el ID del usuario
@@ -356,6 +356,8 @@ Partial Public Class frmMain
               fUsuariosMod = New frmUsuariosMod(Modo.Edicion, sCodigo)
             End If
         End Select
+        ' The reader's staff are kept by its own program, so in Suprema mode they open read-only.
+        If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then fUsuariosMod = New frmUsuariosMod(Modo.Vista, sCodigo)
 
         Me.Cursor = Cursors.WaitCursor
         fUsuariosMod.ShowDialog()

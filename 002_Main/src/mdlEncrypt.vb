@@ -49,10 +49,12 @@ Module mdlEncrypt
 
     Public Function validaContraclave(ByVal sContraClave As String, ByVal sClave As String) As Boolean
         Dim iClave As Integer
+        Dim iClaveBios As Integer
 
         iClave = Integer.Parse(sContraClave)
 
-        Return (((iClave - 323) / 10) = Integer.Parse(sClave))
+        ' A key built from an unknown BIOS date has no digits there, and no counter-key matches it.
+        Return Integer.TryParse(sClave, iClaveBios) AndAlso (((iClave - 323) / 10) = iClaveBios)
 
     End Function
 

@@ -59,6 +59,8 @@ Public Class LoginTests
         licencia.tbContraclave4.Text = "1234"
         licencia.tbContraclave5.Text = "12345"
         Assert.Equal({Texto("sMsgContraclaveFormInv")}, Mensajes(Sub() licencia.btValidarContraclave.PerformClick()))
+        licencia.tbContraclave4.Text = "12345"
+        Assert.Equal({Texto("sMsgContraclaveInvalida")}, Mensajes(Sub() licencia.btValidarContraclave.PerformClick()))
         Assert.Equal("", Global.Main.My.Settings.ContraKey)
         licencia.Close()
         principal.Dispose()
