@@ -10,7 +10,7 @@ export LANG=es_ES.UTF-8 MONO_IOMAP=all
 out=tests/Main.Tests/bin/Debug/net48
 cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/* "$out"/
 set +e
-xvfb-run -a mono "$out"/xunit.console.exe "$out"/Main.Tests.dll -noappdomain -parallel none | tee /tmp/xunit.out
+timeout 1800 xvfb-run -a mono "$out"/xunit.console.exe "$out"/Main.Tests.dll -noappdomain -parallel none | tee /tmp/xunit.out
 rc=${PIPESTATUS[0]}
 set -e
 # The plain closing line: N passed, N failed.

@@ -106,7 +106,8 @@ Public Class frmAyuda
     End Sub
 
     Private Sub cargarValoresIniciales()
-        Exit Sub
+        ' Opens on the section the user is in (rows come ordered by codigo, so index = codigo).
+        cmbSecciones.SelectedIndex = Aplicacion.seccionAyuda
     End Sub
 
     Private Sub cargarPaginaInicial()
