@@ -98,7 +98,7 @@ Namespace Global.System.Data.SqlClient
                 cmd.Parameters.Add(p.ParametroPg())
             Next
             If CommandType <> CommandType.StoredProcedure Then
-                cmd.CommandText = TSql.Traducir(CommandText)
+                cmd.CommandText = TSql.Traducir(CommandText, oConexion.Conexion)
                 Return cmd
             End If
             ' EXEC name @a = ... is SELECT * FROM name(a => ...); a void function gives no rows set.

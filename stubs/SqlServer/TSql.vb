@@ -1,9 +1,11 @@
 ' Part of the stand-in for SQL Server (stubs/SqlServer): turns the T-SQL the program sends into
 ' PostgreSQL, construct by construct, on tokens: [names], [Cat].[dbo].T, + on strings, CONVERT,
 ' DATEADD, DATENAME (Spanish, as the server's language), DECLARE / SET variables, END 'alias',
-' TOP n, GETDATE, SCHEMA_NAME, ISNULL, LEN, SCOPE_IDENTITY.
+' TOP n, GETDATE, SCHEMA_NAME, ISNULL, LEN, SCOPE_IDENTITY, '' given to a number or bit column by
+' INSERT INTO T (cols) VALUES (...) or UPDATE T SET col = ''.
 Imports System.Text
 Imports System.Text.RegularExpressions
+Imports Npgsql
 
 Namespace Global.System.Data.SqlClient
 
@@ -15,7 +17,7 @@ Namespace Global.System.Data.SqlClient
         Private Const DiasSemana As String = "ARRAY['domingo','lunes','martes','miércoles','jueves','viernes','sábado']"
         Private Const Meses As String = "ARRAY['enero','febrero','marzo','abril','mayo','junio','julio','agosto','septiembre','octubre','noviembre','diciembre']"
 
-        Public Function Traducir(sSQL As String) As String
+        Public Function Traducir(sSQL As String, Optional conexion As NpgsqlConnection = Nothing) As String
             ' DECLARE @v type ... SET @v = value: each later @v is CAST(value AS type).
             Dim tipos As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
             Dim variables As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
@@ -40,7 +42,78 @@ Namespace Global.System.Data.SqlClient
                 End If
                 t.Add(s)
             Next
+            If conexion IsNot Nothing Then VaciosACero(t, variables, conexion)
             Return Convertir(t, 0, t.Count, variables).Trim
+        End Function
+
+        ''' <summary>
+        ''' SQL Server converts '' given to an integer, float, real or bit column to 0 (to decimal it is an
+        ''' error); PostgreSQL refuses it. The column types are the table's as the connection sees it.
+        ''' </summary>
+        Private Sub VaciosACero(t As List(Of String), variables As Dictionary(Of String, String), conexion As NpgsqlConnection)
+            For i As Integer = 0 To t.Count - 1
+                Dim u As String = t(i).ToUpperInvariant
+                If u <> "INSERT" AndAlso u <> "UPDATE" Then Continue For
+                Dim j As Integer = Siguiente(t, i + 1, t.Count)
+                If u = "INSERT" AndAlso j < t.Count AndAlso t(j).ToUpperInvariant = "INTO" Then j = Siguiente(t, j + 1, t.Count)
+                Dim k As Integer = j
+                While k < t.Count AndAlso t(k) <> "(" AndAlso Not {"SET", "VALUES", "SELECT"}.Contains(t(k).ToUpperInvariant)
+                    k += 1
+                End While
+                ' Column -> index of its '' token.
+                Dim vacios As New List(Of KeyValuePair(Of String, Integer))
+                If u = "INSERT" AndAlso k < t.Count AndAlso t(k) = "(" Then
+                    Dim c As Integer = Cierre(t, k, t.Count)
+                    Dim v As Integer = Siguiente(t, c + 1, t.Count)
+                    If v >= t.Count OrElse t(v).ToUpperInvariant <> "VALUES" Then Continue For
+                    v = Siguiente(t, v + 1, t.Count)
+                    If v >= t.Count OrElse t(v) <> "(" Then Continue For
+                    Dim columnas = Trozos(t, k + 1, c), valores = Trozos(t, v + 1, Cierre(t, v, t.Count))
+                    For n As Integer = 0 To Math.Min(columnas.Count, valores.Count) - 1
+                        If valores(n).Count = 1 AndAlso t(valores(n)(0)) = "''" Then vacios.Add(New KeyValuePair(Of String, Integer)(t(columnas(n).Last), valores(n)(0)))
+                    Next
+                ElseIf u = "UPDATE" AndAlso k < t.Count AndAlso t(k).ToUpperInvariant = "SET" Then
+                    Dim f As Integer = k + 1, nNivel As Integer = 0
+                    While f < t.Count AndAlso Not (nNivel = 0 AndAlso {"WHERE", "FROM", ";"}.Contains(t(f).ToUpperInvariant))
+                        If t(f) = "(" Then nNivel += 1
+                        If t(f) = ")" Then nNivel -= 1
+                        f += 1
+                    End While
+                    For Each p As List(Of Integer) In Trozos(t, k + 1, f)
+                        If p.Count = 3 AndAlso t(p(1)) = "=" AndAlso t(p(2)) = "''" Then vacios.Add(New KeyValuePair(Of String, Integer)(t(p(0)), p(2)))
+                    Next
+                End If
+                If vacios.Count = 0 Then Continue For
+                Dim numericas As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+                Using cmd As New NpgsqlCommand("SELECT attname FROM pg_attribute WHERE attrelid = to_regclass(@t) AND attnum > 0" &
+                                               " AND atttypid = ANY('{int2,int4,int8,float4,float8,bool}'::regtype[])", conexion)
+                    cmd.Parameters.AddWithValue("t", Convertir(t, j, k, variables).Trim)
+                    Using r As NpgsqlDataReader = cmd.ExecuteReader()
+                        While r.Read()
+                            numericas.Add(r.GetString(0))
+                        End While
+                    End Using
+                End Using
+                For Each v In vacios
+                    If numericas.Contains(v.Key.Trim(""""c)) Then t(v.Value) = "0"
+                Next
+            Next
+        End Sub
+
+        ''' <summary>The non-blank tokens of each part between commas of t(desde ... hasta - 1).</summary>
+        Private Function Trozos(t As List(Of String), desde As Integer, hasta As Integer) As List(Of List(Of Integer))
+            Dim partes As New List(Of List(Of Integer)) From {New List(Of Integer)}
+            Dim nNivel As Integer = 0
+            For n As Integer = desde To hasta - 1
+                If t(n) = "(" Then nNivel += 1
+                If t(n) = ")" Then nNivel -= 1
+                If t(n) = "," AndAlso nNivel = 0 Then
+                    partes.Add(New List(Of Integer))
+                ElseIf t(n).Trim <> "" Then
+                    partes.Last.Add(n)
+                End If
+            Next
+            Return partes
         End Function
 
         Private Function Convertir(t As List(Of String), desde As Integer, hasta As Integer, variables As Dictionary(Of String, String)) As String

@@ -55,7 +55,7 @@ Public Class SqlServerTests
     Public Sub TSqlDevuelveLoQueDevuelveSqlServer()
         TestBD.Conectar()
         Dim bd As myADO.tBDLista = myADO.tBDLista.CynoLin
-        Assert.True(myADO.RunSQL("DROP TABLE IF EXISTS prueba_tsql; CREATE TABLE prueba_tsql (id serial PRIMARY KEY, nombre varchar(20), horas varchar(5), fecha timestamp, segundos bigint, activo boolean)", bd))
+        Assert.True(myADO.RunSQL("DROP TABLE IF EXISTS prueba_tsql; CREATE TABLE prueba_tsql (id serial PRIMARY KEY, nombre varchar(20), horas varchar(5), fecha timestamp, segundos bigint, activo boolean, dias integer)", bd))
         Try
             Assert.True(myADO.RunSQL("INSERT INTO [prueba_tsql] ([Nombre], horas, fecha, segundos, activo) VALUES ('Ana', '8:30', '20241215 08:00:00', 86400, 1)", bd))
             Assert.True(myADO.RunSQL("INSERT INTO dbo.prueba_tsql (nombre, horas, fecha, segundos, activo) VALUES ('Luis', '15:05', '14/12/2026 8:00', 0, 0)", bd))
@@ -69,6 +69,10 @@ Public Class SqlServerTests
             Assert.Equal("Estado activo", dt.Columns(4).ColumnName)
             Assert.Equal("Luis", myADO.getSQL("SELECT TOP 1 ISNULL(NULL, nombre) FROM prueba_tsql WHERE fecha < GETDATE() AND LEN(nombre) = 4", bd).Rows(0)(0))
             Assert.Equal("1", myADO.DCount("prueba_tsql WHERE activo = 1", bd))
+            ' '' given to a number or bit column is 0, to a text column ''.
+            Assert.True(myADO.RunSQL("UPDATE prueba_tsql SET horas = '', dias = '' WHERE nombre = 'Ana'; INSERT INTO prueba_tsql (nombre, horas, dias, activo) VALUES ('Eva', '', '', '')", bd))
+            Assert.Equal({"", 0, False}, myADO.getSQL("SELECT horas, dias, activo FROM prueba_tsql WHERE nombre = 'Eva'", bd).Rows(0).ItemArray)
+            Assert.Equal({"", 0}, myADO.getSQL("SELECT horas, dias FROM prueba_tsql WHERE nombre = 'Ana'", bd).Rows(0).ItemArray)
             Assert.False(myADO.RunSQL("UPDATE prueba_tsql SET no_existe = 1", bd))
         Finally
             myADO.RunSQL("DROP TABLE prueba_tsql", bd)
