@@ -261,6 +261,9 @@ Public Class frmUsuariosMod
 
             End Select
 
+            ' The code is saved. Mono validates every box when a form closes, so without this a new
+            ' employee's own code is refused as a duplicate and the dialog stays open.
+            Me.mtbCodigo.CausesValidation = False
             ' Cerramos el formulario
             Me.Close()
         End If

@@ -2,6 +2,18 @@
 ''' J2 log in, J3 trial and licence, J18 administrator accounts.
 ''' </summary>
 Public Class LoginTests
+    Implements IDisposable
+
+    ' The role and the trial settings a test found are put back when it ends.
+    Private ReadOnly rolPrevio As Integer = Aplicacion.Rol
+    Private ReadOnly clavePrevia() As String = {Global.Main.My.Settings.Key, Global.Main.My.Settings.KeyDate, Global.Main.My.Settings.ContraKey}
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Aplicacion.Rol = rolPrevio
+        Global.Main.My.Settings.Key = clavePrevia(0)
+        Global.Main.My.Settings.KeyDate = clavePrevia(1)
+        Global.Main.My.Settings.ContraKey = clavePrevia(2)
+    End Sub
 
     ''' <summary>LANG texts (the sMsg codes) and literal parts joined with spaces, as the code builds its messages.</summary>
     Private Shared Function Texto(ParamArray partes() As String) As String
@@ -20,13 +32,14 @@ Public Class LoginTests
         Assert.True(login.Visible)
 
         login.tbPassword.Text = "admin"
+        Dim abiertas = Application.OpenForms.OfType(Of frmMain)().ToList()
         Mensajes(Sub() login.btnLogin.PerformClick())
         Assert.False(login.Visible)
         Assert.Equal(Aplicacion.roles.administrador, CType(Aplicacion.Rol, Aplicacion.roles))
         Assert.Equal("admin", Aplicacion.usuarioSesion)
         Assert.Equal("ES", LANG.LangApp)
 
-        Dim principal As Form = Application.OpenForms.OfType(Of frmMain)().Single()
+        Dim principal As Form = Application.OpenForms.OfType(Of frmMain)().Except(abiertas).Single()
         Mensajes(Sub() principal.Close(), DialogResult.Yes)
         login.Close()
     End Sub
@@ -70,6 +83,8 @@ Public Class LoginTests
     Public Sub J18_AltaModificacionYBajaDeAdministradores()
         TestBD.Conectar()
         LANG.CargarIdioma()
+        ' Administrator accounts are managed by the administrator.
+        Aplicacion.Rol = Aplicacion.roles.administrador
         Dim usuario As String = "prueba" & Now.ToString("HHmmssfff")
 
         Dim alta As New frmAdministracionMod(2)

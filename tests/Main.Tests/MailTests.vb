@@ -9,26 +9,14 @@ Imports Main
 ''' mail to port 25 of the configured server; here a small SMTP listener on 127.0.0.1:25 takes it.
 ''' </summary>
 Public Class MailTests
+    Implements IDisposable
 
-    ''' <summary>Runs the action answering every message box with OK; returns their texts.</summary>
-    Private Shared Function Mensajes(accion As Action) As List(Of String)
-        Dim textos As New List(Of String)
-        Dim tipo As Type = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic)
-        Dim campo = tipo.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Using reloj As New Timer With {.Interval = 50}
-            AddHandler reloj.Tick, Sub()
-                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                           If f.GetType() Is tipo AndAlso f.DialogResult = DialogResult.None Then
-                                               textos.Add(campo.GetValue(f))
-                                               f.DialogResult = DialogResult.OK
-                                           End If
-                                       Next
-                                   End Sub
-            reloj.Start()
-            accion()
-        End Using
-        Return textos
-    End Function
+    ' Each test sets the role it runs as; the one it found is put back when it ends.
+    Private ReadOnly rolPrevio As Integer = Aplicacion.Rol
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Aplicacion.Rol = rolPrevio
+    End Sub
 
     ''' <summary>Opens Settings on its Mail tab, as the user does.</summary>
     Private Shared Function AbrirCorreo() As frmConfiguracion
@@ -79,7 +67,6 @@ Public Class MailTests
         Assert.True(gestor.tbServidor.ReadOnly And gestor.tbPassword.ReadOnly)
         Assert.False(gestor.btGuardar.Enabled)
         gestor.Close()
-        Aplicacion.Rol = Aplicacion.roles.administrador
     End Sub
 
     <Fact>

@@ -3,6 +3,14 @@
 ''' J25 demo database: through frmMain as the login leaves it.
 ''' </summary>
 Public Class SeccionesTests
+    Implements IDisposable
+
+    ' Each test sets the role it runs as; the one it found is put back when it ends.
+    Private ReadOnly rolPrevio As Integer = Aplicacion.Rol
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Aplicacion.Rol = rolPrevio
+    End Sub
 
     ''' <summary>The main window as frmLogin opens it for a user of the given role (the trial notice answered).</summary>
     Private Shared Function AbrirPrincipal(rol As Aplicacion.roles, Optional catalogo As String = "CynoLin") As frmMain
@@ -29,7 +37,12 @@ Public Class SeccionesTests
                                            fallo = If(fallo, ex)
                                        End Try
                                        If f.Visible Then Mensajes(Sub() f.Close())
-                                       If f.Visible Then f.Dispose()
+                                       ' A dialog that stays open fails the test; ending it through its DialogResult
+                                       ' raises FormClosed, which enables again the forms ShowDialog disabled.
+                                       If f.Visible Then
+                                           fallo = If(fallo, New InvalidOperationException(f.Name & " does not close"))
+                                           f.DialogResult = DialogResult.Cancel
+                                       End If
                                        reloj.Start()
                                    End Sub
             reloj.Start()
@@ -142,7 +155,10 @@ Public Class SeccionesTests
                 alta.ValidateChildren()
                 Assert.Equal(LANG.GetTextoLang("sMsgSinDepartamento"), alta.cmbDepartamento.Text)
                 alta.dtpFechaAlta.Value = New Date(2031, 1, 1)
-                Assert.Equal(LANG.GetTextoLang("sMsgRegAdd"), Mensajes(Sub() alta.btGuardar.PerformClick())(0))
+                ' A click moves the focus to the button first, so the code box is not left after the save.
+                alta.btGuardar.Focus()
+                Application.DoEvents()
+                Assert.Equal({LANG.GetTextoLang("sMsgRegAdd")}, Mensajes(Sub() alta.btGuardar.PerformClick()))
             End Sub)
         Dim fila = Empleado(codigo)
         Assert.Equal(nombre, fila("sUserName"))
@@ -338,9 +354,10 @@ Public Class SeccionesTests
         Assert.Equal("admin", login.tbIdUsuario.Text)
         Assert.Equal("admin", login.tbPassword.Text)
         Dim splash As Boolean
+        Dim abiertas = Application.OpenForms.OfType(Of frmMain)().ToList()
         ConDialogo(Of frmSplashDemo)(Sub() Mensajes(Sub() login.btnLogin.PerformClick()), Sub(f) splash = True)
         Assert.True(splash)
-        Dim principal = Application.OpenForms.OfType(Of frmMain)().Single()
+        Dim principal = Application.OpenForms.OfType(Of frmMain)().Except(abiertas).Single()
 
         ' Shifts: no new ones; devices: view only; settings: administration off.
         principal.btnMnuAccion3.PerformClick()

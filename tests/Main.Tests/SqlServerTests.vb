@@ -27,6 +27,8 @@ Public Class SqlServerTests
                                    sBien = f.tbEstadoConexion.Text
                                    bOkBien = f.btnOK.Enabled
                                    f.btnOK.PerformClick()
+                                   ' Should OK not close it, the dialog ends here and the asserts below tell why.
+                                   If f.Visible Then f.DialogResult = DialogResult.Cancel
                                End Sub
         reloj.Start()
         Dim login As New frmLogin

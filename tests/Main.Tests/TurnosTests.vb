@@ -3,31 +3,6 @@
 ''' </summary>
 Public Class TurnosTests
 
-    ''' <summary>
-    ''' Runs the action, answering each message box it shows with OK, and returns their texts.
-    ''' </summary>
-    Private Shared Function Mensajes(accion As Action) As List(Of String)
-        Dim textos As New List(Of String)
-        Dim tipo As Type = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic)
-        Dim campo = tipo.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Dim reloj As New Timer With {.Interval = 50}
-        AddHandler reloj.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If f.GetType() Is tipo AndAlso f.DialogResult = DialogResult.None Then
-                                           textos.Add(campo.GetValue(f))
-                                           f.DialogResult = DialogResult.OK
-                                       End If
-                                   Next
-                               End Sub
-        reloj.Start()
-        Try
-            accion()
-        Finally
-            reloj.Dispose()
-        End Try
-        Return textos
-    End Function
-
     Private Shared Function LeerTurno(nombre As String) As DataRow
         Dim dt As DataTable = myADO.getSQL("SELECT * FROM TURNOS WHERE nombre = @nombre", myADO.tBDLista.CynoLin, New Collections.Hashtable From {{"@nombre", nombre}})
         Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0))
