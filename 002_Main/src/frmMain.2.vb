@@ -68,9 +68,9 @@ Partial Public Class frmMain
                     'No ha superado la contraclave, por tanto, no corresponde y no deja arrancar
                     If bShowMsg Then MessageBox.Show(LANG.GetTextoLang("sMsgAppPirata"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     ' Set before Close so the closing logic can tell this forced close apart from
-                    ' a normal exit.
+                    ' a normal exit. The close waits until Show (this runs inside Load) has returned.
                     cierreOblitagorio = True
-                    Me.Close()
+                    Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 Else
                     tsbObtenerLicencia.Visible = False
                     tssLicencia.Visible = False
@@ -100,7 +100,7 @@ Partial Public Class frmMain
                     ' set, instead of carrying on in this session.
                     If formularioLicencia.DialogResult = Windows.Forms.DialogResult.OK Then
                         cierreOblitagorio = True
-                        Me.Close()
+                        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                     End If
                     ' Returns True whether the licence form was accepted or cancelled, so Load
                     ' does not set bShowSplashControlHorario in either case.

@@ -148,9 +148,9 @@ Partial Public Class frmMain
 
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' Answering No cancels the close, so FormClosed below never runs and the login window
-        ' stays open.
-        If MessageBox.Show(LANG.GetTextoLang("sMsgCerrarApp"), Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+        ' A forced close (cierreOblitagorio) neither asks nor can be cancelled. Otherwise answering
+        ' No cancels the close, so FormClosed below never runs and the login window stays open.
+        If Not cierreOblitagorio AndAlso MessageBox.Show(LANG.GetTextoLang("sMsgCerrarApp"), Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             e.Cancel = True
         End If
 
@@ -158,7 +158,7 @@ Partial Public Class frmMain
 
     Private Sub frmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
-        ' Reached only after the close was confirmed above.
+        ' Reached only after the close was confirmed or forced above.
         frmLogin.Close()
 
     End Sub

@@ -80,6 +80,46 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub J3_FechaDeInicioDeLosDias01a09SobreviveAGuardarYReleer()
+        Dim clave As String = mdlEncrypt.cryptclue(New Date(2026, 12, 5, 9, 7, 3).ToString, "pkji")
+        Global.Main.My.Settings.KeyDate = clave
+        Global.Main.My.Settings.Save()
+        Global.Main.My.Settings.Reload()
+        Assert.Equal(clave, Global.Main.My.Settings.KeyDate)
+    End Sub
+
+    <Fact>
+    Public Sub J3_PruebaTerminadaCierraLaAplicacionSinPreguntar()
+        TestBD.Conectar()
+        LANG.CargarIdioma()
+        Global.Main.My.Settings.Key = mdlEncrypt.GenerarClave()
+        Global.Main.My.Settings.KeyDate = mdlEncrypt.cryptclue(Now.AddDays(-35).ToString, "pkji")
+        Global.Main.My.Settings.ContraKey = ""
+        Dim login As frmLogin = Global.Main.My.Forms.frmLogin
+        login.Show()
+        login.tbIdUsuario.Text = "admin"
+        login.tbPassword.Text = "admin"
+        ' The licence form is closed as soon as it shows; its question is answered OK.
+        Dim avisos As List(Of String)
+        Using reloj As New Timer With {.Interval = 100}
+            AddHandler reloj.Tick, Sub()
+                                       Dim licencia = Application.OpenForms.OfType(Of frmLicencia)().FirstOrDefault(Function(f) f.Visible)
+                                       If licencia Is Nothing Then Exit Sub
+                                       reloj.Stop()
+                                       licencia.Close()
+                                   End Sub
+            reloj.Start()
+            avisos = Mensajes(Sub()
+                                  login.btnLogin.PerformClick()
+                                  Application.DoEvents()
+                              End Sub)
+        End Using
+        Assert.Equal({Texto("sMsgFinDemo")}, avisos)
+        Assert.Empty(Application.OpenForms.OfType(Of frmMain)())
+        Assert.True(login.IsDisposed)
+    End Sub
+
+    <Fact>
     Public Sub J18_AltaModificacionYBajaDeAdministradores()
         TestBD.Conectar()
         LANG.CargarIdioma()

@@ -58,8 +58,11 @@ Namespace My
             End Set
         End Property
 
+        'Stored as XML: Mono trims a plain string setting's leading and trailing white space (such as
+        'a no-break space) when it reads user.config back.
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SettingsSerializeAsAttribute(Global.System.Configuration.SettingsSerializeAs.Xml),  _
          Global.System.Configuration.DefaultSettingValueAttribute("")>  _
         Public Property KeyDate() As String
             Get
