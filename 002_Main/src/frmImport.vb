@@ -208,7 +208,7 @@ Public Class frmImport
 
     ''' <summary>
     ''' Inserts each row of dtExcel into the table, the mapped columns only, and returns how many
-    ''' rows went in. A row the database refuses is left out.
+    ''' rows went in. A row the database refuses is left out, and so is an employee whose code exists.
     ''' </summary>
     Friend Function Importar() As Integer
         Dim lColumnas As New List(Of String)
@@ -217,17 +217,20 @@ Public Class frmImport
         Dim sSQL As String
         Dim params As Hashtable
         Dim nImportados As Integer = 0
+        Dim sColCodigo As String = ""
 
         For Each kv As KeyValuePair(Of String, String) In dicMapeo
             If dtExcel.Columns.Contains(kv.Key) Then
                 sCampos &= If(sCampos = "", "", ", ") & kv.Value
                 sValores &= If(sValores = "", "", ", ") & "@p" & lColumnas.Count
                 lColumnas.Add(kv.Key)
+                If UCase(sTabla) = "TB_USER" AndAlso UCase(kv.Value) = "SUSERID" Then sColCodigo = kv.Key
             End If
         Next
         sSQL = "INSERT INTO " & sTabla & " (" & sCampos & ") VALUES (" & sValores & ")"
 
         For Each oRw As DataRow In dtExcel.Rows
+            If sColCodigo <> "" AndAlso Usuarios.ExisteCodigoUsuario(oRw(sColCodigo).ToString, "-1") Then Continue For
             params = New Hashtable
             For n As Integer = 0 To lColumnas.Count - 1
                 params("@p" & n) = oRw(lColumnas(n))

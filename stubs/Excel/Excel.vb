@@ -235,10 +235,11 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
+        ' As Excel's Value, a date-formatted cell gives a Date (Value2 would give the serial number).
         Private Shared Function Leer(c As ICell) As Object
             Select Case c.CellType
                 Case CellType.String : Return c.StringCellValue
-                Case CellType.Numeric : Return c.NumericCellValue
+                Case CellType.Numeric : Return If(DateUtil.IsCellDateFormatted(c), CObj(c.DateCellValue), c.NumericCellValue)
                 Case CellType.Boolean : Return c.BooleanCellValue
                 Case Else : Return Nothing
             End Select

@@ -16,11 +16,16 @@ Public Class ExportImportTests
     Private Shared Function HacerExcel(ParamArray filas As Object()()) As String
         Dim libro As New HSSFWorkbook
         Dim hoja As ISheet = libro.CreateSheet("Hoja1")
+        Dim fecha As ICellStyle = libro.CreateCellStyle()
+        fecha.DataFormat = libro.CreateDataFormat().GetFormat("dd/mm/yyyy")
         For f As Integer = 0 To filas.Length - 1
             Dim fila As IRow = hoja.CreateRow(f)
             For c As Integer = 0 To filas(f).Length - 1
                 If TypeOf filas(f)(c) Is String Then
                     fila.CreateCell(c).SetCellValue(CStr(filas(f)(c)))
+                ElseIf TypeOf filas(f)(c) Is Date Then
+                    fila.CreateCell(c).SetCellValue(CDate(filas(f)(c)))
+                    fila.GetCell(c).CellStyle = fecha
                 Else
                     fila.CreateCell(c).SetCellValue(CDbl(filas(f)(c)))
                 End If
@@ -68,21 +73,28 @@ Public Class ExportImportTests
         Dim marca As String = Now.ToString("HHmmssfff")
         Dim config As String = "basic " & marca
         Try
-            ' The codes are numbers, as typed in Excel; the third column is mapped and then cleared.
+            ' The codes are numbers and the start dates date cells, as typed in Excel; the third column is mapped and then cleared.
             Dim imp As New frmImport("TB_USER", "Usuarios")
             imp.Show()
             Assert.Contains("susername", imp.dtCampos.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("COLUMN_NAME")).ToLower))
-            imp.CargarExcel(HacerExcel({"Código", "Nombre", "Notas"}, {1601, "Ana J16 " & marca, "x"}, {1602, "Luis J16 " & marca, "y"}))
+            imp.CargarExcel(HacerExcel({"Código", "Nombre", "Notas", "Alta"}, {1601, "Ana J16 " & marca, "x", #2/1/2026#}, {1602, "Luis J16 " & marca, "y", #2/2/2026#}))
             Assert.Equal(2, imp.dtExcel.Rows.Count)
             imp.asignarColumna("Código", "suserid")
             imp.asignarColumna("Nombre", "susername")
             imp.asignarColumna("Notas", "observaciones")
             imp.asignarColumna("Notas", "")
+            imp.asignarColumna("Alta", "nstartdate")
             Assert.False(imp.existeNombreConfig("TB_USER", config))
             imp.GuardarConfig(config)
             Assert.Equal(2, imp.Importar())
             Assert.Equal("1601", Usuario("Ana J16 " & marca)("sUserID"))
+            Assert.Equal(#2/1/2026#, Usuario("Ana J16 " & marca)("nStartDate"))
+            Assert.Equal(#2/2/2026#, Usuario("Luis J16 " & marca)("nStartDate"))
             Assert.True(IsDBNull(Usuario("Luis J16 " & marca)("observaciones")))
+
+            ' The same file again: its codes exist, nothing goes in.
+            Assert.Equal(0, imp.Importar())
+            Assert.Equal(2, myADO.getSQL("SELECT * FROM TB_USER WHERE sUserName LIKE @nombre", myADO.tBDLista.CynoLin, New Collections.Hashtable From {{"@nombre", "% J16 " & marca}}).Rows.Count)
             imp.Close()
 
             ' Saving under a name that exists for the table asks first; No keeps the dialog open.
