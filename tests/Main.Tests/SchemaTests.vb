@@ -30,7 +30,8 @@ Public Class SchemaTests
     <Fact>
     Public Sub ElSetupSeCargaDosVecesSinDuplicarFilas()
         For i As Integer = 1 To 2
-            Dim p As Diagnostics.Process = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("bash", IO.Path.Combine(Raiz(), "002_Main", "sql", "setup.sh")) With {.UseShellExecute = False})
+            ' Main's stand-in (stubs/Process) takes the framework's Process name here: reach the real one by reflection.
+            Dim p As Object = GetType(Diagnostics.ProcessStartInfo).Assembly.GetType("System.Diagnostics.Process").GetMethod("Start", {GetType(Diagnostics.ProcessStartInfo)}).Invoke(Nothing, {New Diagnostics.ProcessStartInfo("bash", IO.Path.Combine(Raiz(), "002_Main", "sql", "setup.sh")) With {.UseShellExecute = False}})
             p.WaitForExit()
             Assert.Equal(0, p.ExitCode)
         Next

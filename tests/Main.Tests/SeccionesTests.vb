@@ -1,6 +1,6 @@
 ''' <summary>
 ''' J4 main window, J5 employees, J6 departments, J7 devices, J17 / J20 settings, J22 help, J23 about,
-''' J25 demo database: through frmMain as the login leaves it.
+''' J25 demo database, J27 web links: through frmMain as the login leaves it.
 ''' </summary>
 Public Class SeccionesTests
     Implements IDisposable
@@ -343,6 +343,28 @@ Public Class SeccionesTests
         Assert.DoesNotContain("", {main.ProductName, main.Copyright, main.CompanyName})
         Assert.NotEqual("Main", main.ProductName)
         Mensajes(Sub() principal.Close(), DialogResult.Yes)
+    End Sub
+
+    <Fact>
+    Public Sub J27_EnlaceDeAcercaDeLlegaAlNavegador()
+        ' xdg-open hands the address to $BROWSER: here a script that writes it to a file.
+        Dim carpeta = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Dim recibido = IO.Path.Combine(carpeta, "url")
+        IO.File.WriteAllText(IO.Path.Combine(carpeta, "navegador"), "echo ""$1"" > " & recibido & ".tmp && mv " & recibido & ".tmp " & recibido)
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & IO.Path.Combine(carpeta, "navegador"))
+        Try
+            Using acerca As New frmAcercaDe
+                Invocar(acerca, "lklbSoporteRemoto_LinkClicked")
+            End Using
+            Dim hasta = Now.AddSeconds(10)
+            Do Until IO.File.Exists(recibido) OrElse Now > hasta
+                Threading.Thread.Sleep(100)
+            Loop
+            Assert.Equal("http://www.soporte.example/ISL_Light_Client.exe" & vbLf, IO.File.ReadAllText(recibido))
+        Finally
+            Environment.SetEnvironmentVariable("BROWSER", Nothing)
+            IO.Directory.Delete(carpeta, True)
+        End Try
     End Sub
 
     <Fact>

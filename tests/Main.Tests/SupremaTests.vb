@@ -137,7 +137,7 @@ Public Class SupremaTests
             Dim antes = ProcesosBioStar()
             Assert.Empty(TestBD.Mensajes(Sub() principal.tsbBiostar.PerformClick()))
             Dim nuevo As Integer = ProcesosBioStar().Except(antes).Single()
-            Process.GetProcessById(nuevo).Kill()
+            Interaction.Shell("kill -9 " & nuevo, AppWinStyle.Hide, True)
 
             ConfigAPP.ejecutableBiostar = "/no/existe/BioStar.exe"
             Assert.Equal({LANG.GetTextoLang("sMsgErrorOpenBiostar")}, TestBD.Mensajes(Sub() principal.tsbBiostar.PerformClick()))
