@@ -93,8 +93,8 @@ Public Class frmCalendario
   End Sub
 
   ''' <summary>
-  ''' A year with no rows is replaced by the latest stored year. With an empty table, that
-  ''' conversion throws.
+  ''' A year with no rows is replaced by the latest stored year. With no calendar at all the grid
+  ''' stays empty.
   ''' </summary>
   Public Sub cargarGrid(anyo As Integer, Optional nDeptId As Integer = -1, Optional nUserId As Integer = -1)
     Dim ImgCol As New DataGridViewImageColumn()
@@ -104,7 +104,8 @@ Public Class frmCalendario
     Dim frmMain As frmMain
 
     If Not Calendarios.ExisteCalendarioAño(anyo) Then
-      anyo = Convert.ToInt32(Calendarios.CargarCalendarioGeneral.Rows(0)(0))
+      Dim dtGeneral As DataTable = Calendarios.CargarCalendarioGeneral
+      If dtGeneral.Rows.Count > 0 Then anyo = Convert.ToInt32(dtGeneral.Rows(0)(0))
     End If
 
     bBindingGrid = True
@@ -132,14 +133,16 @@ Public Class frmCalendario
 
 
     ' The inherited filter is reapplied so an active search survives the reload. If it leaves no
-    ' rows, Rows(0) throws.
+    ' rows, the tag is left as it was.
     dvGrid.RowFilter = sFiltroGrid
-    dgvCalendario.Tag = dgvCalendario.Rows(0).Cells(gCols.PK1).Value.ToString & "|" & _
+    If dgvCalendario.Rows.Count > 0 Then
+      dgvCalendario.Tag = dgvCalendario.Rows(0).Cells(gCols.PK1).Value.ToString & "|" & _
                     dgvCalendario.Rows(0).Cells(gCols.PK2).Value.ToString & "|" & _
                     dgvCalendario.Rows(0).Cells(gCols.Nivel).Value.ToString
+    End If
 
     ' CellMouseDown clears this tag, so after any click the title no longer names a department.
-    If Not frmMain.tvMnuIzq.Tag Is Nothing Then
+    If Not frmMain.tvMnuIzq.Tag Is Nothing And Not dgvCalendario.Tag Is Nothing Then
       If frmMain.tvMnuIzq.Tag.ToString = "1" Then
         Dim dtDeptNombre As DataTable = Departamentos.CargarNombrePorPK(CStr(nDeptId))
 
@@ -153,6 +156,8 @@ Public Class frmCalendario
     ' CellFormatting keeps skipping.
     bBindingGrid = False
     bCargasteCalendariHasta = False
+    ' Mono makes new columns each time DataSource is set, so the style is applied again.
+    estiloGrid()
 
   End Sub
 

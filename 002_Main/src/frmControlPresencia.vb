@@ -166,6 +166,8 @@ Public Class frmControlPresencia
                 estiloSaldo()
                 calcularHorasTotales()
         End Select
+        ' Mono makes new columns each time DataSource is set, so the style is applied again.
+        estiloGrid()
 
     End Sub
     Private Function crearFiltroGrid() As String
@@ -400,6 +402,8 @@ Public Class frmControlPresencia
         Else
             modoCP = modosCP.informe
             btnImprimir.Visible = True
+            ' Mono does not move a hidden anchored button with its panel, so it is lined up again with btnInforme.
+            btnImprimir.Left = btnInforme.Left
             lbCaptionForm.Text = LANG.GetTextoLang("titControlPresencia") & " - " & LANG.GetTextoLang("lbInforme")
             btnInforme.Text = LANG.GetTextoLang("btnMarcajes")
             dgvMarcajes.ContextMenuStrip = Nothing

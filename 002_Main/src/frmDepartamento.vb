@@ -36,6 +36,8 @@ Public Class frmDepartamento
 
         dtDept = Departamentos.CargarNombreDepartamentos
         dgvDepartamento.DataSource = dtDept
+        ' Mono makes new columns each time DataSource is set, so the style is applied again.
+        estiloGridDept()
     End Sub
 
     Private Sub estiloGridDept()

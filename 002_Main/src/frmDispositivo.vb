@@ -58,6 +58,8 @@ Public Class frmDispositivo
         dgvDispositivos.DataSource = dvGrid 'se añade aqui porque con Fill no visualiza el grid
         ' Reapplied after each reload so the user's current name filter survives a refresh.
         dvGrid.RowFilter = sFiltroGrid
+        ' Mono makes new columns each time DataSource is set, so the style is applied again.
+        estiloGrid()
     End Sub
 
     Public Sub AddEntradasDiccFiltro()

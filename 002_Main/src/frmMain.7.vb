@@ -44,11 +44,11 @@ Partial Public Class frmMain
 
     habilitarLinkLabels()
 
-    ' A later click reuses the kept form, refreshing its language and focusing it. The first click
+    ' A later click reuses the kept form, refreshing its language and activating it. The first click
     ' creates it as an MDI child that fills the client area.
     If Not fUsuarios Is Nothing Then
       fUsuarios.iniLang()
-      fUsuarios.Focus()
+      fUsuarios.Activate()
     Else
       fUsuarios = New frmUsuarios
       fUsuarios.MdiParent = Me
@@ -94,7 +94,7 @@ Partial Public Class frmMain
       ' On reuse, the device grid is reloaded with -1 before the language refresh.
       fDispositivo.cargarGrid(-1)
       fDispositivo.iniLang()
-      fDispositivo.Focus()
+      fDispositivo.Activate()
     Else
       fDispositivo = New frmDispositivo
       fDispositivo.MdiParent = Me
@@ -126,7 +126,7 @@ Partial Public Class frmMain
 
     If Not fTurnos Is Nothing Then
       fTurnos.iniLang()
-      fTurnos.Focus()
+      fTurnos.Activate()
     Else
       fTurnos = New frmTurnos
       fTurnos.MdiParent = Me
@@ -156,12 +156,17 @@ Partial Public Class frmMain
 
     habilitarLinkLabels()
 
+    ' With no calendar at all the section opens anew, so its Load asks again to create this year's.
+    If Not fCalendario Is Nothing AndAlso Calendarios.CargarCalendarioGeneral.Rows.Count = 0 Then
+      fCalendario.Close()
+      fCalendario = Nothing
+    End If
     If Not fCalendario Is Nothing Then
       ' On reuse, the calendar grid is reloaded for the current year, with -1 for the other two
       ' arguments.
       fCalendario.cargarGrid(System.DateTime.Now.Year, -1, -1)
       fCalendario.iniLang()
-      fCalendario.Focus()
+      fCalendario.Activate()
     Else
       fCalendario = New frmCalendario
       fCalendario.MdiParent = Me
@@ -195,7 +200,7 @@ Partial Public Class frmMain
       fControlPresencia.iniLang()
       ' On reuse, the combos are reloaded after the language refresh.
       fControlPresencia.cargarCombos()
-      fControlPresencia.Focus()
+      fControlPresencia.Activate()
     Else
       fControlPresencia = New frmControlPresencia
       fControlPresencia.MdiParent = Me

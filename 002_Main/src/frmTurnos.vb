@@ -62,6 +62,8 @@ Public Class frmTurnos
         ' The current filter is re-applied after rebinding, so a reload keeps the rows the user
         ' had filtered.
         dvGrid.RowFilter = sFiltroGrid
+        ' Mono makes new columns each time DataSource is set, so the style is applied again.
+        estiloGrid()
     End Sub
     Public Sub AddEntradasDiccFiltro()
         Dim regCampo As frmContainerGrid.stCampoFiltro = Nothing

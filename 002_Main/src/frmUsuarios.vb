@@ -95,6 +95,8 @@ Public Class frmUsuarios
         dvGrid = Usuarios.CargarGridUsuarios.DefaultView
         dgvUsuarios.DataSource = dvGrid
         dvGrid.RowFilter = sFiltroGrid
+        ' Mono makes new columns each time DataSource is set, so the style is applied again.
+        estiloGrid()
     End Sub
 
     ''' <summary>

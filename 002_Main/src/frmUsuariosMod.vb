@@ -115,8 +115,10 @@ Public Class frmUsuariosMod
                     Me.dtpFechaAlta.Value = Me.tbStartDate.Text
                 End If
 
+                ' Mono does not tick the leave date's check box when its Value is set.
                 If Me.tbEndDate.Text <> "" Then
                     Me.dtpFechaBaja.Value = Me.tbEndDate.Text
+                    Me.dtpFechaBaja.Checked = True
                 End If
 
                 ' TITULO del formulario
@@ -138,6 +140,13 @@ Public Class frmUsuariosMod
                     ' the conversion fails.
                     Me.dtpFechaAlta.Value = New Date(1970, 1, 1).AddSeconds(Me.tbStartDate.Text)
                     Me.dtpFechaBaja.Value = New Date(1970, 1, 1).AddSeconds(Me.tbEndDate.Text)
+                Else
+                    ' As in edit mode, the stored dates.
+                    If Me.tbStartDate.Text <> "" Then Me.dtpFechaAlta.Value = Me.tbStartDate.Text
+                    If Me.tbEndDate.Text <> "" Then
+                        Me.dtpFechaBaja.Value = Me.tbEndDate.Text
+                        Me.dtpFechaBaja.Checked = True
+                    End If
                 End If
 
                 ' Forzamos la situación de readonly

@@ -206,6 +206,53 @@ Public Class SeccionesTests
     End Sub
 
     <Fact>
+    Public Sub J4_LaRejillaConservaSusColumnasAlRecargar()
+        Dim principal = AbrirPrincipal(Aplicacion.roles.administrador)
+        Dim cabeceras = Function() String.Join("|", principal.fUsuarios.dgvUsuarios.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
+        Dim alAbrir As String = cabeceras()
+        principal.fUsuarios.cargarGrid()
+        Assert.Equal(alAbrir, cabeceras())
+        Mensajes(Sub() principal.Close(), DialogResult.Yes)
+    End Sub
+
+    <Fact>
+    Public Sub J5_GuardarSinCambiosConservaLaFechaDeBajaYLaProrrata()
+        TestBD.Conectar()
+        LANG.CargarIdioma()
+        Dim codigo As String = "B" & Now.ToString("HHmmssfff")
+        myADO.RunSQL("INSERT INTO TB_USER (sUserID, sUserName, nStartDate, nEndDate) VALUES (@c, @c, '20250101', '20311130')", myADO.tBDLista.CynoLin, New Collections.Hashtable From {{"@c", codigo}})
+        Dim p As New Collections.Hashtable From {{"@id", CInt(Empleado(codigo)("nUserIdn"))}}
+        myADO.RunSQL("INSERT INTO CALENDARIO_USUARIOS (codUsu, Anyo, nDiasVac) VALUES (@id, 2031, 30)", myADO.tBDLista.CynoLin, p)
+        Try
+            Dim edicion As New frmUsuariosMod(BDInterfazLink.Modo.Edicion, p("@id").ToString)
+            edicion.Show()
+            edicion.btGuardar.Focus()
+            Assert.Equal({LANG.GetTextoLang("sMsgRegAct")}, Mensajes(Sub() edicion.btGuardar.PerformClick()))
+            Assert.Equal(#11/30/2031#, CDate(Empleado(codigo)("nEndDate")))
+            Assert.Equal(30, CInt(myADO.getSQL("SELECT nDiasVac FROM CALENDARIO_USUARIOS WHERE codUsu = @id", myADO.tBDLista.CynoLin, p).Rows(0)(0)))
+        Finally
+            myADO.RunSQL("DELETE FROM CALENDARIO_USUARIOS WHERE codUsu = @id", myADO.tBDLista.CynoLin, p)
+            myADO.RunSQL("DELETE FROM TB_USER WHERE nUserIdn = @id", myADO.tBDLista.CynoLin, p)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J10_SinNingunCalendarioCancelarDejaLaVentanaPrincipal()
+        Dim principal = AbrirPrincipal(Aplicacion.roles.administrador)
+        Assert.Equal(0, Calendarios.CargarCalendarioGeneral.Rows.Count)
+        ' Opening Calendario again asks again.
+        For vez As Integer = 1 To 2
+            ConDialogo(Of frmCalendarioMod)(
+                Sub() Assert.Equal({LANG.GetTextoLang("sMsgFalloCal")}, Mensajes(Sub() principal.btnMnuAccion4.PerformClick())),
+                Sub(f) f.btCancelar.PerformClick())
+            Assert.True(principal.Visible)
+        Next
+        principal.btnMnuAccion1.PerformClick()
+        Assert.Equal(LANG.GetTextoLang("tndUsuario"), principal.tvMnuIzq.Nodes(0).Text)
+        Mensajes(Sub() principal.Close(), DialogResult.Yes)
+    End Sub
+
+    <Fact>
     Public Sub J6_DepartamentosDesdeElEmpleado()
         Dim principal = AbrirPrincipal(Aplicacion.roles.administrador)
         Dim nombre As String = "Dept " & Now.ToString("HHmmssfff")
