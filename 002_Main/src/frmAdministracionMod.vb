@@ -60,7 +60,7 @@ Public Class frmAdministracionMod
             descripcion = LANG.GetTextoLang(fila(comboAdmin.descripcion))
             cmbNivelAdmin.Items.Add(New ValueDescriptionPair(p(comboAdmin.privilege), descripcion))
         Next
-        cmbNivelAdmin.SelectedIndex = 0
+        cmbNivelAdmin.SelectedIndex = If(tbPrivilege.Text = "", 0, CInt(tbPrivilege.Text) - 1)
     End Sub
 
     Private Function validaForm() As Boolean

@@ -243,4 +243,8 @@ Public Class frmConfigBD
         TimerInstanciasSQL.Stop()
         cargarInstanciasSQL()
     End Sub
+
+    Private Sub btnRefreshServers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefreshServers.Click
+        cargarInstanciasSQL()
+    End Sub
 End Class

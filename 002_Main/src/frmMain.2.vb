@@ -176,6 +176,12 @@ Partial Public Class frmMain
             lklbAccion1.Enabled = False
             pbAccion1.Enabled = False
         End If
+        If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
+            pbAccion1.Enabled = False
+            lklbAccion1.Enabled = False
+            pbAccion3.Enabled = False
+            lklbAccion3.Enabled = False
+        End If
         'Cargamos la ayuda correspondiente
         Aplicacion.seccionAyuda = 8
         Aplicacion.subSeccionAyuda = 14
@@ -265,10 +271,10 @@ Partial Public Class frmMain
     Private Sub tsbConfiguracion_Click(sender As System.Object, e As System.EventArgs) Handles tsbConfiguracion.Click
         Dim formularioConfig As New frmConfiguracion
         formularioConfig.ShowDialog()
-        If formularioConfig.bIdioma Then
+        If formularioConfig.bIdioma Or formularioConfig.bConfiguracionSuprema Then
             DeseleccionarTodos()
-            ' A language change reruns the whole setup so that every text is reloaded. That setup
-            ' also builds a new users child form.
+            ' A language or input mode change reruns the whole setup so that every text and the
+            ' toolbar are reloaded. That setup also builds a new users child form.
             ini()
         End If
         ' After an import, only an attendance form that is already open is reloaded.

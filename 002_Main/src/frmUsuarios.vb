@@ -188,6 +188,10 @@ Public Class frmUsuarios
         frmParent.pbAccion2.Enabled = True
         frmParent.lklbAccion3.Enabled = True
         frmParent.pbAccion3.Enabled = True
+        frmParent.lklbAccion4.Enabled = True
+        frmParent.pbAccion4.Enabled = True
+        frmParent.lklbAccion5.Enabled = True
+        frmParent.pbAccion5.Enabled = True
     End Sub
 
     ''' <summary>
@@ -252,6 +256,8 @@ Public Class frmUsuarios
 
         ' Clicks on the header row are ignored.
         If e.RowIndex = -1 Then Exit Sub
+
+        habilitaLinkLabels()
 
         ' The action links live on frmMain, so this form has to be hosted inside a frmMain.
         Dim frmParent As frmMain = Me.ParentForm

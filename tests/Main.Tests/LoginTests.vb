@@ -142,10 +142,12 @@ Public Class LoginTests
 
         Dim modificacion As New frmAdministracionMod(1, usuario)
         modificacion.Show()
+        Assert.Equal(1, modificacion.cmbNivelAdmin.SelectedIndex)
         modificacion.tbPassword.Text = "nueva"
         modificacion.tbPassword2.Text = "nueva"
         Assert.Equal({Texto("sMsgRegAct")}, Mensajes(Sub() modificacion.btOK.PerformClick()))
         Assert.True(Admin.ComprobarLoginPass(usuario, Admin.getMD5("nueva")))
+        Assert.Equal(2, Admin.cargarRol(usuario))
 
         Dim config As New frmConfiguracion
         Mensajes(Sub() config.Show())
