@@ -134,20 +134,21 @@ Public Class LoginTests
         alta.tbPassword2.Text = "dos"
         Assert.Equal({Texto("sMsgPassword")}, Mensajes(Sub() alta.btOK.PerformClick()))
         alta.tbPassword2.Text = "uno"
-        alta.cmbNivelAdmin.SelectedIndex = 1
+        alta.cmbNivelAdmin.SelectedIndex = 2
         Assert.Equal({Texto("sMsgRegAdd")}, Mensajes(Sub() alta.btOK.PerformClick()))
         Assert.True(Admin.ComprobarLoginPass(usuario, Admin.getMD5("uno")))
-        Assert.Equal(2, Admin.cargarRol(usuario))
+        Assert.Equal(Aplicacion.roles.gestor, CType(Admin.cargarRol(usuario), Aplicacion.roles))
         Assert.Equal("ES", Idioma.cargarIdiomaUsuario(usuario))
 
         Dim modificacion As New frmAdministracionMod(1, usuario)
         modificacion.Show()
-        Assert.Equal(1, modificacion.cmbNivelAdmin.SelectedIndex)
+        ' A Gestor account opens as Gestor and stays one when only its password changes.
+        Assert.Equal(2, modificacion.cmbNivelAdmin.SelectedIndex)
         modificacion.tbPassword.Text = "nueva"
         modificacion.tbPassword2.Text = "nueva"
         Assert.Equal({Texto("sMsgRegAct")}, Mensajes(Sub() modificacion.btOK.PerformClick()))
         Assert.True(Admin.ComprobarLoginPass(usuario, Admin.getMD5("nueva")))
-        Assert.Equal(2, Admin.cargarRol(usuario))
+        Assert.Equal(Aplicacion.roles.gestor, CType(Admin.cargarRol(usuario), Aplicacion.roles))
 
         Dim config As New frmConfiguracion
         Mensajes(Sub() config.Show())
