@@ -176,12 +176,7 @@ Partial Public Class frmMain
             lklbAccion1.Enabled = False
             pbAccion1.Enabled = False
         End If
-        If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
-            pbAccion1.Enabled = False
-            lklbAccion1.Enabled = False
-            pbAccion3.Enabled = False
-            lklbAccion3.Enabled = False
-        End If
+        bloquearCargaPersonalSuprema()
         'Cargamos la ayuda correspondiente
         Aplicacion.seccionAyuda = 8
         Aplicacion.subSeccionAyuda = 14

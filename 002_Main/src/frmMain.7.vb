@@ -65,13 +65,7 @@ Partial Public Class frmMain
     SetTreeview(seccionActiva)
     CrearLinkLabels(seccionActiva)
 
-    'Utilizando la interfaz Suprema no se podrá acceder a la carga del personal, ya que de ésto se encarga el portal Web
-    If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
-      pbAccion1.Enabled = False
-      lklbAccion1.Enabled = False
-      pbAccion3.Enabled = False
-      lklbAccion3.Enabled = False
-    End If
+    bloquearCargaPersonalSuprema()
 
     DeseleccionarTodos()
     ' All buttons are cleared first, so only the clicked one stays marked as selected.
@@ -225,6 +219,16 @@ Partial Public Class frmMain
   End Sub
 
   '-------------------------------------------------------------------------------------------------------
+
+  'Utilizando la interfaz Suprema no se podrá acceder a la carga del personal, ya que de ésto se encarga el portal Web
+  Private Sub bloquearCargaPersonalSuprema()
+    If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
+      pbAccion1.Enabled = False
+      lklbAccion1.Enabled = False
+      pbAccion3.Enabled = False
+      lklbAccion3.Enabled = False
+    End If
+  End Sub
 
   Private Sub DeseleccionarTodos()
     Dim ctl As Control
