@@ -32,7 +32,7 @@ Public Class tbBD
 
     Public Property ValueFiltroBD() As String
         Get
-            Return Replace(Text, "'", "'''")
+            Return Replace(Text, "'", "''")
         End Get
         Set(ByVal Value As String)
             Text = Value
