@@ -28,8 +28,8 @@ Module BDInterfazLink
     End Enum
 
     ''' <summary>
-    ''' Primary-key column name. It is looked up only while empty, so later calls reuse the first
-    ''' name found.
+    ''' Primary-key column name. CrearDiccCamposBD empties it, so each form's own key is looked up
+    ''' once and the nested containers reuse it.
     ''' </summary>
     Dim l As String
 
@@ -123,8 +123,7 @@ Module BDInterfazLink
             ' container are not collected.
             If TypeOf objeto Is TabPage Then  'Si es un TabPage llamamos de nuevo al recursivo para rellenar el diccCamposBD recursiva con las tabPages dentro de tabControl
                 RellenarDiccCamposBD(form, objeto)
-            End If
-            If TypeOf objeto Is Panel Then   'Si es un Panel llamamos de nuevo al recursivo para rellenar el diccCamposBD con los controles del Panel
+            ElseIf TypeOf objeto Is Panel Then   'Si es un Panel llamamos de nuevo al recursivo para rellenar el diccCamposBD con los controles del Panel
                 RellenarDiccCamposBD(form, objeto)
             End If
             If TypeOf objeto Is GroupBox Then    'Si es un GroupBox llamamos de nuevo al recursivo para rellenar el diccCamposBD con los controles del GroupBox
@@ -144,6 +143,7 @@ Module BDInterfazLink
         ' dicc is shared at module level. The returned dictionary is the same instance and is
         ' emptied by the next call, so finish with it first.
         dicc.Clear()
+        l = ""
         RellenarDiccCamposBD(form, control)
         Return dicc
     End Function
@@ -214,9 +214,8 @@ Module BDInterfazLink
             If TypeOf objeto Is chkBD Then
                 Dim chk As chkBD = DirectCast(objeto, chkBD)
                 If Not chk.BDCampo Is Nothing Then
-                    ' The text is converted to Boolean. "True" and "False" work, but a NULL column
-                    ' gives "", which cannot convert and throws.
-                    chk.Checked = dt.Rows(0)(chk.BDCampo).ToString
+                    ' The value is converted to Boolean, and a NULL column leaves the box unchecked.
+                    chk.Checked = tools.NZERO(dt.Rows(0)(chk.BDCampo))
                 End If
             End If
 
@@ -282,14 +281,14 @@ Module BDInterfazLink
         End Select
 
         For Each objeto As Control In coll
-            ' Only GroupBox is recursed into. Buttons and grids are disabled in read-only mode and
-            ' enabled otherwise.
+            ' GroupBox and Panel are recursed into. Buttons and grids are disabled in read-only mode
+            ' and enabled otherwise.
             If TypeOf objeto Is tbBD Then
                 Dim tb As tbBD = DirectCast(objeto, tbBD)
                 tb.ReadOnly = bReadOnly
             End If
 
-            If TypeOf objeto Is GroupBox Then
+            If TypeOf objeto Is GroupBox Or TypeOf objeto Is Panel Then
                 ControlesReadOnly(form, bReadOnly, objeto) 'Si es un GroupBox llamamos de nuevo al recursivo para cambiar los tbText del gb
             End If
 
@@ -322,13 +321,16 @@ Module BDInterfazLink
                 coll = control.Controls
         End Select
 
-        ' There is no recursion, so only direct children are checked.
+        ' GroupBox and Panel children are checked as well.
         For Each objeto As Control In coll
             If TypeOf objeto Is tbBD Then
                 Dim tb As tbBD = CType(objeto, tbBD)
                 If tb.BDValorModificado Then
                     Return True
                 End If
+            End If
+            If (TypeOf objeto Is GroupBox Or TypeOf objeto Is Panel) AndAlso ControlesModificados(form, objeto) Then
+                Return True
             End If
 
 
@@ -391,6 +393,8 @@ Module BDInterfazLink
                     ' HH:mm:ss. SQL Server reads that form the same way under any language or
                     ' date-format setting.
                     Case tBDTipo.Fecha : sSQL &= "'" & Format(Convert.ToDateTime(tb.value), "yyyyMMdd HH:mm:ss") & "'"
+                    ' A chkBD value of 0 or 1 is written as a bare number.
+                    Case tBDTipo.Booleano : sSQL &= LiteralNumerico(tb.value)
                 End Select
             Else 'Caso en que el valor es null
                 sSQL &= "Null"
@@ -523,9 +527,8 @@ Module BDInterfazLink
         Dim ctrl As Control
         Dim tb As tbBD
 
-        ' Unlike ObtenerNombrePK, this searches only direct children, so tbPK must sit directly in
-        ' the collection.
-        ctrl = col.Find("tbPK", False)(0)
+        ' As in ObtenerNombrePK, every descendant is searched, so tbPK may sit inside a container.
+        ctrl = col.Find("tbPK", True)(0)
         tb = ctrl
         Return tb.BDTipo
     End Function
@@ -543,7 +546,7 @@ Module BDInterfazLink
         Dim ctrl As Control
         Dim tb As tbBD
 
-        ctrl = col.Find("tbPK", False)(0)
+        ctrl = col.Find("tbPK", True)(0)
         tb = ctrl
         Return tb.Text
     End Function

@@ -21,7 +21,7 @@ Public Class Calendarios
         Parameters.Add("@nUserId", nUserId)
 
         If BDConexion = myADO.tBDLista.Biostar Then
-            Parameters.Add("@BDConexion", "[Biostar].[dbo].")
+            Parameters.Add("@BDConexion", "[" + ConfigBD.BDBiostar + "].[dbo].")
         ElseIf BDConexion = myADO.tBDLista.CynoLin Then
             Parameters.Add("@BDConexion", "[" + ConfigBD.BDCynoLin + "].[dbo].")
         End If

@@ -48,7 +48,7 @@ Public Class ControlPresencia
         ejecutarSPCalculaHoras(sCodUser, nDepartmentIdn, fechaD, fechaH)
 
         If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
-            bd = "[BioStar].[dbo]."
+            bd = "[" & ConfigBD.BDBiostar & "].[dbo]."
         Else
             bd = ""
         End If
@@ -116,14 +116,22 @@ Public Class ControlPresencia
     Public Shared Function CargarReportViewer(ByVal sCodUser As String, ByVal nDepartmentIdn As String, ByVal fechaD As DateTime, ByVal fechaH As DateTime, ByVal sFiltro As String) As DataTable
         Dim rdoDatos As DataTable
         Dim SQL As String
+        Dim bd As String
 
         ejecutarSPCalculaHoras(sCodUser, nDepartmentIdn, fechaD, fechaH)
 
+        ' As in CargarGridInforme: the report table is the program's own, and in Suprema mode the
+        ' employees are the reader's.
+        If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
+            bd = "[" & ConfigBD.BDBiostar & "].[dbo]."
+        Else
+            bd = ""
+        End If
 
         SQL = "SELECT CodUsuario, inf.CodIncidencia, u.sUserName as Nombre, LEFT(DATENAME(weekday, Fecha),3) + ', ' + CONVERT(varchar,Fecha, 103) AS Fecha, CONVERT(varchar, Entrada, 108) AS Entrada"
         SQL = SQL & ", CONVERT(varchar, Salida, 108) AS Salida, Horas, Fuera, Saldo, l." & LANG.LangApp & " AS TextoIncidencia"
         SQL = SQL & ",TotalHorasTrabajadas,TotalHorasFuera,TotalSaldo"
-        SQL = SQL & " FROM tb_event_log_informe inf LEFT JOIN tb_user u ON inf.CodUsuario = u.nUserIdn"
+        SQL = SQL & " FROM tb_event_log_informe inf LEFT JOIN " & bd & "tb_user u ON inf.CodUsuario = u.nUserIdn"
         SQL = SQL & " LEFT JOIN Incidencias inc ON inf.CodIncidencia = inc.CodIncidencia"
         SQL = SQL & " LEFT JOIN LANG L ON inc.Incidencia=L.cod"
 
@@ -131,7 +139,7 @@ Public Class ControlPresencia
             SQL = SQL & " WHERE (" & sFiltro & ")"
         End If
 
-        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.Biostar)
+        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.CynoLin)
 
         Return (rdoDatos)
 

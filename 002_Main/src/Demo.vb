@@ -22,12 +22,12 @@ Public Class Demo
             Exit Sub
         End If
 
-        InsertarMarcaje(codUsuario, fecha & " 8:00:00", "1")
-        InsertarMarcaje(codUsuario, fecha & " 9:15:00", "2")
-        InsertarMarcaje(codUsuario, fecha & " 9:30:00", "1")
-        InsertarMarcaje(codUsuario, fecha & " 14:10:00", "2")
-        InsertarMarcaje(codUsuario, fecha & " 15:15:00", "1")
-        InsertarMarcaje(codUsuario, fecha & " 17:40:00", "2")
+        InsertarMarcaje(codUsuario, sFechaSQL & " 08:00:00", "1")
+        InsertarMarcaje(codUsuario, sFechaSQL & " 09:15:00", "2")
+        InsertarMarcaje(codUsuario, sFechaSQL & " 09:30:00", "1")
+        InsertarMarcaje(codUsuario, sFechaSQL & " 14:10:00", "2")
+        InsertarMarcaje(codUsuario, sFechaSQL & " 15:15:00", "1")
+        InsertarMarcaje(codUsuario, sFechaSQL & " 17:40:00", "2")
     End Sub
 
     Private Shared Function InsertarMarcaje(ByVal codUsuario As String, ByVal sFecha As String, ByVal codTipoMarcaje As String) As Boolean
@@ -45,8 +45,9 @@ Public Class Demo
 
         SQL = "SELECT 1 FROM TB_EVENT_LOG_D2"
         SQL = SQL & " WHERE FECHA>='" & fecha & " 00:00:00' AND FECHA<='" & fecha & " 23:59:00'"
+        SQL = SQL & " AND codUsuario = @codUsuario"
 
-        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.CynoLin)
+        rdoDatos = myADO.getSQL(SQL, myADO.tBDLista.CynoLin, New Hashtable From {{"@codUsuario", CInt(codUsuario)}})
 
         Return (rdoDatos.Rows.Count >= 1)
     End Function

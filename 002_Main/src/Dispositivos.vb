@@ -5,7 +5,7 @@ Public Class Dispositivos
         strSQL = "SELECT id,nombre, incluir"
         strSQL += " FROM DISPOSITIVOS"
         strSQL += " WHERE tipo = " & tipo
-        Return (myADO.getSQL(strSQL, myADO.tBDLista.Biostar))
+        Return (myADO.getSQL(strSQL, myADO.tBDLista.CynoLin))
     End Function
 
     Public Shared Function cargarGridDispositivos(Optional ByVal tipo As Integer = -1, Optional ByVal tipo2 As Integer = -1) As DataTable

@@ -74,6 +74,11 @@ Module mail
         Catch s As Exception
             sMessage = s.Message
             enviarMail = False
+        Finally
+            ' The attachments first: that closes the attached file (Mono's MailMessage.Dispose does not).
+            Message.Attachments.Dispose()
+            Message.Dispose()
+            Smtp_Server.Dispose()
         End Try
     End Function
 End Module

@@ -119,8 +119,9 @@ Public Class frmAyuda
 
     Private Sub buscar(ByVal valor As String)
         ' Quotes are doubled so the typed text stays inside the RowFilter string literal, e.g.
-        ' "l'hora" becomes "l''hora".
-        valor = valor.Replace("'", "''")
+        ' "l'hora" becomes "l''hora", and LIKE's wildcards and brackets are bracketed so they match
+        ' as typed.
+        valor = System.Text.RegularExpressions.Regex.Replace(valor.Replace("'", "''"), "[\[\]*%]", "[$0]")
         ' For any other language the previous filter is kept.
         Select Case LANG.LangApp
             Case "ES"

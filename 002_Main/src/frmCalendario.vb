@@ -52,6 +52,7 @@ Public Class frmCalendario
       cargarGrid(Now.Year)
       estiloGrid()
       cargarMenuContextual()
+      AddEntradasDiccFiltro()
 
     Else
       cargarGrid(Now.Year)

@@ -193,6 +193,7 @@ Public Class frmConfigBD
     End Sub
 
     Private Sub tbTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+    cmbServidores.TextChanged, _
     tbBDBiostar.TextChanged, _
     tbBDCynoLin.TextChanged, _
     tbUsuario.TextChanged, _
@@ -222,7 +223,8 @@ Public Class frmConfigBD
         'LLenar Combobox
         cmbServidores.Items.Clear()
         For Each fila As DataRow In tabla.Rows
-            cmbServidores.Items.Add(fila("ServerName") & "\" & fila("InstanceName"))
+            ' A default instance has no name and is reached by the server name alone.
+            cmbServidores.Items.Add(fila("ServerName") & If(TypeOf (fila("InstanceName")) Is DBNull, "", "\" & fila("InstanceName")))
             If Not (TypeOf (fila("InstanceName")) Is DBNull) Then
                 ' If several rows match InstanciaDefault, the last one wins.
                 If fila("InstanceName") = ConfigBD.InstanciaDefault Then

@@ -47,8 +47,8 @@ Public Class frmContainerGrid
 
     Private Sub tbFiltro_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbFiltro.TextChanged
         ' Quotes are doubled so the text can sit inside a quoted RowFilter literal, e.g. O'Neil
-        ' becomes O''Neil.
-        Dim sTexto As String = tbFiltro.Text.Replace("'", "''")
+        ' becomes O''Neil, and LIKE's wildcards and brackets are bracketed so they match as typed.
+        Dim sTexto As String = System.Text.RegularExpressions.Regex.Replace(tbFiltro.Text.Replace("'", "''"), "[\[\]*%]", "[$0]")
         Dim sFiltro As String = ""
         For Each mCampo As KeyValuePair(Of String, stCampoFiltro) In diccFiltroGrid
             ' Fields are joined with OR, so a row shows if any field matches.
@@ -58,11 +58,11 @@ Public Class frmContainerGrid
             Select Case mCampo.Value.TipoCampo
                 Case myADO.tBDTipo.Numérico
                     Dim dNumero As Double
-                    ' A number field only joins in when the whole text parses as an
-                    ' invariant-culture number. Otherwise "1 = 0" keeps the OR chain valid while
+                    ' A number field only joins in, as an equality, when the whole text parses as
+                    ' an invariant-culture number. Otherwise "1 = 0" keeps the OR chain valid while
                     ' matching nothing.
                     If Double.TryParse(tbFiltro.Text, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, dNumero) Then
-                        sFiltro += mCampo.Value.NombreCampo & " LIKE " & dNumero.ToString(System.Globalization.CultureInfo.InvariantCulture)
+                        sFiltro += mCampo.Value.NombreCampo & " = " & dNumero.ToString(System.Globalization.CultureInfo.InvariantCulture)
                     Else
                         sFiltro += "1 = 0"
                     End If

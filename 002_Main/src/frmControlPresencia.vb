@@ -449,6 +449,8 @@ Public Class frmControlPresencia
     Private Sub dgvMarcajes_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvMarcajes.CellDoubleClick
 
         If modoCP <> modosCP.marcaje Then Exit Sub
+        ' As with the editing keys, the gestor role cannot change clock-ins.
+        If Rol = roles.gestor Then Exit Sub
 
         If e.RowIndex = -1 Then Exit Sub
         Dim idPK As String = dgvMarcajes.Rows(e.RowIndex).Cells(gColsMarcaje.Id).Value
@@ -472,6 +474,7 @@ Public Class frmControlPresencia
     Private Sub tsmiAñadirGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAñadir.Click
 
         If modoCP <> modosCP.marcaje Then Exit Sub
+        If Rol = roles.gestor Then Exit Sub
 
         'Estraemos el código del usuario
         Dim codUser As Integer
@@ -494,6 +497,7 @@ Public Class frmControlPresencia
     Private Sub tsmiEditarGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiEditar.Click
 
         If modoCP <> modosCP.marcaje Then Exit Sub
+        If Rol = roles.gestor Then Exit Sub
         ' selectedRow is indexed below, so an empty grid must stop here.
         If dgvMarcajes.Rows.Count = 0 Then Exit Sub
 
@@ -509,6 +513,7 @@ Public Class frmControlPresencia
     Private Sub tsmiBorrarGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiEliminar.Click
 
         If modoCP <> modosCP.marcaje Then Exit Sub
+        If Rol = roles.gestor Then Exit Sub
         If dgvMarcajes.Rows.Count = 0 Then Exit Sub
 
         Dim idPK As String = dgvMarcajes.Rows(selectedRow).Cells(gColsMarcaje.Id).Value

@@ -50,6 +50,7 @@ Public Class frmDepartamento
         Dim mDPTO As New frmDepartamentoMod(2)
 
         mDPTO.ShowDialog()
+        mDPTO.Dispose()
         cargarGridDept()
     End Sub
 
@@ -57,6 +58,7 @@ Public Class frmDepartamento
         Dim mDPTO As New frmDepartamentoMod(1, sPK)
 
         mDPTO.ShowDialog()
+        mDPTO.Dispose()
         cargarGridDept()
     End Sub
 
@@ -81,6 +83,7 @@ Public Class frmDepartamento
 
             cargarGridDept()
         End If
+        mDPTO.Dispose()
     End Sub
 
     Private Sub btCerrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCerrar.Click

@@ -134,6 +134,7 @@ Public Class frmDispositivo
             End If
             Cursor = Cursors.WaitCursor
             frmErr.ShowDialog()
+            frmErr.Dispose()
             Cursor = Cursors.Default
             ' The grid reloads after the dialog closes, whatever the user did in it.
             cargarGrid()

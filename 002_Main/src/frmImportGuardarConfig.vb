@@ -24,21 +24,22 @@ Public Class frmImportGuardarConfig
     End Sub
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
-        Dim oImp As New frmImport("", "")
-        If validaForm() Then
-            ' If the name already exists for this table, the user must confirm replacing it. No
-            ' keeps the dialog open and leaves sNombre unchanged.
-            If oImp.existeNombreConfig(sTabla, tbNombre.Text) Then
-                If MessageBox.Show(LANG.GetTextoLang("sMsgReemplazarArchivo"), APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = System.Windows.Forms.DialogResult.No Then
-                    Exit Sub
+        Using oImp As New frmImport("", "")
+            If validaForm() Then
+                ' If the name already exists for this table, the user must confirm replacing it. No
+                ' keeps the dialog open and leaves sNombre unchanged.
+                If oImp.existeNombreConfig(sTabla, tbNombre.Text) Then
+                    If MessageBox.Show(LANG.GetTextoLang("sMsgReemplazarArchivo"), APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = System.Windows.Forms.DialogResult.No Then
+                        Exit Sub
+                    End If
                 End If
+
+
+                sNombre = tbNombre.Text
+                iCodFinal = 1
+                Me.Close()
             End If
-
-
-            sNombre = tbNombre.Text
-            iCodFinal = 1
-            Me.Close()
-        End If
+        End Using
     End Sub
 
     Private Sub btnCancelar_Click(sender As Object, e As EventArgs) Handles btnCancelar.Click

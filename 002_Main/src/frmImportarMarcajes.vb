@@ -24,11 +24,13 @@ Public Class frmImportarMarcajes
 
         desde = Format(dtpDesde.Value, "yyyyMMdd") & " " & nudHoraDesde.Value & ":" & nudMinDesde.Value & ":00"
         hasta = Format(dtpHasta.Value, "yyyyMMdd") & " 23:59:59"
+        ' A range that ends today ends now, so the next import takes the rest of the day.
+        If dtpHasta.Value.Date = Today Then hasta = Format(Now, "yyyyMMdd HH:mm:ss")
 
         ImportarMarcajes(desde, hasta)
 
-        ' Saved only after ImportarMarcajes returns. It always ends at 23:59:59, so the next load
-        ' offers 23:59.
+        ' Saved only after ImportarMarcajes returns: the end of the range imported, so the next
+        ' load offers that moment.
         Config.FechaUltimaImportacion = hasta
 
         Me.Close()

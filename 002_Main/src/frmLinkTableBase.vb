@@ -69,11 +69,11 @@ Public Class frmLinkTableBase
     End Function
 
     Public Function InsertarRegistro(Optional ByRef control As Control = Nothing, Optional ByVal BDConexion As myADO.tBDLista = myADO.tBDLista.Biostar) As Boolean
-        BDInterfazLink.InsertarRegistro(Me, Me.TABLA, control, BDConexion)
+        Return BDInterfazLink.InsertarRegistro(Me, Me.TABLA, control, BDConexion)
     End Function
 
     Public Function ActualizarRegistroPorPK(Optional ByRef control As Control = Nothing, Optional ByVal BDConexion As myADO.tBDLista = myADO.tBDLista.Biostar) As Boolean
-        BDInterfazLink.ActualizarRegistroPorPK(Me, Me.TABLA, control, BDConexion)
+        Return BDInterfazLink.ActualizarRegistroPorPK(Me, Me.TABLA, control, BDConexion)
     End Function
 
     Public Function BorrarRegistroPorPK(ByVal valPK As String, Optional ByRef control As Control = Nothing, Optional ByVal BDConexion As myADO.tBDLista = myADO.tBDLista.Biostar) As Boolean

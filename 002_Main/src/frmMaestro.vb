@@ -12,6 +12,8 @@ Public Class frmMaestro
 		' Llamada necesaria para el diseñador.
 		InitializeComponent()
 		sQueryName = psQueryName
+        ' The query (a table or view) of that name is what the grid shows.
+        Datos = myADO.getTable(psQueryName)
 
 		' Agregue cualquier inicialización después de la llamada a InitializeComponent().
 
@@ -50,8 +52,8 @@ Public Class frmMaestro
             Exit Sub
         End If
 		rowMaestro = e.RowIndex
-        ' The first column of Datos is taken as the record key.
-        pkMaestro = Datos.Rows(e.RowIndex).Item(0).ToString
+        ' The first column of the clicked row, in the grid's own order, is taken as the record key.
+        pkMaestro = dgv.Rows(e.RowIndex).Cells(0).Value.ToString
 		Close()
 	End Sub
 

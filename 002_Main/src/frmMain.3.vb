@@ -45,7 +45,7 @@ Partial Public Class frmMain
                 ElseIf Not fDispositivo.selectedItem Is Nothing Then
                     nroControlador = CInt(fDispositivo.selectedItem.Split("|")(0))
                     sId = fDispositivo.selectedItem.Split("|")(1)
-                    fUsuarios.selectedItem = Nothing
+                    fDispositivo.selectedItem = Nothing
                 Else
                     MessageBox.Show(LANG.GetTextoLang("sMsgErrorEditar"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
@@ -81,6 +81,9 @@ Partial Public Class frmMain
                         ' level 2.
                         Case "User"
                             f = New frmCalendarioMod(Modo.Nuevo, CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(Convert.ToInt32(sID.ToString.Split(":")(3))), CStr(2))
+                        ' The root, as in the tree menu's add: the company calendar of the current year.
+                        Case LANG.GetTextoLang("tndCalendario")
+                            f = New frmCalendarioMod(Modo.Nuevo, CStr(-1), CStr(Now.Year), CStr(0))
                     End Select
                     tvMnuIzq.Tag = Nothing
                 ElseIf Not fCalendario.dgvCalendario.Tag Is Nothing Then
@@ -259,10 +262,10 @@ Partial Public Class frmMain
                 f.ShowDialog()
                 Me.Cursor = Cursors.Default
                 ' A cancelled dialog skips the refresh. After a save, the grid reloads the year
-                ' held in the grid tag, not the current year.
+                ' held in the grid tag, or the current year while the grid holds none.
                 If f.DialogResult <> DialogResult.Cancel Then
                     SetTreeview(3)
-                    fCalendario.cargarGrid(CInt(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1)), -1, -1)
+                    fCalendario.cargarGrid(If(fCalendario.dgvCalendario.Tag Is Nothing, Now.Year, CInt(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1))), -1, -1)
                 End If
             Case 4
                 ' Each import covers the time from the previous import up to now, so repeated

@@ -162,6 +162,7 @@ Partial Public Class frmMain
             Case Is = 0
                 Dim fExport As New frmExport("TB_USER", LANG.GetTextoLang("frmUsuarios"))
                 fExport.ShowDialog()
+                fExport.Dispose()
                 Me.Cursor = Cursors.Default
             Case Is = 2
                 ' There is no Try/Finally, so an exception from crearHorarioTurnos leaves the wait
@@ -173,6 +174,7 @@ Partial Public Class frmMain
             Case Is = 3
                 Dim fCalRPT As New frmCalendariosRpt(2)
                 fCalRPT.ShowDialog()
+                fCalRPT.Dispose()
         End Select
     End Sub
 
@@ -181,6 +183,7 @@ Partial Public Class frmMain
             Case Is = 0
                 Dim fImport As New frmImport("TB_USER", LANG.GetTextoLang("frmUsuarios"))
                 fImport.ShowDialog()
+                fImport.Dispose()
                 Me.Cursor = Cursors.Default
                 ' Reloads the grid and tree after the import dialog, whatever its result.
                 fUsuarios.cargarGrid()

@@ -98,8 +98,8 @@ Partial Public Class frmMain
         For Each dtr As DataRow In dta.Rows
 
             ' The page break before row 39 is added only when the lower block exists and there are
-            ' more than 15 shifts.
-            If dta.Rows.Count > 15 And blnExiste Then
+            ' more than 14 shifts, the ones the first page holds.
+            If dta.Rows.Count > 14 And blnExiste Then
                 m_xlHoja.HPageBreaks.Add(m_xlHoja.Range("A39"))
             End If
 

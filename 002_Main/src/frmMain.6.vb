@@ -348,6 +348,7 @@ Partial Public Class frmMain
                     ' once the dialog closes.
                     Me.Cursor = Cursors.WaitCursor
                     fTM.ShowDialog()
+                    fTM.Dispose()
                     Me.Cursor = Cursors.Default
                     ' Closing the dialog with its close box also gives Cancel, so only an explicit
                     ' non-Cancel result triggers the refresh.
@@ -409,6 +410,7 @@ Partial Public Class frmMain
 
                     Me.Cursor = Cursors.WaitCursor
                     fCM.ShowDialog()
+                    fCM.Dispose()
                     Me.Cursor = Cursors.Default
                     If fCM.DialogResult <> Windows.Forms.DialogResult.Cancel Then
                         SetTreeview(seccionActiva)

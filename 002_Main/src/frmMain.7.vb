@@ -293,8 +293,8 @@ Partial Public Class frmMain
         If Not tvMnuIzq.Tag Is Nothing Then
           ' The tree tag holds fields separated by "|", and the first field is a code whose parts
           ' are separated by ":". The calendar codes read here are "Anyo:year",
-          ' "Dept:department:year" and "User:user:…:year", with the year at index 3. A bare
-          ' "Calendario" adds a company calendar for the current year.
+          ' "Dept:department:year" and "User:user:…:year", with the year at index 3. The bare
+          ' root text adds a company calendar for the current year.
           Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
           Dim sCodigo As String = sValue(0)
           Dim sValue2 As String() = sCodigo.ToString.Split(":")
@@ -306,7 +306,7 @@ Partial Public Class frmMain
             fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Convert.ToInt32(sCodigo.ToString.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
           ElseIf Datos = "User" Then
             fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Convert.ToInt32(sCodigo.ToString.Split(":")(3)), Departamentos.Nivel.USUARIO)
-          ElseIf Datos = "Calendario" Then
+          ElseIf Datos = LANG.GetTextoLang("tndCalendario") Then
             fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, "-1", System.DateTime.Now.Year, Departamentos.Nivel.EMPRESA)
           End If
           ' The tag is cleared once read, so each selection serves one action. A second action
@@ -476,10 +476,10 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.Default
         If fCalendarioMod.DialogResult <> Windows.Forms.DialogResult.Cancel Then
           SetTreeview(Secciones.Calendario)
-          ' The reload year is read from the second "|" field of the calendar grid's tag, so that
-          ' tag must hold at least two fields, the second an integer year. The tree and grid are
-          ' refreshed only when the dialog was not cancelled.
-          fCalendario.cargarGrid(CInt(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1)), -1, -1)
+          ' The reload year is read from the second "|" field of the calendar grid's tag, the
+          ' current year while the grid holds none. The tree and grid are refreshed only when the
+          ' dialog was not cancelled.
+          fCalendario.cargarGrid(If(fCalendario.dgvCalendario.Tag Is Nothing, Now.Year, CInt(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1))), -1, -1)
         End If
 
       Case Secciones.ControlPresencia

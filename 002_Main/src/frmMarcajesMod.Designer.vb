@@ -107,7 +107,7 @@ Partial Class frmMarcajesMod
         'nudHora
         '
         Me.nudHora.Location = New System.Drawing.Point(299, 43)
-        Me.nudHora.Maximum = New Decimal(New Integer() {24, 0, 0, 0})
+        Me.nudHora.Maximum = New Decimal(New Integer() {23, 0, 0, 0})
         Me.nudHora.Name = "nudHora"
         Me.nudHora.Size = New System.Drawing.Size(35, 20)
         Me.nudHora.TabIndex = 1

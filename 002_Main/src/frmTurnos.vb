@@ -203,6 +203,7 @@ Public Class frmTurnos
 
         Me.Cursor = Cursors.WaitCursor
         formMod.ShowDialog()
+        formMod.Dispose()
         Me.Cursor = Cursors.Default
         ' A cancelled dialog leaves the grid and tree as they are.
         If formMod.DialogResult = DialogResult.Cancel Then Exit Sub
@@ -278,6 +279,7 @@ Public Class frmTurnos
         End If
         frmMod = New frmTurnosMod_BAK(Modo.Nuevo)
         frmMod.ShowDialog()
+        frmMod.Dispose()
         cargarGrid()
         Dim fMain As frmMain = Me.ParentForm
         fMain.SetTreeview(2)
@@ -286,7 +288,8 @@ Public Class frmTurnos
     Private Sub tsmiEditarGrid_Click(sender As Object, e As EventArgs) Handles tsmiEditarGrid.Click
         Dim fMod As frmTurnosMod_BAK
         ' Edit acts on selectedRow, which is set by selectIniItem or by the last mouse down, not
-        ' by the keyboard.
+        ' by the keyboard. A reload may have left it past the last row.
+        If selectedRow > dgvTurnos.Rows.Count - 1 Then Exit Sub
         Dim codigo As String = dgvTurnos.Rows(selectedRow).Cells(gCols.IdTurno).Value
         If codigo = "" Then Exit Sub
         If Aplicacion.Rol = Aplicacion.roles.gestor Then
@@ -301,6 +304,7 @@ Public Class frmTurnos
 
         Me.Cursor = Cursors.WaitCursor
         fMod.ShowDialog()
+        fMod.Dispose()
         Me.Cursor = Cursors.Default
         If fMod.DialogResult = DialogResult.Cancel Then Exit Sub
         cargarGrid()
@@ -320,6 +324,7 @@ Public Class frmTurnos
             MessageBox.Show("En la demo no se pueden borrar turnos.", Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
+        If selectedRow > dgvTurnos.Rows.Count - 1 Then Exit Sub
         fClave = dgvTurnos.Rows(selectedRow).Cells(gCols.IdTurno).Value.ToString
         Nombre = dgvTurnos.Rows(selectedRow).Cells(gCols.Nombre).Value.ToString
 

@@ -136,10 +136,10 @@ Public Class frmUsuariosMod
                 ' FECHA en segundos desde 1970
                 If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
                     ' Under Suprema, both date fields hold seconds since 1970. For example, 86400
-                    ' is one day after the start of 1970. These text values must be numeric, or
-                    ' the conversion fails.
-                    Me.dtpFechaAlta.Value = New Date(1970, 1, 1).AddSeconds(Me.tbStartDate.Text)
-                    Me.dtpFechaBaja.Value = New Date(1970, 1, 1).AddSeconds(Me.tbEndDate.Text)
+                    ' is one day after the start of 1970. A date not stored leaves its picker as
+                    ' it is.
+                    If Me.tbStartDate.Text <> "" Then Me.dtpFechaAlta.Value = New Date(1970, 1, 1).AddSeconds(Me.tbStartDate.Text)
+                    If Me.tbEndDate.Text <> "" Then Me.dtpFechaBaja.Value = New Date(1970, 1, 1).AddSeconds(Me.tbEndDate.Text)
                 Else
                     ' As in edit mode, the stored dates.
                     If Me.tbStartDate.Text <> "" Then Me.dtpFechaAlta.Value = Me.tbStartDate.Text

@@ -89,9 +89,12 @@ Public Class myADO
         oDa.SelectCommand = New SqlCommand(sSQL)
         oDa.SelectCommand.Connection = sqlConex
         oDs = New DataSet
-        ' If Fill throws, the close below is skipped and the exception reaches the caller.
-        oDa.Fill(oDs, "TABLA")
-        If Not bConexionPermanente Then CerrarConexion()
+        ' If Fill throws, the connection is still closed and the exception reaches the caller.
+        Try
+            oDa.Fill(oDs, "TABLA")
+        Finally
+            If Not bConexionPermanente Then CerrarConexion()
+        End Try
         getTable = oDs.Tables("TABLA")
     End Function
     Public Shared Function getSQL(ByVal sSQL As String, Optional ByVal BDConexion As tBDLista = tBDLista.Biostar, Optional ByVal params As Hashtable = Nothing) As DataTable
@@ -104,12 +107,15 @@ Public Class myADO
         oDa.SelectCommand.Connection = sqlConex
         AgregarParametros(oDa.SelectCommand, params)
         oDs = New DataSet
-        oDa.Fill(oDs, "TABLA")
-        If Not bConexionPermanente Then CerrarConexion()
+        Try
+            oDa.Fill(oDs, "TABLA")
+        Finally
+            If Not bConexionPermanente Then CerrarConexion()
+        End Try
         getSQL = oDs.Tables("TABLA")
     End Function
     Public Shared Function RunSQL(ByVal sSQL As String, Optional ByVal BDConexion As tBDLista = tBDLista.Biostar, Optional ByVal params As Hashtable = Nothing) As Boolean
-        ' Any failure is reported only as False. The close is skipped in that case.
+        ' Any failure is reported only as False, and the connection is closed in that case too.
         Try
             Dim sqlCmd As New SqlCommand
             If Not bConexionPermanente Then AbrirConexion(BDConexion)
@@ -119,6 +125,7 @@ Public Class myADO
             If Not bConexionPermanente Then CerrarConexion()
             RunSQL = True
         Catch ex As Exception
+            If Not bConexionPermanente Then CerrarConexion()
             RunSQL = False
         End Try
     End Function
@@ -137,8 +144,11 @@ Public Class myADO
         AgregarParametros(sqlCmd, params)
 
         oDa = New SqlDataAdapter(sqlCmd)
-        oDa.Fill(ds, "TABLA")
-        If Not bConexionPermanente Then CerrarConexion()
+        Try
+            oDa.Fill(ds, "TABLA")
+        Finally
+            If Not bConexionPermanente Then CerrarConexion()
+        End Try
 
         Return ds.Tables("TABLA")
     End Function
@@ -166,6 +176,7 @@ Public Class myADO
             If Not bConexionPermanente Then CerrarConexion()
             Return sKey
         Catch ex As Exception
+            If Not bConexionPermanente Then CerrarConexion()
             Return -1
         End Try
     End Function
@@ -182,6 +193,7 @@ Public Class myADO
             If Not bConexionPermanente Then CerrarConexion()
             Return obj
         Catch ex As Exception
+            If Not bConexionPermanente Then CerrarConexion()
             Return -1
         End Try
     End Function
@@ -202,9 +214,19 @@ Public Class myADO
         oSqlCmdUpdt.CommandText = sSQLUpdtCmd
         oSqlCmdUpdt.Parameters.AddRange(UpdateParam)
 
+        oSqlCmdIns.Connection = sqlConex
+        oSqlCmdIns.CommandText = sSQLInsertCmd
+        oSqlCmdIns.Parameters.AddRange(InsertParam)
+
+        oSqlCmdDelete.Connection = sqlConex
+        oSqlCmdDelete.CommandText = sSQLDeleteCmd
+        oSqlCmdDelete.Parameters.AddRange(DeleteParam)
+
         Dim da As New SqlDataAdapter
         da.SelectCommand = oSqlCmdSel
         da.UpdateCommand = oSqlCmdUpdt
+        da.InsertCommand = oSqlCmdIns
+        da.DeleteCommand = oSqlCmdDelete
         ' Closing here is harmless because the adapter opens a closed connection itself during
         ' Fill and Update.
         If Not bConexionPermanente Then CerrarConexion()

@@ -20,9 +20,9 @@ Module tools
         Return value
     End Function
     Public Function NZERO(ByVal value As Object, Optional ByVal valueIfNull As Integer = 0) As Object
-        ' Both DBNull and Nothing become 0. Other values keep their type.
-        If TypeOf value Is DBNull Then value = 0
-        If value Is Nothing Then value = 0
+        ' Both DBNull and Nothing become valueIfNull. Other values keep their type.
+        If TypeOf value Is DBNull Then value = valueIfNull
+        If value Is Nothing Then value = valueIfNull
         Return value
     End Function
     Function reemplazaCaracteresNoValidos(ByVal sCad As String) As String

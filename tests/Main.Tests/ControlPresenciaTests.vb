@@ -60,10 +60,11 @@ Public Class ControlPresenciaTests
         Dim alta As New frmMarcajesMod(2, emp)
         alta.Show()
         alta.dtpFecha.Value = New Date(2019, 1, 21)
-        alta.nudHora.Value = 9
+        ' The hour spinner at its top is the day's last hour.
+        alta.nudHora.Value = alta.nudHora.Maximum
         alta.nudMin.Value = 5
         alta.btGuardar.PerformClick()
-        Assert.Equal({"21/01/2019 09:05 1"}, Marcajes(emp))
+        Assert.Equal({"21/01/2019 23:05 1"}, Marcajes(emp))
 
         Dim id As String = myADO.getSQL("SELECT Id FROM TB_EVENT_LOG_D2 WHERE CodUsuario = " & emp, myADO.tBDLista.CynoLin).Rows(0)(0).ToString
         Dim edicion As New frmMarcajesMod(1, id)
@@ -73,7 +74,23 @@ Public Class ControlPresenciaTests
         edicion.nudMin.Value = 10
         edicion.cmbTipoMarcaje.SelectedValue = 2
         edicion.btGuardar.PerformClick()
-        Assert.Equal({"21/01/2019 09:10 2"}, Marcajes(emp))
+        Assert.Equal({"21/01/2019 23:10 2"}, Marcajes(emp))
+
+        ' The restricted role cannot delete it from Attendance's menu either.
+        Dim rol As Integer = Aplicacion.Rol
+        Dim f As frmControlPresencia = AbrirPresencia()
+        Try
+            Aplicacion.Rol = Aplicacion.roles.gestor
+            f.dtpDesde.Value = #1/21/2019#
+            f.cmbTrabajador.SelectedValue = emp
+            f.cargarGrid()
+            Assert.Equal(1, f.dgvMarcajes.Rows.Count)
+            Assert.Empty(TestBD.Mensajes(Sub() f.tsmiEliminar.PerformClick(), DialogResult.Yes))
+            Assert.Equal({"21/01/2019 23:10 2"}, Marcajes(emp))
+        Finally
+            Aplicacion.Rol = rol
+            f.MdiParent.Dispose()
+        End Try
 
         ' Deleting from Attendance (Delete key, menu) goes through the edit form by the row's id.
         Assert.True(New frmMarcajesMod(1, id).BorrarRegistroPorPK(id, Nothing, myADO.tBDLista.Biostar))
@@ -166,10 +183,21 @@ Public Class ControlPresenciaTests
         While ayer.DayOfWeek = DayOfWeek.Saturday Or ayer.DayOfWeek = DayOfWeek.Sunday
             ayer = ayer.AddDays(-1)
         End While
+        myADO.RunSQL("DELETE FROM TB_EVENT_LOG_D2 WHERE CodUsuario = @u AND Fecha >= @d AND Fecha < @d2", myADO.tBDLista.CynoLin,
+                     New Hashtable From {{"@u", empDemo}, {"@d", ayer}, {"@d2", ayer.AddDays(1)}})
+        ' Also on a machine whose own date format the server does not read (Hungarian: 2026. 12. 05.).
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("hu-HU")
+        Try
+            Demo.CrearMarcajesDemo()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+        Dim dia = Function() Marcajes(empDemo).Where(Function(m) m.StartsWith(ayer.ToString("dd/MM/yyyy"))).Select(Function(m) m.Substring(11))
+        Dim esperado = {"08:00 1", "09:15 2", "09:30 1", "14:10 2", "15:15 1", "17:40 2"}
+        Assert.Equal(esperado, dia())
         Demo.CrearMarcajesDemo()
-        Demo.CrearMarcajesDemo()
-        Dim dia = Marcajes(empDemo).Where(Function(m) m.StartsWith(ayer.ToString("dd/MM/yyyy"))).Select(Function(m) m.Substring(11))
-        Assert.Equal({"08:00 1", "09:15 2", "09:30 1", "14:10 2", "15:15 1", "17:40 2"}, dia)
+        Assert.Equal(esperado, dia())
     End Sub
 
 End Class

@@ -111,6 +111,18 @@ Public Class ExportImportTests
             otra.CargarConfig(config)
             Assert.Equal(1, otra.Importar())
             Assert.Equal("1603", Usuario("Eva J16 " & marca)("sUserID"))
+
+            ' The list of saved mappings, sorted by the user: the row clicked is the one chosen.
+            Dim guardadas As New DataTable
+            guardadas.Columns.Add("nombre")
+            guardadas.Columns.Add("columnas", GetType(Integer))
+            guardadas.Rows.Add("a " & config, 2)
+            guardadas.Rows.Add(config, 2)
+            Dim lista As New frmMaestro(LANG.GetTextoLang("titImportCargarConfig"), guardadas)
+            lista.Show()
+            lista.dgv.Sort(lista.dgv.Columns(0), ComponentModel.ListSortDirection.Descending)
+            GetType(frmMaestro).GetMethod("dgv_CellDoubleClick1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lista, {lista.dgv, New DataGridViewCellEventArgs(0, 0)})
+            Assert.Equal(config, frmMaestro.pkMaestro)
         Finally
             myADO.RunSQL("DELETE FROM TB_USER WHERE sUserName LIKE @nombre", myADO.tBDLista.CynoLin, New Collections.Hashtable From {{"@nombre", "% J16 " & marca}})
             myADO.RunSQL("DELETE FROM IMPORT_CONFIG WHERE nombre = @nombre", myADO.tBDLista.CynoLin, New Collections.Hashtable From {{"@nombre", config}})

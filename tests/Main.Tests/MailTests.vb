@@ -94,6 +94,13 @@ Public Class MailTests
         Assert.NotEqual("", mail.sMessage)
         Assert.Equal({mail.sMessage}, avisos)
         config.Close()
+
+        ' A mail with an attachment (the calendar report's) leaves the file free afterwards.
+        Dim adjunto As String = Path.GetTempFileName()
+        mail.enviarMail("remitente@prueba.local", "destino@prueba.local", "Calendario", "", adjunto)
+        Using libre As New FileStream(adjunto, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+        End Using
+        File.Delete(adjunto)
     End Sub
 
     ''' <summary>Answers one SMTP session and keeps every line the client sent.</summary>

@@ -104,6 +104,9 @@ Public Class SeccionesTests
         ' Calendars: on the root only "add", and only while this year has no calendar.
         principal.btnMnuAccion4.PerformClick()
         Assert.Equal({False, False, False}, ClicDerecho(principal, principal.tvMnuIzq.Nodes(0)))
+        ' There its "new calendar" link opens this year's company calendar.
+        Assert.True(principal.lklbAccion1.Enabled)
+        ConDialogo(Of frmCalendarioMod)(Sub() Invocar(principal, "lklbAccion1_LinkClicked"), Sub(f) Assert.Equal(Now.Year.ToString, f.tbAnyo.Text))
         If Not habiaCalendario Then Call New frmCalendarioMod(BDInterfazLink.Modo.Nuevo).borrarRegistro(Now.Year, -1, -1, 0)
 
         ' Exit asks first: No keeps the window, Yes closes it.
@@ -168,6 +171,9 @@ Public Class SeccionesTests
         ' The grid (reloaded by the link) and its filter.
         principal.fUsuarios.tbFiltro.Text = codigo
         Assert.Equal(nombre, principal.fUsuarios.dgvUsuarios.Rows.Cast(Of DataGridViewRow).Single().Cells(2).Value)
+        ' A bracket is looked for as typed.
+        principal.fUsuarios.tbFiltro.Text = "[" & codigo
+        Assert.Equal(0, principal.fUsuarios.dgvUsuarios.Rows.Count)
         principal.fUsuarios.tbFiltro.Text = ""
 
         ' Edit from the tree: a later start date prorates that year's holidays of the employee's calendar.

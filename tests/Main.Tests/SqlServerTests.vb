@@ -7,7 +7,7 @@ Public Class SqlServerTests
     Public Sub J1_SinBaseDeDatosElDialogoListaElServidorPruebaYGuarda()
         TestBD.Conectar()
         ConfigBD.Password = "otra"
-        Dim servidores As New List(Of String), sMal As String = "", bOkMal As Boolean, sBien As String = "", bOkBien As Boolean
+        Dim servidores As New List(Of String), sMal As String = "", bOkMal As Boolean, sBien As String = "", bOkBien As Boolean, bOkOtroServidor As Boolean
         Dim nEspera As Integer
         Dim reloj As New Timer With {.Interval = 100}
         AddHandler reloj.Tick, Sub()
@@ -26,6 +26,10 @@ Public Class SqlServerTests
                                    f.btnTest.PerformClick()
                                    sBien = f.tbEstadoConexion.Text
                                    bOkBien = f.btnOK.Enabled
+                                   ' Another server has to pass the test again before OK saves it.
+                                   f.cmbServidores.Text = "localhost"
+                                   bOkOtroServidor = f.btnOK.Enabled
+                                   f.btnTest.PerformClick()
                                    f.btnOK.PerformClick()
                                    ' Should OK not close it, the dialog ends here and the asserts below tell why.
                                    If f.Visible Then f.DialogResult = DialogResult.Cancel
@@ -35,11 +39,14 @@ Public Class SqlServerTests
         login.Show()
         reloj.Dispose()
 
-        Assert.Contains(Environment.MachineName & "\", servidores)
+        ' This machine's server is a default instance: its name alone.
+        Assert.Contains(Environment.MachineName, servidores)
         Assert.Contains("28P01", sMal)
         Assert.False(bOkMal)
         Assert.Equal("Conectado al servidor 127.0.0.1", sBien)
         Assert.True(bOkBien)
+        Assert.False(bOkOtroServidor)
+        Assert.Equal("localhost", ConfigBD.RutaBD)
         Assert.Equal("cynolin", ConfigBD.Password)
         Assert.Equal("Conectado al servidor", login.tbEstado.Text)
         Assert.True(login.btnLogin.Enabled)

@@ -93,6 +93,14 @@ Public Class SupremaTests
 
             ' The holiday proration of a calendar for this employee reads the same seconds.
             Assert.Equal(306 / 365, Calendarios.CalcularProrrata(2022, emp), 6)
+
+            ' An employee the reader keeps with no leave date opens too.
+            myADO.RunSQL("UPDATE [Biostar].[dbo].TB_USER SET nEndDate = NULL WHERE nUserIdn = @u", myADO.tBDLista.CynoLin, New Hashtable From {{"@u", emp}})
+            Dim sinBaja As New frmUsuariosMod(BDInterfazLink.Modo.Vista, emp.ToString)
+            sinBaja.Show()
+            Assert.Equal(New Date(2022, 3, 1), sinBaja.dtpFechaAlta.Value.Date)
+            Assert.True(sinBaja.tbNombre.ReadOnly)
+            TestBD.Mensajes(Sub() sinBaja.Close())
         Finally
             TestBD.Conectar()
             BorrarEmpleadoLector(emp)
@@ -117,6 +125,9 @@ Public Class SupremaTests
 
             Dim informe = ControlPresencia.CargarGridInforme(emp.ToString, "0", Dia, Dia).Select("codusuario = " & emp)
             Assert.Equal("9:30:00", informe.Single()("horas"))
+            ' The printed report: the program's report rows with the reader's employee names.
+            Dim impreso = ControlPresencia.CargarReportViewer(emp.ToString, "0", Dia, Dia, "CodUsuario = " & emp)
+            Assert.StartsWith("Suprema ", impreso.Rows.Cast(Of DataRow).Single()("Nombre"))
         Finally
             TestBD.Conectar()
             BorrarEmpleadoLector(emp)

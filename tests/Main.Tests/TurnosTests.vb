@@ -65,10 +65,21 @@ Public Class TurnosTests
         Assert.False(vista.btGuardar.Enabled)
         vista.btCancelar.PerformClick()
 
-        ' Delete as the grid, tree and link do.
-        Assert.True(Turnos.puedoBorrarTurno(CInt(id)))
-        Assert.True(New frmTurnosMod_BAK(BDInterfazLink.Modo.Nuevo).BorrarRegistroPorPK(id, Nothing, myADO.tBDLista.CynoLin))
+        ' Delete from the Shifts grid's menu, on the row found by its filter; the menu again on the
+        ' grid left empty does nothing.
+        Dim principal As New frmMain
+        Mensajes(Sub() principal.Show())
+        principal.btnMnuAccion3.PerformClick()
+        Dim turnos As frmTurnos = principal.fTurnos
+        turnos.tbFiltro.Text = nombre & " bis"
+        GetType(frmTurnos).GetMethod("dgvTurnos_CellMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(
+            turnos, {turnos.dgvTurnos, New DataGridViewCellMouseEventArgs(1, 0, 0, 0, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))})
+        Assert.Equal({LANG.GetTextoLang("sMsgBorrar") & " " & nombre & " bis?"}, Mensajes(Sub() turnos.tsmiBorrarGrid.PerformClick(), DialogResult.Yes))
         Assert.Null(LeerTurno(nombre & " bis"))
+        Assert.Equal(0, turnos.dgvTurnos.Rows.Count)
+        Assert.Empty(Mensajes(Sub() turnos.tsmiBorrarGrid.PerformClick()))
+        turnos.tsmiEditarGrid.PerformClick()
+        Mensajes(Sub() principal.Close(), DialogResult.Yes)
     End Sub
 
     <Fact>
