@@ -29,6 +29,7 @@ Public Class btnMnu
             If Value = False Then
                 BackgroundImage = My.Resources.btnOn
                 ForeColor = Color.FromArgb(35, 68, 111)
+                Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
             Else
                 BackgroundImage = My.Resources.btnSelected
                 ForeColor = Color.Black
