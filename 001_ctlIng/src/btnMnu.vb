@@ -29,11 +29,11 @@ Public Class btnMnu
             If Value = False Then
                 BackgroundImage = My.Resources.btnOn
                 ForeColor = Color.FromArgb(35, 68, 111)
-                Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+                Font = New Font(IfaceConfig.fntBtnMenuIzq, IfaceConfig.tamBtnMenuIzq, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
             Else
                 BackgroundImage = My.Resources.btnSelected
                 ForeColor = Color.Black
-                Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+                Font = New Font(IfaceConfig.fntBtnMenuIzq, IfaceConfig.tamBtnMenuIzq, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
             End If
         End Set
     End Property

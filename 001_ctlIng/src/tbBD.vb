@@ -4,15 +4,14 @@ Imports System.Drawing
 Public Class tbBD
     Inherits TextBox
     ''' <summary>
-    ''' These are untyped, so they hold boxed Colors. Both start as the initial BackColor, so focus
-    ''' shows no colour change until they are set.
+    ''' Both start as the initial BackColor, so focus shows no colour change until they are set.
     ''' </summary>
-    Private backColor_Enter, backColor_Leave
+    Private backColor_Enter, backColor_Leave As Color
 
 
     Public Property BackColorEnter() As System.Drawing.Color
         Get
-            Return CType(backColor_Enter, System.Drawing.Color)
+            Return backColor_Enter
         End Get
 
         Set(ByVal value As System.Drawing.Color)
@@ -22,7 +21,7 @@ Public Class tbBD
 
     Public Property BackColorLeave() As System.Drawing.Color
         Get
-            Return CType(backColor_Leave, System.Drawing.Color)
+            Return backColor_Leave
         End Get
 
         Set(ByVal value As System.Drawing.Color)
@@ -138,13 +137,13 @@ Public Class tbBD
 
   
 
-    Private Sub txtOver_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub tbBD_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
         ' Read-only boxes keep their colour when focus enters or leaves.
         If [ReadOnly] = True Then Exit Sub
         BackColor = backColor_Enter
     End Sub
 
-    Private Sub txtOver_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Leave
+    Private Sub tbBD_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Leave
         If [ReadOnly] = True Then Exit Sub
         BackColor = backColor_Leave
     End Sub
