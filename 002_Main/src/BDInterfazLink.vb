@@ -1,7 +1,6 @@
 Imports System.Globalization
 Imports System.Windows
 Imports System.Windows.Forms
-Imports myADO
 Imports ctlIng
 
 ''' <summary>
@@ -31,7 +30,7 @@ Module BDInterfazLink
     ''' Primary-key column name. CrearDiccCamposBD empties it, so each form's own key is looked up
     ''' once and the nested containers reuse it.
     ''' </summary>
-    Dim l As String
+    Dim sNombrePK As String
 
     ''' <summary>
     ''' Diccionario con la configuración de la tabla (campos, tipos, valores)
@@ -53,8 +52,8 @@ Module BDInterfazLink
             col = control.Controls
         End If
 
-        If l = "" Then
-            l = ObtenerNombrePK(form, control)
+        If sNombrePK = "" Then
+            sNombrePK = ObtenerNombrePK(form, control)
         End If
 
         For Each objeto As Control In col
@@ -65,7 +64,7 @@ Module BDInterfazLink
                     ' A text box is collected when the user changed it, when it is the key column,
                     ' or when its column rejects NULL. Other unchanged boxes are left out, so an
                     ' INSERT omits their columns and an UPDATE does not touch them.
-                    If tb.BDValorModificado Or tb.BDCampo = l Or tb.BDAllowNull = False Then
+                    If tb.BDValorModificado Or tb.BDCampo = sNombrePK Or tb.BDAllowNull = False Then
                         Dim nValueBDCampo As tBD
                         ' Order matters here. Edited or non-empty text wins, then the default
                         ' value for NOT NULL columns, then the marker "NULL". The SQL builders
@@ -143,7 +142,7 @@ Module BDInterfazLink
         ' dicc is shared at module level. The returned dictionary is the same instance and is
         ' emptied by the next call, so finish with it first.
         dicc.Clear()
-        l = ""
+        sNombrePK = ""
         RellenarDiccCamposBD(form, control)
         Return dicc
     End Function
@@ -257,7 +256,6 @@ Module BDInterfazLink
         For Each objeto As Control In coll
             ' There is no recursion here, so only direct children are cleared.
             If TypeOf objeto Is tbBD Then '§--INSERCIÓN-------------------------------------------------------------------------------
-                Dim tb As tbBD = DirectCast(objeto, tbBD)
                 objeto.Text = ""
             End If
         Next
@@ -504,13 +502,11 @@ Module BDInterfazLink
         End If
 
 
-        Dim ctrl As Control
         Dim tb As tbBD
 
         ' This searches all descendants, and the first match wins. No tbPK makes (0) throw
         ' IndexOutOfRangeException, and a tbPK that is not a tbBD fails the cast.
-        ctrl = col.Find("tbPK", True)(0)
-        tb = ctrl
+        tb = col.Find("tbPK", True)(0)
         Return tb.BDCampo
     End Function
 
@@ -524,12 +520,10 @@ Module BDInterfazLink
             col = control.Controls
         End If
 
-        Dim ctrl As Control
         Dim tb As tbBD
 
         ' As in ObtenerNombrePK, every descendant is searched, so tbPK may sit inside a container.
-        ctrl = col.Find("tbPK", True)(0)
-        tb = ctrl
+        tb = col.Find("tbPK", True)(0)
         Return tb.BDTipo
     End Function
 
@@ -543,11 +537,9 @@ Module BDInterfazLink
             col = control.Controls
         End If
 
-        Dim ctrl As Control
         Dim tb As tbBD
 
-        ctrl = col.Find("tbPK", True)(0)
-        tb = ctrl
+        tb = col.Find("tbPK", True)(0)
         Return tb.Text
     End Function
 

@@ -215,7 +215,7 @@ Public Class Calendarios
         Dim FechaAltaUser As Date
         Dim FechaBajaUser As Date
         Dim nDiasUser As Integer
-        Dim nAnyo As Integer = 365
+        Dim nDiasAnyo As Integer = 365
         Dim SQL As String
         Dim rdoDatos As DataTable
 
@@ -223,7 +223,7 @@ Public Class Calendarios
         FechaFinAnyo = New Date(anyo, 12, 31)
 
         If Date.IsLeapYear(anyo) Then
-            nAnyo = nAnyo + 1
+            nDiasAnyo = nDiasAnyo + 1
         End If
 
         SQL = "SELECT * FROM TB_USER"
@@ -247,7 +247,7 @@ Public Class Calendarios
 
         nDiasUser = FechaBajaUser.DayOfYear - FechaAltaUser.DayOfYear + 1
 
-        Return nDiasUser / nAnyo
+        Return nDiasUser / nDiasAnyo
     End Function
 
     Public Shared Function ObtenerDiasVacacionesUser(ByVal anyo As Integer, ByVal userId As Integer) As Integer

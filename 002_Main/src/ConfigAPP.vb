@@ -1,5 +1,3 @@
-Imports System.Net.Mime.MediaTypeNames
-
 Module ConfigAPP
 
     Enum eConfigInput

@@ -68,7 +68,6 @@ Public Class ControlPresencia
         Dim Desde As String
         Dim Hasta As String
         Dim rdoDatos As DataTable
-        Dim Parent As String
         Dim i As Integer
 
         If sCodUser = "-1" Then
@@ -93,8 +92,7 @@ Public Class ControlPresencia
         myADO.ReturnDataTableStoreProcedure("calculahoras", parametros, myADO.tBDLista.CynoLin)
 
         If sCodUser = "" And nDepartmentIdn <> "" Then
-            Parent = nDepartmentIdn
-            rdoDatos = Departamentos.cargarArbolDept(Parent)
+            rdoDatos = Departamentos.cargarArbolDept(nDepartmentIdn)
             For i = 0 To (rdoDatos.Rows.Count - 1)
                 parametros.Clear()
                 parametros.Add("@CodUs", sCodUser)

@@ -43,16 +43,16 @@ Public Class Departamentos
         Dim rdoDatos As DataTable
         Dim SQL As String
         Dim nDepth As Integer
-        Dim ddd As DataColumn
+        Dim columna As DataColumn
         Dim Fila As DataRow
         Dim Item As Integer
 
         If dtArbol Is Nothing Then
             dtArbol = New DataTable
-            ddd = New DataColumn("nDepartmentIdn")
-            dtArbol.Columns.Add(ddd)
-            ddd = New DataColumn("sName")
-            dtArbol.Columns.Add(ddd)
+            columna = New DataColumn("nDepartmentIdn")
+            dtArbol.Columns.Add(columna)
+            columna = New DataColumn("sName")
+            dtArbol.Columns.Add(columna)
         End If
 
         SQL = "SELECT * FROM TB_USER_DEPT"

@@ -14,16 +14,16 @@ Public Class Dispositivos
         Dim strSQL As String
         strSQL = "SELECT D.id, codigo, DT.tipo, nombre"
         strSQL += " FROM DISPOSITIVOS D LEFT JOIN DISPOSITIVOS_TIPO DT ON D.tipo = DT.id"
-        strSQL += " WHERE D.tipo = " & 4
+        strSQL += " WHERE D.tipo = " & CInt(frmMain.tiposDispositivos.csv)
 
-        If tipo <> -1 And tipo <> 4 Then 'Se consulta -1, si es todos los tipos
+        If tipo <> -1 And tipo <> frmMain.tiposDispositivos.csv Then 'Se consulta -1, si es todos los tipos
             strSQL += " UNION"
             strSQL += " SELECT D.id, codigo, DT.tipo, nombre"
             strSQL += " FROM DISPOSITIVOS D LEFT JOIN DISPOSITIVOS_TIPO DT ON D.tipo = DT.id"
             strSQL += " WHERE D.tipo = " & tipo
         End If
 
-        If tipo2 <> -1 And tipo2 <> 4 Then 'Se consulta -1, si es todos los tipos
+        If tipo2 <> -1 And tipo2 <> frmMain.tiposDispositivos.csv Then 'Se consulta -1, si es todos los tipos
             strSQL += " UNION"
             strSQL += " SELECT D.id, codigo, DT.tipo, nombre"
             strSQL += " FROM DISPOSITIVOS D LEFT JOIN DISPOSITIVOS_TIPO DT ON D.tipo = DT.id"

@@ -163,7 +163,7 @@ Public Class myADO
 
 #Region "AGREGADO"
     Public Shared Function DCount(ByVal tabla As String, Optional ByVal BDConexion As tBDLista = tBDLista.Biostar) As String
-        Dim sKey As String
+        Dim sTotal As String
         Dim sqlCmd As SqlCommand
         Dim sSQL As String
 
@@ -172,9 +172,9 @@ Public Class myADO
             sSQL = "SELECT COUNT(*) FROM " & tabla
             sqlCmd = New SqlCommand(sSQL, sqlConex)
             ' The count comes back as text, e.g. "42". A failure returns "-1".
-            sKey = CStr(sqlCmd.ExecuteScalar)
+            sTotal = CStr(sqlCmd.ExecuteScalar)
             If Not bConexionPermanente Then CerrarConexion()
-            Return sKey
+            Return sTotal
         Catch ex As Exception
             If Not bConexionPermanente Then CerrarConexion()
             Return -1
