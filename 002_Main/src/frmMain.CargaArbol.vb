@@ -18,61 +18,60 @@ Partial Public Class frmMain
         tvMnuIzq.Nodes.Clear()
 
         Select Case type
-            Case 0       'Usuarios
+            Case Secciones.Usuario
                 dataTbl = Usuarios.CargarNombreUsuarios()
                 tvMnuIzq.ImageList = imglNodos
-                tvMnuIzq.ImageIndex = 0
-                tvMnuIzq.Nodes.Add(LANG.GetTextoLang("tndUsuario"), LANG.GetTextoLang("tndUsuario"), 0, 0)
+                tvMnuIzq.ImageIndex = imgNodos.Usuarios
+                tvMnuIzq.Nodes.Add(LANG.GetTextoLang("tndUsuario"), LANG.GetTextoLang("tndUsuario"), imgNodos.Usuarios, imgNodos.Usuarios)
                 tvMnuIzq.Nodes(0).Tag = LANG.GetTextoLang("tndUsuario")
 
                 ' i tracks the position of dataRow, so Rows(i) and dataRow are always the same
                 ' row.
                 Dim i As Integer = 0
                 For Each dataRow In dataTbl.Rows
-                    tvMnuIzq.Nodes(0).Nodes.Add(dataTbl.Rows(i).Item("nUserIdn").ToString(), dataRow("sUserName"), 1, 1)
+                    tvMnuIzq.Nodes(0).Nodes.Add(dataTbl.Rows(i).Item("nUserIdn").ToString(), dataRow("sUserName"), imgNodos.UsuarioItem, imgNodos.UsuarioItem)
                     ' The string indexer returns the first node with this key, so a repeated user
                     ' id sets the Tag on the earlier node.
                     tvMnuIzq.Nodes(0).Nodes(dataTbl.Rows(i).Item("nUserIdn").ToString()).Tag = dataTbl.Rows(i).Item("nUserIdn").ToString()
                     i += 1
                 Next
 
-            Case 1 'Tipos de Dispositivos
+            Case Secciones.Dispositivo 'Tipos de Dispositivos
                 ' Cases 1, 4 and 5 do not assign ImageList and use whatever the tree already has.
-                tvMnuIzq.Nodes.Add(LANG.GetTextoLang("tndDispositivo"), LANG.GetTextoLang("tndDispositivo"), 5, 5)
+                tvMnuIzq.Nodes.Add(LANG.GetTextoLang("tndDispositivo"), LANG.GetTextoLang("tndDispositivo"), imgNodos.Dispositivo, imgNodos.Dispositivo)
                 tvMnuIzq.Nodes(0).Tag = LANG.GetTextoLang("tndDispositivo")
 
                 If ConfigAPP.configInput = ConfigAPP.eConfigInput.BiominiTeclado Then
-                    tvMnuIzq.Nodes(0).Nodes.Add(LANG.GetTextoLang("tndTeclado"), LANG.GetTextoLang("tndTeclado"), 8, 8)
+                    tvMnuIzq.Nodes(0).Nodes.Add(LANG.GetTextoLang("tndTeclado"), LANG.GetTextoLang("tndTeclado"), imgNodos.Keyboard, imgNodos.Keyboard)
                     tvMnuIzq.Nodes(0).Nodes(LANG.GetTextoLang("tndTeclado")).Tag = LANG.GetTextoLang("tndTeclado")
                     For tipo As Integer = 0 To 0
                         Select Case tipo
-                            Case 0                 'Biomini
-                                dataTbl = Dispositivos.cargaNombreDispositivos(3)
+                            Case 0                 'Teclado
+                                dataTbl = Dispositivos.cargaNombreDispositivos(tiposDispositivos.teclado)
                                 tagDispositivo = "TAG_Teclado"
                         End Select
 
                         ' dataTbl and tagDispositivo are set only in the tipo = 0 branch, and the
                         ' loop never runs past 0.
                         For Each dataRow In dataTbl.Rows
-                            ' Devices whose "incluir" value is false get images 11 to 13. Included
-                            ' devices get images 8 to 10.
+                            ' Devices whose "incluir" value is false get the *_off images.
                             If Not dataRow.Item("incluir") Then
                                 Select Case tagDispositivo
                                     Case "TAG_CSV"
-                                        imageKey = 13
+                                        imageKey = imgNodos.Csv_off
                                     Case "TAG_Biomini"
-                                        imageKey = 12
+                                        imageKey = imgNodos.Biomini_off
                                     Case "TAG_Teclado"
-                                        imageKey = 11
+                                        imageKey = imgNodos.Keyboard_off
                                 End Select
                             Else
                                 Select Case tagDispositivo
                                     Case "TAG_CSV"
-                                        imageKey = 10
+                                        imageKey = imgNodos.Csv
                                     Case "TAG_Biomini"
-                                        imageKey = 9
+                                        imageKey = imgNodos.Biomini
                                     Case "TAG_Teclado"
-                                        imageKey = 8
+                                        imageKey = imgNodos.Keyboard
                                 End Select
                             End If
 
@@ -92,21 +91,21 @@ Partial Public Class frmMain
                 End If
 
 
-            Case 2       'Turnos
+            Case Secciones.Turno
                 dataTbl = Turnos.CargarNombreTurnos()
                 tvMnuIzq.ImageList = imglNodos
                 tvMnuIzq.ImageIndex = 0
-                tvMnuIzq.Nodes.Add(LANG.GetTextoLang("tndTurno"), LANG.GetTextoLang("tndTurno"), 2, 2)
+                tvMnuIzq.Nodes.Add(LANG.GetTextoLang("tndTurno"), LANG.GetTextoLang("tndTurno"), imgNodos.Turnos, imgNodos.Turnos)
                 tvMnuIzq.Nodes(0).Tag = LANG.GetTextoLang("tndTurno")
 
                 Dim i As Integer = 0
                 For Each dataRow In dataTbl.Rows
-                    tvMnuIzq.Nodes(0).Nodes.Add(dataTbl.Rows(i).Item("idTurno").ToString(), dataRow("nombre"), 3, 3)
+                    tvMnuIzq.Nodes(0).Nodes.Add(dataTbl.Rows(i).Item("idTurno").ToString(), dataRow("nombre"), imgNodos.TurnoItem, imgNodos.TurnoItem)
                     tvMnuIzq.Nodes(0).Nodes(dataTbl.Rows(i).Item("idTurno").ToString()).Tag = dataTbl.Rows(i).Item("idTurno").ToString()
                     i += 1
                 Next
 
-            Case 3       'Calendario
+            Case Secciones.Calendario
                 dataTbl = Calendarios.CargarCalendarioGeneral()
                 dataTbl2 = Departamentos.CargarNombreDepartamentos()
 
@@ -117,8 +116,8 @@ Partial Public Class frmMain
 
                 Dim i As Integer = 0 'Varaible para años
                 Dim j As Integer = 0
-                Dim iAnyo, iDept As Integer
-                Dim anyo, dept As String
+                Dim iUsuario, iDept As Integer
+                Dim anyo, sUser As String
                 Dim sDept As String
 
                 For Each dataRow In dataTbl.Rows
@@ -130,7 +129,7 @@ Partial Public Class frmMain
                     j = 0
                     For Each dataRow2 In dataTbl2.Rows      'Añadimos los Departamentos al Calendario
                         iDept = dataTbl2.Rows(j).Item("nDepartmentIdn")     'Guardamos aquí solo los Deptos posibles a meter en el calendario
-                        tvMnuIzq.Nodes(0).Nodes(i).Nodes.Add(iDept.ToString() & "Dept", dataRow2("sName"), 4, 4)
+                        tvMnuIzq.Nodes(0).Nodes(i).Nodes.Add(iDept.ToString() & "Dept", dataRow2("sName"), imgNodos.Departamento, imgNodos.Departamento)
                         sDept = iDept.ToString()
                         ' Tag format is "Dept:<deptId>:<year>". User tags below add the user id in
                         ' front, as "User:<userId>:<deptId>:<year>".
@@ -138,7 +137,7 @@ Partial Public Class frmMain
 
                         'COMIENZO//AÑADIR LOS USUARIOS del Departamento al TREE.
                         '###########################START@TREEVIEW#########################################################
-                        iAnyo = 0
+                        iUsuario = 0
                         ' This loads the department's users once for every year row, so the same
                         ' users repeat under each year.
                         dataTbl3 = Usuarios.CargarNombreUsuariosPorDepart(iDept)
@@ -146,10 +145,10 @@ Partial Public Class frmMain
                             ' Nodes(j) finds this department by position, which works because
                             ' departments are the only children of the year node until the loop
                             ' ends. Users without a department are added after it.
-                            tvMnuIzq.Nodes(0).Nodes(i).Nodes(j).Nodes.Add(dataTbl3.Rows(iAnyo).Item("nUserIdn").ToString() & "User", dataRow3("sUserName"), 1, 1)
-                            dept = dataTbl3.Rows(iAnyo).Item("nUserIdn").ToString()
-                            tvMnuIzq.Nodes(0).Nodes(i).Nodes(j).Nodes(dataTbl3.Rows(iAnyo).Item("nUserIdn").ToString() & "User").Tag = "User:" & dept & ":" & sDept & ":" & anyo
-                            iAnyo = iAnyo + 1
+                            tvMnuIzq.Nodes(0).Nodes(i).Nodes(j).Nodes.Add(dataTbl3.Rows(iUsuario).Item("nUserIdn").ToString() & "User", dataRow3("sUserName"), imgNodos.UsuarioItem, imgNodos.UsuarioItem)
+                            sUser = dataTbl3.Rows(iUsuario).Item("nUserIdn").ToString()
+                            tvMnuIzq.Nodes(0).Nodes(i).Nodes(j).Nodes(dataTbl3.Rows(iUsuario).Item("nUserIdn").ToString() & "User").Tag = "User:" & sUser & ":" & sDept & ":" & anyo
+                            iUsuario = iUsuario + 1
                         Next
                         '###########################END@TREEVIEW##############################################################
 
@@ -157,21 +156,21 @@ Partial Public Class frmMain
                     Next
 
                     'Incluimos los que no tienen Depto... 
-                    iAnyo = 0
+                    iUsuario = 0
                     ' Department id 0 selects users without a department. Their Tag reads
                     ' "User:<userId>:0:<year>".
                     iDept = 0
                     sDept = 0
                     dataTbl3 = Usuarios.CargarNombreUsuariosPorDepart(iDept)
                     For Each dataRow3 In dataTbl3.Rows
-                        Dim sKey As String = dataTbl3.Rows(iAnyo).Item("nUserIdn").ToString() & "User"
+                        Dim sKey As String = dataTbl3.Rows(iUsuario).Item("nUserIdn").ToString() & "User"
                         ' Users without a department sit directly under the year node, next to the
                         ' department nodes. The "User" and "Dept" suffixes keep user 5 and
                         ' department 5 from sharing a key there.
-                        tvMnuIzq.Nodes(0).Nodes(i).Nodes.Add(sKey, dataRow3("sUserName"), 1, 1)
-                        dept = dataTbl3.Rows(iAnyo).Item("nUserIdn").ToString()
-                        tvMnuIzq.Nodes(0).Nodes(i).Nodes(sKey).Tag = "User:" & dept & ":" & sDept & ":" & anyo
-                        iAnyo = iAnyo + 1
+                        tvMnuIzq.Nodes(0).Nodes(i).Nodes.Add(sKey, dataRow3("sUserName"), imgNodos.UsuarioItem, imgNodos.UsuarioItem)
+                        sUser = dataTbl3.Rows(iUsuario).Item("nUserIdn").ToString()
+                        tvMnuIzq.Nodes(0).Nodes(i).Nodes(sKey).Tag = "User:" & sUser & ":" & sDept & ":" & anyo
+                        iUsuario = iUsuario + 1
                     Next
 
                     '###########################END@TREEVIEW###########################################################
@@ -180,12 +179,12 @@ Partial Public Class frmMain
 
                 Next
 
-            Case 4       'Control Presencia
-                tvMnuIzq.Nodes.Add(LANG.GetTextoLang("tndControlPresencia"), LANG.GetTextoLang("tndControlPresencia"), 6, 6)
+            Case Secciones.ControlPresencia
+                tvMnuIzq.Nodes.Add(LANG.GetTextoLang("tndControlPresencia"), LANG.GetTextoLang("tndControlPresencia"), imgNodos.ControlPresencia, imgNodos.ControlPresencia)
                 tvMnuIzq.Nodes(0).Tag = LANG.GetTextoLang("tndControlPresencia")
 
-            Case 5       'Informes
-                tvMnuIzq.Nodes.Add(LANG.GetTextoLang("tndInformes"), LANG.GetTextoLang("tndInformes"), 7, 7)
+            Case Secciones.Informes
+                tvMnuIzq.Nodes.Add(LANG.GetTextoLang("tndInformes"), LANG.GetTextoLang("tndInformes"), imgNodos.Excel, imgNodos.Excel)
                 tvMnuIzq.Nodes(0).Tag = LANG.GetTextoLang("tndInformes")
 
         End Select

@@ -13,10 +13,10 @@ Partial Public Class frmMain
 
         Dim name As String
         'mostrar menu contextual ante click derecho de mouse
-        If e.Button = Windows.Forms.MouseButtons.Right And seccionActiva <> 4 Then
+        If e.Button = Windows.Forms.MouseButtons.Right And seccionActiva <> Secciones.ControlPresencia Then
             If e.Node.Tag.ToString.Split(":").Length = 1 Then
                 name = e.Node.Tag.ToString
-            ElseIf seccionActiva = 1 Then
+            ElseIf seccionActiva = Secciones.Dispositivo Then
                 name = e.Node.Tag.ToString.Split(":")(1)
             Else
                 ' For sections other than 1 the node key is the second Tag segment followed by the
@@ -36,79 +36,76 @@ Partial Public Class frmMain
         If (e.Button = Windows.Forms.MouseButtons.Right) Then
             'control de objetos visibles del menú contextual
             Select Case seccionActiva
-                ' The item positions carry the meaning, as the existing comments pair them: 0 is
-                ' create, 1 modify and 2 delete. Reordering the cmsArbol items changes which
-                ' action each rule blocks.
-                Case 0 'usuarios
+                ' Reordering the cmsArbol items changes which action each rule blocks.
+                Case Secciones.Usuario
                     habilitarBotonesMenuContextual()
-                    If Rol = 3 Then
-                        'el operador no puede crear ni borrar empleados
-                        cmsArbol.Items(0).Enabled = False
-                        cmsArbol.Items(2).Enabled = False
+                    If Rol = roles.gestor Then
+                        'el gestor no puede crear ni borrar empleados
+                        cmsArbol.Items(itemsCmsArbol.añadir).Enabled = False
+                        cmsArbol.Items(itemsCmsArbol.borrar).Enabled = False
                     End If
                     ' Root nodes are recognised by their localized text, not by a fixed tag. This
                     ' test therefore depends on LANG returning the same string that was used when
                     ' the tree was built.
                     If e.Node.Tag = LANG.GetTextoLang("tndUsuario") Then
                         'no se puede crear ni borrar empleados
-                        cmsArbol.Items(1).Enabled = False
-                        cmsArbol.Items(2).Enabled = False
+                        cmsArbol.Items(itemsCmsArbol.editar).Enabled = False
+                        cmsArbol.Items(itemsCmsArbol.borrar).Enabled = False
                     End If
                     'control de objetos visibles segun al tipo de configuración
                     If configInput = eConfigInput.Suprema Then
                         'sistema integrado de terceros
-                        cmsArbol.Items(0).Enabled = False
-                        cmsArbol.Items(2).Enabled = False
+                        cmsArbol.Items(itemsCmsArbol.añadir).Enabled = False
+                        cmsArbol.Items(itemsCmsArbol.borrar).Enabled = False
                     End If
                 ' Devices can never be created or deleted from the tree. Modify is blocked as well
                 ' on the individual device node types listed below.
-                Case 1 'dispositivos
+                Case Secciones.Dispositivo
                     habilitarBotonesMenuContextual()
-                    cmsArbol.Items(0).Enabled = False
-                    cmsArbol.Items(2).Enabled = False
+                    cmsArbol.Items(itemsCmsArbol.añadir).Enabled = False
+                    cmsArbol.Items(itemsCmsArbol.borrar).Enabled = False
                     Select Case e.Node.Tag.ToString.Split(":")(0)
                         Case "Dispositivo"
                             'no puede crear ni borrar dispositivos
-                            cmsArbol.Items(1).Enabled = False
+                            cmsArbol.Items(itemsCmsArbol.editar).Enabled = False
                         Case "CSV"
                             'no puede crear ni borrar archivos CSV
-                            cmsArbol.Items(1).Enabled = False
+                            cmsArbol.Items(itemsCmsArbol.editar).Enabled = False
                         Case "Biomini"
                             'no puede crear ni borrar lectores biométricos
-                            cmsArbol.Items(1).Enabled = False
+                            cmsArbol.Items(itemsCmsArbol.editar).Enabled = False
                         Case "Teclado"
                             'no puede crear ni borrar teclados
-                            cmsArbol.Items(1).Enabled = False
+                            cmsArbol.Items(itemsCmsArbol.editar).Enabled = False
                     End Select
 
-                Case 2 'turnos
+                Case Secciones.Turno
                     habilitarBotonesMenuContextual()
-                    If Rol = 3 Then
-                        'operador no puede crear ni borrar turnos
-                        cmsArbol.Items(0).Enabled = False
-                        cmsArbol.Items(2).Enabled = False
+                    If Rol = roles.gestor Then
+                        'gestor no puede crear ni borrar turnos
+                        cmsArbol.Items(itemsCmsArbol.añadir).Enabled = False
+                        cmsArbol.Items(itemsCmsArbol.borrar).Enabled = False
                     End If
                     If e.Node.Tag = LANG.GetTextoLang("tndTurno") Then
                         'no se puede modificar ni borrar la raiz de turnos
-                        cmsArbol.Items(1).Enabled = False
-                        cmsArbol.Items(2).Enabled = False
+                        cmsArbol.Items(itemsCmsArbol.editar).Enabled = False
+                        cmsArbol.Items(itemsCmsArbol.borrar).Enabled = False
                     End If
-                Case 3 'calendario
+                Case Secciones.Calendario
                     habilitarBotonesMenuContextual()
-                    If Rol = 3 Then
-                        'operador no puede crear ni borrar calendarios
-                        cmsArbol.Items(0).Enabled = False
-                        cmsArbol.Items(2).Enabled = False
+                    If Rol = roles.gestor Then
+                        'gestor no puede crear ni borrar calendarios
+                        cmsArbol.Items(itemsCmsArbol.añadir).Enabled = False
+                        cmsArbol.Items(itemsCmsArbol.borrar).Enabled = False
                     End If
                     If e.Node.Tag = LANG.GetTextoLang("tndCalendario") Then
                         'no puede borrar el calendario
-                        cmsArbol.Items(1).Enabled = False
-                        cmsArbol.Items(2).Enabled = False
+                        cmsArbol.Items(itemsCmsArbol.editar).Enabled = False
+                        cmsArbol.Items(itemsCmsArbol.borrar).Enabled = False
                         ' On the calendar root, create depends on whether a calendar already
                         ' exists for the current clock year, not for any year shown in the tree.
-                        Dim dt As Date = Now
-                        If (ExisteCalendarioAño(dt.Year)) Then
-                            cmsArbol.Items(0).Enabled = False
+                        If (ExisteCalendarioAño(Now.Year)) Then
+                            cmsArbol.Items(itemsCmsArbol.añadir).Enabled = False
                             'no puede crear el calendario
                         End If
                     End If
@@ -121,49 +118,47 @@ Partial Public Class frmMain
                         ' delete are blocked. For these nodes exactly one of the two groups is
                         ' left available.
                         If (ExisteCalendarioAño(CInt(e.Node.Tag.ToString.Split(":")(1)))) Then
-                            cmsArbol.Items(0).Enabled = False
+                            cmsArbol.Items(itemsCmsArbol.añadir).Enabled = False
                             'no puede crear el calendario
                         Else
-                            cmsArbol.Items(1).Enabled = False
-                            cmsArbol.Items(2).Enabled = False
+                            cmsArbol.Items(itemsCmsArbol.editar).Enabled = False
+                            cmsArbol.Items(itemsCmsArbol.borrar).Enabled = False
                         End If
                     ElseIf e.Node.Tag.ToString.Split(":")(0) = "Dept" Then
                         ' The arguments are the third segment, then the second, which is the
                         ' reverse of their order in the Tag.
                         If (ExisteCalendarioDept(CInt(e.Node.Tag.ToString.Split(":")(2)), CInt(e.Node.Tag.ToString.Split(":")(1)))) Then
-                            cmsArbol.Items(0).Enabled = False
+                            cmsArbol.Items(itemsCmsArbol.añadir).Enabled = False
                             'no puede crear el calendario
                         Else
-                            cmsArbol.Items(1).Enabled = False
-                            cmsArbol.Items(2).Enabled = False
+                            cmsArbol.Items(itemsCmsArbol.editar).Enabled = False
+                            cmsArbol.Items(itemsCmsArbol.borrar).Enabled = False
                         End If
                     ElseIf e.Node.Tag.ToString.Split(":")(0) = "User" Then
                         If (ExisteCalendarioUser(CInt(e.Node.Tag.ToString.Split(":")(3)), CInt(e.Node.Tag.ToString.Split(":")(1)))) Then
-                            cmsArbol.Items(0).Enabled = False
+                            cmsArbol.Items(itemsCmsArbol.añadir).Enabled = False
                             'no puede crear el calendario
                         Else
-                            cmsArbol.Items(1).Enabled = False
-                            cmsArbol.Items(2).Enabled = False
+                            cmsArbol.Items(itemsCmsArbol.editar).Enabled = False
+                            cmsArbol.Items(itemsCmsArbol.borrar).Enabled = False
                         End If
                     End If
-                Case 4
-                    'informes
+                Case Secciones.ControlPresencia
 
-                Case 5
-                    'otros
+                Case Secciones.Informes
             End Select
         End If
 
         'si es un nodo del menu se saca del tag el tipo de id_elem
         Select Case seccionActiva
-            Case 0 'usuarios
+            Case Secciones.Usuario
                 ' The tree Tag carries the selection as "tag|text" for the action links. A root
                 ' click leaves it holding the previous selection.
                 If e.Node.Tag <> LANG.GetTextoLang("tndUsuario") Then
                     tvMnuIzq.Tag = e.Node.Tag + "|" + e.Node.Text
 
                     Select Case Rol
-                        Case 3 'operador
+                        Case roles.gestor
                             lklbAccion1.Enabled = False
                             pbAccion1.Enabled = False
                             lklbAccion3.Enabled = False
@@ -185,10 +180,10 @@ Partial Public Class frmMain
                         pbAccion3.Enabled = False
                     End If
                 Else
-                    ' On the root, operators lose actions 1 to 3, and other roles keep only action
+                    ' On the root, the gestor loses actions 1 to 3, and other roles keep only action
                     ' 1.
                     Select Case Rol
-                        Case 3 'operador
+                        Case roles.gestor
                             lklbAccion1.Enabled = False
                             pbAccion1.Enabled = False
                             lklbAccion2.Enabled = False
@@ -206,7 +201,7 @@ Partial Public Class frmMain
                             pbAccion5.Enabled = False
                     End Select
                 End If
-            Case 1 'dispositivos
+            Case Secciones.Dispositivo
                 If e.Node.Tag = LANG.GetTextoLang("tndDispositivo") Then
                     ' The root passes -1 instead of an tiposDispositivos value.
                     fDispositivo.cargarGrid(-1)
@@ -234,12 +229,12 @@ Partial Public Class frmMain
                 End Select
 
 
-            Case 2 'turnos
+            Case Secciones.Turno
                 If e.Node.Tag <> LANG.GetTextoLang("tndTurno") Then
                     tvMnuIzq.Tag = e.Node.Tag + "|" + e.Node.Text
 
                     Select Case Rol
-                        Case 3 'operador
+                        Case roles.gestor
                             lklbAccion1.Enabled = False
                             pbAccion1.Enabled = False
                             lklbAccion3.Enabled = False
@@ -249,7 +244,7 @@ Partial Public Class frmMain
                     End Select
                 Else
                     Select Case Rol
-                        Case 3 'operador
+                        Case roles.gestor
                             lklbAccion1.Enabled = False
                             pbAccion1.Enabled = False
                             lklbAccion2.Enabled = False
@@ -263,9 +258,9 @@ Partial Public Class frmMain
                             pbAccion3.Enabled = False
                     End Select
                 End If
-            Case 3 'calendario
-                If Rol = 3 Then
-                    'operador no puede crear ni borrar
+            Case Secciones.Calendario
+                If Rol = roles.gestor Then
+                    'gestor no puede crear ni borrar
                     lklbAccion1.Enabled = False
                     pbAccion1.Enabled = False
                     lklbAccion3.Enabled = False
@@ -329,19 +324,19 @@ Partial Public Class frmMain
         Select Case seccionActiva
             'doble click abre el correspondiente dialog si no se está en la raiz
             Case -1
-            Case 0
-            Case 1
-            Case 2
+            Case Secciones.Usuario
+            Case Secciones.Dispositivo
+            Case Secciones.Turno
                 If e.Node.Tag = LANG.GetTextoLang("tndTurno") Then
                 Else
-                    ' The first argument is 0 for operators and 1 for every other role.
+                    ' The gestor role opens it in Vista mode, every other role in Edicion.
                     Dim fTM As frmTurnosMod_BAK
-                    If Rol = 3 Then
-                        'operador
-                        fTM = New frmTurnosMod_BAK(0, e.Node.Tag)
+                    If Rol = roles.gestor Then
+                        'gestor
+                        fTM = New frmTurnosMod_BAK(Modo.Vista, e.Node.Tag)
                     Else
                         'administrador
-                        fTM = New frmTurnosMod_BAK(1, e.Node.Tag)
+                        fTM = New frmTurnosMod_BAK(Modo.Edicion, e.Node.Tag)
                     End If
 
                     ' The wait cursor stays on for the whole modal session and is restored only
@@ -358,7 +353,7 @@ Partial Public Class frmMain
                     End If
 
                 End If
-            Case 3
+            Case Secciones.Calendario
                 If e.Node.Tag = LANG.GetTextoLang("tndCalendario") Then
                 Else
                     ' fCM stays Nothing unless the Tag starts with Anyo, Dept or User, so every
@@ -368,42 +363,42 @@ Partial Public Class frmMain
 
                     If e.Node.Tag.ToString.Split(":")(0) = "Anyo" Then
                         If (ExisteCalendarioAño(Integer.Parse(e.Node.Tag.ToString.Split(":")(1)))) Then
-                            If Rol = 3 Then
-                                'operador
-                                fCM = New frmCalendarioMod(0, -1, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), 0)
+                            If Rol = roles.gestor Then
+                                'gestor
+                                fCM = New frmCalendarioMod(Modo.Vista, -1, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Departamentos.Nivel.EMPRESA)
                             Else
                                 'administrador
-                                fCM = New frmCalendarioMod(1, -1, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), 0)
+                                fCM = New frmCalendarioMod(Modo.Edicion, -1, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Departamentos.Nivel.EMPRESA)
                             End If
                         Else
-                            ' When no calendar exists, mode 2 is passed whatever the role. Modes 0
-                            ' and 1 only separate operator from other roles for an existing
+                            ' When no calendar exists, Nuevo is passed whatever the role. Vista
+                            ' and Edicion only separate gestor from other roles for an existing
                             ' calendar.
-                            fCM = New frmCalendarioMod(2, -1, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), 0)
+                            fCM = New frmCalendarioMod(Modo.Nuevo, -1, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Departamentos.Nivel.EMPRESA)
                         End If
                     ElseIf e.Node.Tag.ToString.Split(":")(0) = "Dept" Then
                         If (ExisteCalendarioDept(Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), Integer.Parse(e.Node.Tag.ToString.Split(":")(1)))) Then
-                            If Rol = 3 Then
-                                'operador
-                                fCM = New frmCalendarioMod(0, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), 1)
+                            If Rol = roles.gestor Then
+                                'gestor
+                                fCM = New frmCalendarioMod(Modo.Vista, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
                             Else
                                 'administrador
-                                fCM = New frmCalendarioMod(1, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), 1)
+                                fCM = New frmCalendarioMod(Modo.Edicion, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
                             End If
                         Else
-                            fCM = New frmCalendarioMod(2, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), 1)
+                            fCM = New frmCalendarioMod(Modo.Nuevo, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
                         End If
                     ElseIf e.Node.Tag.ToString.Split(":")(0) = "User" Then
                         If (ExisteCalendarioUser(Integer.Parse(e.Node.Tag.ToString.Split(":")(3)), Integer.Parse(e.Node.Tag.ToString.Split(":")(1)))) Then
-                            If Rol = 3 Then
-                                'operador
-                                fCM = New frmCalendarioMod(0, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(3)), 2)
+                            If Rol = roles.gestor Then
+                                'gestor
+                                fCM = New frmCalendarioMod(Modo.Vista, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(3)), Departamentos.Nivel.USUARIO)
                             Else
                                 'administrador
-                                fCM = New frmCalendarioMod(1, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(3)), 2)
+                                fCM = New frmCalendarioMod(Modo.Edicion, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(3)), Departamentos.Nivel.USUARIO)
                             End If
                         Else
-                            fCM = New frmCalendarioMod(2, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(3)), 2)
+                            fCM = New frmCalendarioMod(Modo.Nuevo, Integer.Parse(e.Node.Tag.ToString.Split(":")(1)), Integer.Parse(e.Node.Tag.ToString.Split(":")(3)), Departamentos.Nivel.USUARIO)
                         End If
                     End If
 
@@ -426,8 +421,8 @@ Partial Public Class frmMain
                         End Select
                     End If
                 End If
-            Case 4
-            Case 5
+            Case Secciones.ControlPresencia
+            Case Secciones.Informes
 
         End Select
     End Sub

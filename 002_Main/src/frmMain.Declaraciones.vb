@@ -100,7 +100,7 @@ Partial Public Class frmMain
         ' buttons the result is 0.
         For Each ctl As Control In spltAbajo.Panel2.Controls
             If TypeOf ctl Is Button Then
-                Altura = Altura + CType(ctl, Button).Height
+                Altura = Altura + ctl.Height
             End If
         Next
 

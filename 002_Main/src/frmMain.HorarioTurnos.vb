@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports ctlIng.UserControls
 Imports System.Management
 Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Interop.Excel
@@ -73,9 +72,9 @@ Partial Public Class frmMain
 
         Dim dta As DataTable = Turnos.CargarTodoTurnos
         For Each dtr As DataRow In dta.Rows
-            ' A single row with column 5 at 3 or more turns on the lower block for slots 3 and 4
+            ' A single row with 3 or more slots turns on the lower block for slots 3 and 4
             ' for every shift. An empty table leaves it off and writes no rows.
-            If dtr(5) >= 3 Then
+            If dtr(turnoTodoCols.NumeroTramos) >= 3 Then
                 blnExiste = True
             End If
         Next
@@ -113,17 +112,17 @@ Partial Public Class frmMain
                 ' Pasting the row 5 cell first carries its formatting onto the target row. The
                 ' value must be written after the paste, or the pasted value would replace it.
                 m_xlHoja.Range("A" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("A" & fila).Value = dtr(2)
+                m_xlHoja.Range("A" & fila).Value = dtr(turnoTodoCols.Nombre)
 
                 'Columna de Horas
                 m_xlHoja.Range("B5").Copy()
                 m_xlHoja.Range("B" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("B" & fila).Value = dtr(6)
+                m_xlHoja.Range("B" & fila).Value = dtr(turnoTodoCols.Horas)
 
                 'Columna Identificador Color
                 m_xlHoja.Range("C6").Copy()
                 m_xlHoja.Range("C" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("C" & fila).Value = dtr(5)
+                m_xlHoja.Range("C" & fila).Value = dtr(turnoTodoCols.NumeroTramos)
                 ' The medium right borders on C, G and K mark the end of the shift data, the end
                 ' of the first slot and the end of the second slot.
                 m_xlHoja.Range("C" & fila).Borders(XlBordersIndex.xlEdgeRight).LineStyle = XlLineStyle.xlContinuous
@@ -133,21 +132,21 @@ Partial Public Class frmMain
                 'Primera columnas primer periodo de entrada, salida y horquilla
                 m_xlHoja.Range("D5").Copy()
                 m_xlHoja.Range("D" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("D" & fila).Value = dtr(7)
+                m_xlHoja.Range("D" & fila).Value = dtr(turnoTodoCols.Tramo1HoraE)
 
                 m_xlHoja.Range("E5").Copy()
                 m_xlHoja.Range("E" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("E" & fila).Value = dtr(8)
+                m_xlHoja.Range("E" & fila).Value = dtr(turnoTodoCols.Tramo1HorquillaE)
 
                 m_xlHoja.Range("F5").Copy()
                 m_xlHoja.Range("F" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("F" & fila).Value = dtr(9)
+                m_xlHoja.Range("F" & fila).Value = dtr(turnoTodoCols.Tramo1HoraS)
 
                 m_xlHoja.Range("F5").Copy()
                 ' Column G takes its formatting from F5, and column K takes it from J5 further
                 ' down, not from G5 or K5.
                 m_xlHoja.Range("G" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("G" & fila).Value = dtr(10)
+                m_xlHoja.Range("G" & fila).Value = dtr(turnoTodoCols.Tramo1HorquillaS)
                 m_xlHoja.Range("G" & fila).Borders(XlBordersIndex.xlEdgeRight).LineStyle = XlLineStyle.xlContinuous
                 m_xlHoja.Range("G" & fila).Borders(XlBordersIndex.xlEdgeRight).Weight = XlBorderWeight.xlMedium
                 m_xlHoja.Range("G" & fila).Borders(XlBordersIndex.xlEdgeRight).ColorIndex = XlColorIndex.xlColorIndexAutomatic
@@ -155,20 +154,20 @@ Partial Public Class frmMain
                 'Segunda columnas, Entrada y Salida del Segundo Periodo de trabajo.
                 m_xlHoja.Range("H5").Copy()
                 m_xlHoja.Range("H" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("H" & fila).Value = dtr(11)
+                m_xlHoja.Range("H" & fila).Value = dtr(turnoTodoCols.Tramo2HoraE)
 
                 m_xlHoja.Range("I5").Copy()
                 m_xlHoja.Range("I" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("I" & fila).Value = dtr(12)
+                m_xlHoja.Range("I" & fila).Value = dtr(turnoTodoCols.Tramo2HorquillaE)
 
                 'Tercera columna, Salida del Segundo Periodo de trabajo.
                 m_xlHoja.Range("J5").Copy()
                 m_xlHoja.Range("J" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("J" & fila).Value = dtr(13)
+                m_xlHoja.Range("J" & fila).Value = dtr(turnoTodoCols.Tramo2HoraS)
 
                 m_xlHoja.Range("J5").Copy()
                 m_xlHoja.Range("K" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("K" & fila).Value = dtr(14)
+                m_xlHoja.Range("K" & fila).Value = dtr(turnoTodoCols.Tramo2HorquillaS)
                 m_xlHoja.Range("K" & fila).Borders(XlBordersIndex.xlEdgeRight).LineStyle = XlLineStyle.xlContinuous
                 m_xlHoja.Range("K" & fila).Borders(XlBordersIndex.xlEdgeRight).Weight = XlBorderWeight.xlMedium
                 m_xlHoja.Range("K" & fila).Borders(XlBordersIndex.xlEdgeRight).ColorIndex = XlColorIndex.xlColorIndexAutomatic
@@ -178,27 +177,27 @@ Partial Public Class frmMain
 
                     ' Rows 23 to 36 keep the template's own formatting, so only values and the
                     ' separating borders are written here.
-                    m_xlHoja.Range("A" & filaDos).Value = dtr(2)
-                    m_xlHoja.Range("B" & filaDos).Value = dtr(6)
-                    m_xlHoja.Range("C" & filaDos).Value = dtr(5)
+                    m_xlHoja.Range("A" & filaDos).Value = dtr(turnoTodoCols.Nombre)
+                    m_xlHoja.Range("B" & filaDos).Value = dtr(turnoTodoCols.Horas)
+                    m_xlHoja.Range("C" & filaDos).Value = dtr(turnoTodoCols.NumeroTramos)
 
                     m_xlHoja.Range("C" & filaDos).Borders(XlBordersIndex.xlEdgeRight).LineStyle = XlLineStyle.xlContinuous
                     m_xlHoja.Range("C" & filaDos).Borders(XlBordersIndex.xlEdgeRight).Weight = XlBorderWeight.xlMedium
                     m_xlHoja.Range("C" & filaDos).Borders(XlBordersIndex.xlEdgeRight).ColorIndex = XlColorIndex.xlColorIndexAutomatic
 
-                    m_xlHoja.Range("D" & filaDos).Value = dtr(15)
-                    m_xlHoja.Range("E" & filaDos).Value = dtr(16)
-                    m_xlHoja.Range("F" & filaDos).Value = dtr(17)
-                    m_xlHoja.Range("G" & filaDos).Value = dtr(18)
+                    m_xlHoja.Range("D" & filaDos).Value = dtr(turnoTodoCols.Tramo3HoraE)
+                    m_xlHoja.Range("E" & filaDos).Value = dtr(turnoTodoCols.Tramo3HorquillaE)
+                    m_xlHoja.Range("F" & filaDos).Value = dtr(turnoTodoCols.Tramo3HoraS)
+                    m_xlHoja.Range("G" & filaDos).Value = dtr(turnoTodoCols.Tramo3HorquillaS)
 
                     m_xlHoja.Range("G" & filaDos).Borders(XlBordersIndex.xlEdgeRight).LineStyle = XlLineStyle.xlContinuous
                     m_xlHoja.Range("G" & filaDos).Borders(XlBordersIndex.xlEdgeRight).Weight = XlBorderWeight.xlMedium
                     m_xlHoja.Range("G" & filaDos).Borders(XlBordersIndex.xlEdgeRight).ColorIndex = XlColorIndex.xlColorIndexAutomatic
 
-                    m_xlHoja.Range("H" & filaDos).Value = dtr(19)
-                    m_xlHoja.Range("I" & filaDos).Value = dtr(20)
-                    m_xlHoja.Range("J" & filaDos).Value = dtr(21)
-                    m_xlHoja.Range("K" & filaDos).Value = dtr(22)
+                    m_xlHoja.Range("H" & filaDos).Value = dtr(turnoTodoCols.Tramo4HoraE)
+                    m_xlHoja.Range("I" & filaDos).Value = dtr(turnoTodoCols.Tramo4HorquillaE)
+                    m_xlHoja.Range("J" & filaDos).Value = dtr(turnoTodoCols.Tramo4HoraS)
+                    m_xlHoja.Range("K" & filaDos).Value = dtr(turnoTodoCols.Tramo4HorquillaS)
                     m_xlHoja.Range("K" & filaDos).Borders(XlBordersIndex.xlEdgeRight).LineStyle = XlLineStyle.xlContinuous
                     m_xlHoja.Range("K" & filaDos).Borders(XlBordersIndex.xlEdgeRight).Weight = XlBorderWeight.xlMedium
                     m_xlHoja.Range("K" & filaDos).Borders(XlBordersIndex.xlEdgeRight).ColorIndex = XlColorIndex.xlColorIndexAutomatic
@@ -224,17 +223,17 @@ Partial Public Class frmMain
                 'Columna Turno
                 m_xlHoja.Range("A5").Copy()
                 m_xlHoja.Range("A" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("A" & fila).Value = dtr(2)
+                m_xlHoja.Range("A" & fila).Value = dtr(turnoTodoCols.Nombre)
 
                 'Columna de Horas
                 m_xlHoja.Range("B5").Copy()
                 m_xlHoja.Range("B" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("B" & fila).Value = dtr(6)
+                m_xlHoja.Range("B" & fila).Value = dtr(turnoTodoCols.Horas)
 
                 'Columna Identificador Color
                 m_xlHoja.Range("C6").Copy()
                 m_xlHoja.Range("C" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("C" & fila).Value = dtr(5)
+                m_xlHoja.Range("C" & fila).Value = dtr(turnoTodoCols.NumeroTramos)
                 m_xlHoja.Range("C" & fila).Borders(XlBordersIndex.xlEdgeRight).LineStyle = XlLineStyle.xlContinuous
                 m_xlHoja.Range("C" & fila).Borders(XlBordersIndex.xlEdgeRight).Weight = XlBorderWeight.xlMedium
                 m_xlHoja.Range("C" & fila).Borders(XlBordersIndex.xlEdgeRight).ColorIndex = XlColorIndex.xlColorIndexAutomatic
@@ -242,19 +241,19 @@ Partial Public Class frmMain
                 'Escribir las columnas del primer periodo.
                 m_xlHoja.Range("D5").Copy()
                 m_xlHoja.Range("D" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("D" & fila).Value = dtr(7)
+                m_xlHoja.Range("D" & fila).Value = dtr(turnoTodoCols.Tramo1HoraE)
 
                 m_xlHoja.Range("E5").Copy()
                 m_xlHoja.Range("E" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("E" & fila).Value = dtr(8)
+                m_xlHoja.Range("E" & fila).Value = dtr(turnoTodoCols.Tramo1HorquillaE)
 
                 m_xlHoja.Range("F5").Copy()
                 m_xlHoja.Range("F" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("F" & fila).Value = dtr(9)
+                m_xlHoja.Range("F" & fila).Value = dtr(turnoTodoCols.Tramo1HoraS)
 
                 m_xlHoja.Range("F5").Copy()
                 m_xlHoja.Range("G" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("G" & fila).Value = dtr(10)
+                m_xlHoja.Range("G" & fila).Value = dtr(turnoTodoCols.Tramo1HorquillaS)
                 m_xlHoja.Range("G" & fila).Borders(XlBordersIndex.xlEdgeRight).LineStyle = XlLineStyle.xlContinuous
                 m_xlHoja.Range("G" & fila).Borders(XlBordersIndex.xlEdgeRight).Weight = XlBorderWeight.xlMedium
                 m_xlHoja.Range("G" & fila).Borders(XlBordersIndex.xlEdgeRight).ColorIndex = XlColorIndex.xlColorIndexAutomatic
@@ -262,20 +261,20 @@ Partial Public Class frmMain
                 'Segunda Entrada y Salida del segundo Periodo.
                 m_xlHoja.Range("H5").Copy()
                 m_xlHoja.Range("H" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("H" & fila).Value = dtr(11)
+                m_xlHoja.Range("H" & fila).Value = dtr(turnoTodoCols.Tramo2HoraE)
 
                 m_xlHoja.Range("I5").Copy()
                 m_xlHoja.Range("I" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("I" & fila).Value = dtr(12)
+                m_xlHoja.Range("I" & fila).Value = dtr(turnoTodoCols.Tramo2HorquillaE)
 
                 'Tercera columna Salida del segundo periodo.
                 m_xlHoja.Range("J5").Copy()
                 m_xlHoja.Range("J" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("J" & fila).Value = dtr(13)
+                m_xlHoja.Range("J" & fila).Value = dtr(turnoTodoCols.Tramo2HoraS)
 
                 m_xlHoja.Range("J5").Copy()
                 m_xlHoja.Range("K" & fila).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                m_xlHoja.Range("K" & fila).Value = dtr(14)
+                m_xlHoja.Range("K" & fila).Value = dtr(turnoTodoCols.Tramo2HorquillaS)
                 m_xlHoja.Range("K" & fila).Borders(XlBordersIndex.xlEdgeRight).LineStyle = XlLineStyle.xlContinuous
                 m_xlHoja.Range("K" & fila).Borders(XlBordersIndex.xlEdgeRight).Weight = XlBorderWeight.xlMedium
                 m_xlHoja.Range("K" & fila).Borders(XlBordersIndex.xlEdgeRight).ColorIndex = XlColorIndex.xlColorIndexAutomatic
@@ -291,17 +290,17 @@ Partial Public Class frmMain
                     ' Rows from 61 onward lie past the template's lower block, so each cell copies
                     ' its formatting from row 5, the same as the upper rows do.
                     m_xlHoja.Range("A" & filaDos).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                    m_xlHoja.Range("A" & filaDos).Value = dtr(2)
+                    m_xlHoja.Range("A" & filaDos).Value = dtr(turnoTodoCols.Nombre)
 
                     'Columna de Horas
                     m_xlHoja.Range("B5").Copy()
                     m_xlHoja.Range("B" & filaDos).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                    m_xlHoja.Range("B" & filaDos).Value = dtr(6)
+                    m_xlHoja.Range("B" & filaDos).Value = dtr(turnoTodoCols.Horas)
 
                     'Columna Identificador Color
                     m_xlHoja.Range("C6").Copy()
                     m_xlHoja.Range("C" & filaDos).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                    m_xlHoja.Range("C" & filaDos).Value = dtr(5)
+                    m_xlHoja.Range("C" & filaDos).Value = dtr(turnoTodoCols.NumeroTramos)
                     m_xlHoja.Range("C" & filaDos).Borders(XlBordersIndex.xlEdgeRight).LineStyle = XlLineStyle.xlContinuous
                     m_xlHoja.Range("C" & filaDos).Borders(XlBordersIndex.xlEdgeRight).Weight = XlBorderWeight.xlMedium
                     m_xlHoja.Range("C" & filaDos).Borders(XlBordersIndex.xlEdgeRight).ColorIndex = XlColorIndex.xlColorIndexAutomatic
@@ -309,19 +308,19 @@ Partial Public Class frmMain
                     'Primera columnas primer periodo de entrada, salida y horquilla
                     m_xlHoja.Range("D5").Copy()
                     m_xlHoja.Range("D" & filaDos).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                    m_xlHoja.Range("D" & filaDos).Value = dtr(15)
+                    m_xlHoja.Range("D" & filaDos).Value = dtr(turnoTodoCols.Tramo3HoraE)
 
                     m_xlHoja.Range("E5").Copy()
                     m_xlHoja.Range("E" & filaDos).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                    m_xlHoja.Range("E" & filaDos).Value = dtr(16)
+                    m_xlHoja.Range("E" & filaDos).Value = dtr(turnoTodoCols.Tramo3HorquillaE)
 
                     m_xlHoja.Range("F5").Copy()
                     m_xlHoja.Range("F" & filaDos).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                    m_xlHoja.Range("F" & filaDos).Value = dtr(17)
+                    m_xlHoja.Range("F" & filaDos).Value = dtr(turnoTodoCols.Tramo3HoraS)
 
                     m_xlHoja.Range("F5").Copy()
                     m_xlHoja.Range("G" & filaDos).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                    m_xlHoja.Range("G" & filaDos).Value = dtr(18)
+                    m_xlHoja.Range("G" & filaDos).Value = dtr(turnoTodoCols.Tramo3HorquillaS)
                     m_xlHoja.Range("G" & filaDos).Borders(XlBordersIndex.xlEdgeRight).LineStyle = XlLineStyle.xlContinuous
                     m_xlHoja.Range("G" & filaDos).Borders(XlBordersIndex.xlEdgeRight).Weight = XlBorderWeight.xlMedium
                     m_xlHoja.Range("G" & filaDos).Borders(XlBordersIndex.xlEdgeRight).ColorIndex = XlColorIndex.xlColorIndexAutomatic
@@ -329,20 +328,20 @@ Partial Public Class frmMain
                     'Segunda columnas, Entrada y Salida del Segundo Periodo de trabajo.
                     m_xlHoja.Range("H5").Copy()
                     m_xlHoja.Range("H" & filaDos).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                    m_xlHoja.Range("H" & filaDos).Value = dtr(19)
+                    m_xlHoja.Range("H" & filaDos).Value = dtr(turnoTodoCols.Tramo4HoraE)
 
                     m_xlHoja.Range("I5").Copy()
                     m_xlHoja.Range("I" & filaDos).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                    m_xlHoja.Range("I" & filaDos).Value = dtr(20)
+                    m_xlHoja.Range("I" & filaDos).Value = dtr(turnoTodoCols.Tramo4HorquillaE)
 
                     'Tercera columna, Salida del Segundo Periodo de trabajo.
                     m_xlHoja.Range("J5").Copy()
                     m_xlHoja.Range("J" & filaDos).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                    m_xlHoja.Range("J" & filaDos).Value = dtr(21)
+                    m_xlHoja.Range("J" & filaDos).Value = dtr(turnoTodoCols.Tramo4HoraS)
 
                     m_xlHoja.Range("J5").Copy()
                     m_xlHoja.Range("K" & filaDos).PasteSpecial(XlPasteType.xlPasteAll, XlPasteSpecialOperation.xlPasteSpecialOperationNone)
-                    m_xlHoja.Range("K" & filaDos).Value = dtr(22)
+                    m_xlHoja.Range("K" & filaDos).Value = dtr(turnoTodoCols.Tramo4HorquillaS)
                     m_xlHoja.Range("K" & filaDos).Borders(XlBordersIndex.xlEdgeRight).LineStyle = XlLineStyle.xlContinuous
                     m_xlHoja.Range("K" & filaDos).Borders(XlBordersIndex.xlEdgeRight).Weight = XlBorderWeight.xlMedium
                     m_xlHoja.Range("K" & filaDos).Borders(XlBordersIndex.xlEdgeRight).ColorIndex = XlColorIndex.xlColorIndexAutomatic

@@ -6,7 +6,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Eventos"
-    Private Sub MDIParent1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Verificamos si es la versión demo
         If BDDemo Then
             ' The demo splash is modal, so setup waits until it is closed.
@@ -128,13 +128,13 @@ Partial Public Class frmMain
 
         cargarTextoToolBar()
 
-        SetTreeview(0)
+        SetTreeview(Secciones.Usuario)
         cargarMenuContextual()
         cargaGridIni()
         Dim appVersion As String = Aplicacion.APPVersion.Split(".")(0) & "." & Aplicacion.APPVersion.Split(".")(1)
         Me.Text = Aplicacion.APPName & " - " & appVersion
         ' Matches cargaGridIni, which opens the users grid and selects the first menu button.
-        Me.seccionActiva = 0 'Por defecto comienza seleccionado Usuarios
+        Me.seccionActiva = Secciones.Usuario 'Por defecto comienza seleccionado Usuarios
         ' Runs last so it translates every control that the earlier steps created or named.
         CargarTextoControles(Me, LANG.diccLANG, Nothing)
     End Sub
@@ -169,17 +169,17 @@ Partial Public Class frmMain
 
         'Cargamos los botones de tareas
         Me.btnMnuAccion1.Seleccionado = True
-        Call CrearLinkLabels(0)
-        ' This repeats the Rol 3 restriction that CrearLinkLabels(0) has just applied to the first
+        Call CrearLinkLabels(Secciones.Usuario)
+        ' This repeats the gestor restriction that CrearLinkLabels has just applied to the first
         ' task.
-        If Aplicacion.Rol = 3 Then
+        If Aplicacion.Rol = Aplicacion.roles.gestor Then
             lklbAccion1.Enabled = False
             pbAccion1.Enabled = False
         End If
         bloquearCargaPersonalSuprema()
         'Cargamos la ayuda correspondiente
-        Aplicacion.seccionAyuda = 8
-        Aplicacion.subSeccionAyuda = 14
+        Aplicacion.seccionAyuda = Aplicacion.seccionesAyuda.usuarios
+        Aplicacion.subSeccionAyuda = Aplicacion.subSeccionesAyuda.usuario_nuevo
     End Sub
 
     Private Sub cargarBotonesToolBar()
@@ -208,11 +208,11 @@ Partial Public Class frmMain
         ' Only the users and shifts sections reload here. Section 2 needs fTurnos already created,
         ' or the call throws.
         Select Case Me.seccionActiva
-            Case 0
-                SetTreeview(0)
+            Case Secciones.Usuario
+                SetTreeview(Secciones.Usuario)
                 fUsuarios.cargarGrid()
-            Case 2
-                SetTreeview(2)
+            Case Secciones.Turno
+                SetTreeview(Secciones.Turno)
                 fTurnos.cargarGrid()
         End Select
     End Sub
@@ -220,11 +220,11 @@ Partial Public Class frmMain
     Private Sub tsbCalendario_Click(sender As System.Object, e As System.EventArgs) Handles tsbCalendario.Click
 
         Dim Calendar As frmCalendarioMod
-        ' Rol 3 opens the calendar form with 0 as the first argument. Every other role passes 1.
-        If Aplicacion.Rol = 3 Then
-            Calendar = New frmCalendarioMod(0, "-1", Now.Year.ToString, "0")
+        ' The gestor role opens the calendar form in Vista mode. Every other role gets Edicion.
+        If Aplicacion.Rol = Aplicacion.roles.gestor Then
+            Calendar = New frmCalendarioMod(Modo.Vista, "-1", Now.Year, Departamentos.Nivel.EMPRESA)
         Else
-            Calendar = New frmCalendarioMod(1, "-1", Now.Year.ToString, "0")
+            Calendar = New frmCalendarioMod(Modo.Edicion, "-1", Now.Year, Departamentos.Nivel.EMPRESA)
         End If
         Calendar.ShowDialog()
     End Sub
@@ -281,7 +281,7 @@ Partial Public Class frmMain
     'dependiendo de cada sección del menú
     '---------------------------------------------------
     Private Sub CrearLinkLabels(ByVal section As Integer)
-        ' Every link is re-enabled first so that a Rol 3 restriction from an earlier section does
+        ' Every link is re-enabled first so that a gestor restriction from an earlier section does
         ' not carry over. Each case then disables what it needs.
         lklbAccion1.Enabled = True
         lklbAccion2.Enabled = True
@@ -292,7 +292,7 @@ Partial Public Class frmMain
         ' visibility.
         Select Case section
             'Sección Usuarios
-            Case 0
+            Case Secciones.Usuario
 
                 lklbAccion1.Visible = True
                 lklbAccion1.Text = LANG.GetTextoLang("lklbNuevoUsu")
@@ -303,9 +303,9 @@ Partial Public Class frmMain
                 pbAccion1.Visible = True
                 ' The indexes into imglTareas reach 7, so the image list must hold at least eight
                 ' images.
-                pbAccion1.Image = Me.imglTareas.Images.Item(0)
-                ' Rol 3 cannot create users. The else branch restores the link for other roles.
-                If Aplicacion.Rol = 3 Then
+                pbAccion1.Image = Me.imglTareas.Images.Item(imgTareas.nuevo)
+                ' The gestor cannot create users. The else branch restores the link for other roles.
+                If Aplicacion.Rol = Aplicacion.roles.gestor Then
                     lklbAccion1.Enabled = False
                     pbAccion1.Enabled = False
                 Else
@@ -319,7 +319,7 @@ Partial Public Class frmMain
                 lklbAccion2.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion2.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion2.Visible = True
-                pbAccion2.Image = Me.imglTareas.Images.Item(3)
+                pbAccion2.Image = Me.imglTareas.Images.Item(imgTareas.edit)
                 lklbAccion2.Enabled = True
                 pbAccion2.Enabled = True
 
@@ -328,7 +328,7 @@ Partial Public Class frmMain
                 lklbAccion3.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion3.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion3.Visible = True
-                pbAccion3.Image = Me.imglTareas.Images.Item(4)
+                pbAccion3.Image = Me.imglTareas.Images.Item(imgTareas.borrar)
                 lklbAccion3.Enabled = True
                 pbAccion3.Enabled = True
 
@@ -337,7 +337,7 @@ Partial Public Class frmMain
                 lklbAccion4.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion4.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion4.Visible = True
-                pbAccion4.Image = Me.imglTareas.Images.Item(5)
+                pbAccion4.Image = Me.imglTareas.Images.Item(imgTareas.excel)
                 lklbAccion4.Enabled = True
                 pbAccion4.Enabled = True
 
@@ -346,19 +346,19 @@ Partial Public Class frmMain
                 lklbAccion5.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion5.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion5.Visible = True
-                pbAccion5.Image = Me.imglTareas.Images.Item(1)
+                pbAccion5.Image = Me.imglTareas.Images.Item(imgTareas.transferir)
                 lklbAccion5.Enabled = True
                 pbAccion5.Enabled = True
 
-                'Control Presencia
-            Case 1
+                'Sección Dispositivos
+            Case Secciones.Dispositivo
 
                 lklbAccion1.Visible = True
                 lklbAccion1.Text = LANG.GetTextoLang("lklbConfiguracion")
                 lklbAccion1.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion5.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion1.Visible = True
-                pbAccion1.Image = Me.imglTareas.Images.Item(7)
+                pbAccion1.Image = Me.imglTareas.Images.Item(imgTareas.configuracion)
 
                 lklbAccion2.Visible = False
                 pbAccion2.Visible = False
@@ -370,15 +370,15 @@ Partial Public Class frmMain
                 pbAccion5.Visible = False
 
                 'Sección Turnos
-            Case 2
+            Case Secciones.Turno
                 lklbAccion1.Visible = True
                 lklbAccion1.Text = LANG.GetTextoLang("lklbNuevoTurno")
                 lklbAccion1.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion1.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion1.Visible = True
-                pbAccion1.Image = Me.imglTareas.Images.Item(2)
-                ' Rol 3 cannot create shifts, and its delete link is disabled below.
-                If Aplicacion.Rol = 3 Then
+                pbAccion1.Image = Me.imglTareas.Images.Item(imgTareas.turnos)
+                ' The gestor cannot create shifts, and its delete link is disabled below.
+                If Aplicacion.Rol = Aplicacion.roles.gestor Then
                     lklbAccion1.Enabled = False
                     pbAccion1.Enabled = False
                 End If
@@ -388,15 +388,15 @@ Partial Public Class frmMain
                 lklbAccion2.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion2.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion2.Visible = True
-                pbAccion2.Image = Me.imglTareas.Images.Item(3)
+                pbAccion2.Image = Me.imglTareas.Images.Item(imgTareas.edit)
 
                 lklbAccion3.Visible = True
                 lklbAccion3.Text = LANG.GetTextoLang("lklbBorrarTurno")
                 lklbAccion3.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion3.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion3.Visible = True
-                pbAccion3.Image = Me.imglTareas.Images.Item(4)
-                If Aplicacion.Rol = 3 Then
+                pbAccion3.Image = Me.imglTareas.Images.Item(imgTareas.borrar)
+                If Aplicacion.Rol = Aplicacion.roles.gestor Then
                     lklbAccion3.Enabled = False
                     pbAccion3.Enabled = False
                 End If
@@ -406,21 +406,21 @@ Partial Public Class frmMain
                 lklbAccion4.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion4.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion4.Visible = True
-                pbAccion4.Image = Me.imglTareas.Images.Item(5)
+                pbAccion4.Image = Me.imglTareas.Images.Item(imgTareas.excel)
 
                 lklbAccion5.Visible = False
                 pbAccion5.Visible = False
 
                 'Sección Calendario
-            Case 3
+            Case Secciones.Calendario
                 lklbAccion1.Visible = True
                 lklbAccion1.Text = LANG.GetTextoLang("lklbNuevoCal")
                 lklbAccion1.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion1.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion1.Visible = True
-                pbAccion1.Image = Me.imglTareas.Images.Item(6)
-                ' Rol 3 cannot create or delete calendars.
-                If Aplicacion.Rol = 3 Then
+                pbAccion1.Image = Me.imglTareas.Images.Item(imgTareas.calendario)
+                ' The gestor cannot create or delete calendars.
+                If Aplicacion.Rol = Aplicacion.roles.gestor Then
                     lklbAccion1.Enabled = False
                     pbAccion1.Enabled = False
                 End If
@@ -430,15 +430,15 @@ Partial Public Class frmMain
                 lklbAccion2.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion2.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion2.Visible = True
-                pbAccion2.Image = Me.imglTareas.Images.Item(3)
+                pbAccion2.Image = Me.imglTareas.Images.Item(imgTareas.edit)
 
                 lklbAccion3.Visible = True
                 lklbAccion3.Text = LANG.GetTextoLang("lklbBorrarCal")
                 lklbAccion3.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion3.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion3.Visible = True
-                pbAccion3.Image = Me.imglTareas.Images.Item(4)
-                If Aplicacion.Rol = 3 Then
+                pbAccion3.Image = Me.imglTareas.Images.Item(imgTareas.borrar)
+                If Aplicacion.Rol = Aplicacion.roles.gestor Then
                     lklbAccion3.Enabled = False
                     pbAccion3.Enabled = False
                 End If
@@ -448,48 +448,48 @@ Partial Public Class frmMain
                 lklbAccion4.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion4.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion4.Visible = True
-                pbAccion4.Image = Me.imglTareas.Images.Item(5)
+                pbAccion4.Image = Me.imglTareas.Images.Item(imgTareas.excel)
 
                 lklbAccion5.Visible = False
                 pbAccion5.Visible = False
 
-            Case 4  'informes
+            Case Secciones.ControlPresencia
 
                 lklbAccion1.Visible = True
                 lklbAccion1.Text = LANG.GetTextoLang("lklbExportMarcajes")
                 lklbAccion1.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion1.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion1.Visible = True
-                pbAccion1.Image = Me.imglTareas.Images.Item(5)
+                pbAccion1.Image = Me.imglTareas.Images.Item(imgTareas.excel)
 
                 lklbAccion2.Visible = True
                 lklbAccion2.Text = LANG.GetTextoLang("lklbImportMarcajes")
                 lklbAccion2.ForeColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 lklbAccion2.VisitedLinkColor = System.Drawing.Color.FromArgb(0, 61, 178)
                 pbAccion2.Visible = True
-                pbAccion2.Image = Me.imglTareas.Images.Item(1)
+                pbAccion2.Image = Me.imglTareas.Images.Item(imgTareas.transferir)
 
                 lklbAccion3.Visible = True
-                ' In the reports section, add, modify and delete are shown but start disabled.
+                ' In the attendance section, add, modify and delete are shown but start disabled.
                 lklbAccion3.Enabled = False
                 lklbAccion3.Text = LANG.GetTextoLang("lklbAñadir")
                 pbAccion3.Visible = True
-                pbAccion3.Image = Me.imglTareas.Images.Item(0)
+                pbAccion3.Image = Me.imglTareas.Images.Item(imgTareas.nuevo)
 
                 lklbAccion4.Visible = True
                 lklbAccion4.Enabled = False
                 lklbAccion4.Text = LANG.GetTextoLang("lklbModificar")
                 pbAccion4.Visible = True
-                pbAccion4.Image = Me.imglTareas.Images.Item(3)
+                pbAccion4.Image = Me.imglTareas.Images.Item(imgTareas.edit)
 
                 lklbAccion5.Visible = True
                 lklbAccion5.Enabled = False
                 lklbAccion5.Text = LANG.GetTextoLang("lklEliminar")
                 pbAccion5.Visible = True
-                pbAccion5.Image = Me.imglTareas.Images.Item(4)
+                pbAccion5.Image = Me.imglTareas.Images.Item(imgTareas.borrar)
 
             ' Section 5 hides every task link and image.
-            Case 5
+            Case Secciones.Informes
                 lklbAccion1.Visible = False
                 pbAccion1.Visible = False
                 lklbAccion2.Visible = False

@@ -146,7 +146,7 @@ Partial Public Class frmMain
 
   '-------------------------------------------------------------------------------------------------------
 
-  Private Sub btnAccion4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMnuAccion4.Click
+  Private Sub btnMnuAccion4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMnuAccion4.Click
 
     habilitarLinkLabels()
 
@@ -247,19 +247,18 @@ Partial Public Class frmMain
 #Region "Botones Menu Contextual"
 
   Private Sub habilitarBotonesMenuContextual()
-    ' Items are addressed by position: 0 is add, 1 edit and 2 delete. Reordering cmsArbol's items
-    ' changes which one is toggled.
-    cmsArbol.Items.Item(0).Enabled = True 'btnAnyadir
-    cmsArbol.Items.Item(1).Enabled = True 'btnEditar
-    cmsArbol.Items.Item(2).Enabled = True 'btnBorrar
+    ' Reordering cmsArbol's items changes which one is toggled.
+    cmsArbol.Items.Item(itemsCmsArbol.añadir).Enabled = True 'btnAnyadir
+    cmsArbol.Items.Item(itemsCmsArbol.editar).Enabled = True 'btnEditar
+    cmsArbol.Items.Item(itemsCmsArbol.borrar).Enabled = True 'btnBorrar
   End Sub
 
   Private Sub deshabilitarBotonesMenuContextual()
     ' This uses the same positions as habilitarBotonesMenuContextual and must stay in step with
     ' it.
-    cmsArbol.Items.Item(0).Enabled = False 'btnAnyadir
-    cmsArbol.Items.Item(1).Enabled = False 'btnEditar
-    cmsArbol.Items.Item(2).Enabled = False 'btnBorrar
+    cmsArbol.Items.Item(itemsCmsArbol.añadir).Enabled = False 'btnAnyadir
+    cmsArbol.Items.Item(itemsCmsArbol.editar).Enabled = False 'btnEditar
+    cmsArbol.Items.Item(itemsCmsArbol.borrar).Enabled = False 'btnBorrar
   End Sub
 
 
@@ -297,15 +296,15 @@ Partial Public Class frmMain
           ' root text adds a company calendar for the current year.
           Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
           Dim sCodigo As String = sValue(0)
-          Dim sValue2 As String() = sCodigo.ToString.Split(":")
+          Dim sValue2 As String() = sCodigo.Split(":")
           Dim Datos As String = sValue2(0)
           If Datos = "Anyo" Then
             ' The company year uses "-1" in place of an id.
-            fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, "-1", Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Departamentos.Nivel.EMPRESA)
+            fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, "-1", Convert.ToInt32(sCodigo.Split(":")(1)), Departamentos.Nivel.EMPRESA)
           ElseIf Datos = "Dept" Then
-            fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Convert.ToInt32(sCodigo.ToString.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
+            fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, Convert.ToInt32(sCodigo.Split(":")(1)), Convert.ToInt32(sCodigo.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
           ElseIf Datos = "User" Then
-            fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Convert.ToInt32(sCodigo.ToString.Split(":")(3)), Departamentos.Nivel.USUARIO)
+            fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, Convert.ToInt32(sCodigo.Split(":")(1)), Convert.ToInt32(sCodigo.Split(":")(3)), Departamentos.Nivel.USUARIO)
           ElseIf Datos = LANG.GetTextoLang("tndCalendario") Then
             fCalendarioMod = New frmCalendarioMod(Modo.Nuevo, "-1", System.DateTime.Now.Year, Departamentos.Nivel.EMPRESA)
           End If
@@ -313,8 +312,7 @@ Partial Public Class frmMain
           ' without a new selection gets the error message instead.
           tvMnuIzq.Tag = Nothing
         Else
-          Dim sMsgErrorAdd As String = "sMsgErrorAdd"
-          MessageBox.Show(LANG.GetTextoLang(sMsgErrorAdd), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+          MessageBox.Show(LANG.GetTextoLang("sMsgErrorAdd"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
           Exit Sub
         End If
         ' fCalendarioMod is assigned only by the branches above, so the first part of the code
@@ -344,8 +342,7 @@ Partial Public Class frmMain
           sCodigo = sValue(0)
           tvMnuIzq.Tag = Nothing
         Else
-          Dim sMsgErrorEditar As String = "sMsgErrorEditar"
-          MessageBox.Show(LANG.GetTextoLang(sMsgErrorEditar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+          MessageBox.Show(LANG.GetTextoLang("sMsgErrorEditar"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
           Exit Sub
         End If
 
@@ -379,17 +376,16 @@ Partial Public Class frmMain
       Case Secciones.Dispositivo
 
         Dim sCodigo As Integer
-        Dim sDNS As String
+        Dim sNombre As String
         If Not tvMnuIzq.Tag Is Nothing Then
           Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
           ' sCodigo is an Integer, so the first field must be numeric. The tag also needs a second
-          ' field, the DNS, or the index fails. No tree or grid reload follows this dialog.
+          ' field, the name, or the index fails. No tree or grid reload follows this dialog.
           sCodigo = sValue(0)
-          sDNS = tvMnuIzq.Tag.ToString().Split("|")(1)
+          sNombre = tvMnuIzq.Tag.ToString().Split("|")(1)
           tvMnuIzq.Tag = Nothing
         Else
-          Dim sMsgErrorEditar As String = "sMsgErrorEditar"
-          MessageBox.Show(LANG.GetTextoLang(sMsgErrorEditar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+          MessageBox.Show(LANG.GetTextoLang("sMsgErrorEditar"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
           Exit Sub
         End If
 
@@ -397,10 +393,10 @@ Partial Public Class frmMain
         Select Case Aplicacion.Rol
           Case roles.administrador
             ' Puede ver el ID del dispositivo
-            fDispositivosMod = New frmDipositivosMod(Modo.Edicion, sCodigo, sDNS)
+            fDispositivosMod = New frmDipositivosMod(Modo.Edicion, sCodigo, sNombre)
           Case Else
             ' No puede ver el ID del dispositivo
-            fDispositivosMod = New frmDipositivosMod(Modo.Edicion, sCodigo, sDNS)
+            fDispositivosMod = New frmDipositivosMod(Modo.Edicion, sCodigo, sNombre)
         End Select
 
         fDispositivosMod.ShowDialog()
@@ -412,8 +408,7 @@ Partial Public Class frmMain
           sCodigo = sValue(0)
           tvMnuIzq.Tag = Nothing
         Else
-          Dim sMsgErrorEditar As String = "sMsgErrorEditar"
-          MessageBox.Show(LANG.GetTextoLang(sMsgErrorEditar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+          MessageBox.Show(LANG.GetTextoLang("sMsgErrorEditar"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
           Exit Sub
         End If
 
@@ -440,35 +435,34 @@ Partial Public Class frmMain
         If Not tvMnuIzq.Tag Is Nothing Then
           Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
           sCodigo = sValue(0)
-          Dim sValue2 As String() = sCodigo.ToString.Split(":")
+          Dim sValue2 As String() = sCodigo.Split(":")
           Dim Datos As String = sValue2(0)
           If Datos = "Anyo" Then
             If Aplicacion.Rol = roles.administrador Then
-              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, "-1", Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Departamentos.Nivel.EMPRESA)
+              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, "-1", Convert.ToInt32(sCodigo.Split(":")(1)), Departamentos.Nivel.EMPRESA)
             Else
-              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, "-1", Convert.ToInt32(sCodigo.ToString.Split(":")(1)), Departamentos.Nivel.EMPRESA)
+              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, "-1", Convert.ToInt32(sCodigo.Split(":")(1)), Departamentos.Nivel.EMPRESA)
             End If
           ElseIf Datos = "Dept" Then
             ' The department id comes from field 1 and the year from field 2.
-            sCodigoEditar = Convert.ToInt32(sCodigo.ToString.Split(":")(1))
+            sCodigoEditar = Convert.ToInt32(sCodigo.Split(":")(1))
             If Aplicacion.Rol = roles.administrador Then
-              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
+              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, sCodigoEditar, Convert.ToInt32(sCodigo.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
             Else
-              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
+              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, sCodigoEditar, Convert.ToInt32(sCodigo.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
             End If
           ElseIf Datos = "User" Then
             ' The employee id comes from field 1 and the year from field 3.
-            sCodigoEditar = Convert.ToInt32(sCodigo.ToString.Split(":")(1))
+            sCodigoEditar = Convert.ToInt32(sCodigo.Split(":")(1))
             If Aplicacion.Rol = roles.administrador Then
-              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(3)), Departamentos.Nivel.USUARIO)
+              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, sCodigoEditar, Convert.ToInt32(sCodigo.Split(":")(3)), Departamentos.Nivel.USUARIO)
             Else
-              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, sCodigoEditar, Convert.ToInt32(sCodigo.ToString.Split(":")(3)), Departamentos.Nivel.USUARIO)
+              fCalendarioMod = New frmCalendarioMod(Modo.Edicion, sCodigoEditar, Convert.ToInt32(sCodigo.Split(":")(3)), Departamentos.Nivel.USUARIO)
             End If
           End If
           tvMnuIzq.Tag = Nothing
         Else
-          Dim sMsgErrorEditar As String = "sMsgErrorEditar"
-          MessageBox.Show(LANG.GetTextoLang(sMsgErrorEditar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+          MessageBox.Show(LANG.GetTextoLang("sMsgErrorEditar"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
           Exit Sub
         End If
         Me.Cursor = Cursors.WaitCursor
@@ -505,8 +499,7 @@ Partial Public Class frmMain
           sDescripcion = tvMnuIzq.Tag.ToString().Split("|")(1)
           tvMnuIzq.Tag = Nothing
         Else
-          Dim sMsgErrorBorrar As String = "sMsgErrorBorrar"
-          MsgBox(LANG.GetTextoLang(sMsgErrorBorrar), MsgBoxStyle.Exclamation)
+          MsgBox(LANG.GetTextoLang("sMsgErrorBorrar"), MsgBoxStyle.Exclamation)
           Exit Sub
         End If
 
@@ -520,8 +513,7 @@ Partial Public Class frmMain
         ' This form only carries BorrarRegistroPorPK and is never shown. Users are deleted from
         ' the CynoLin database list.
         Dim fUsuariosMod As New frmUsuariosMod(Modo.Nuevo)
-        Dim sMsgBorrar As String = "sMsgBorrar"
-        If (MessageBox.Show(LANG.GetTextoLang(sMsgBorrar) & " " & sDescripcion & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
+        If (MessageBox.Show(LANG.GetTextoLang("sMsgBorrar") & " " & sDescripcion & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
           fUsuariosMod.BorrarRegistroPorPK(sCodigo, Nothing, myADO.tBDLista.CynoLin)
         End If
         ' The tree and grid are reloaded whether or not the deletion was confirmed.
@@ -538,8 +530,7 @@ Partial Public Class frmMain
           sDescripcion = tvMnuIzq.Tag.ToString().Split("|")(1)
           tvMnuIzq.Tag = Nothing
         Else
-          Dim sMsgErrorBorrar As String = "sMsgErrorBorrar"
-          MessageBox.Show(LANG.GetTextoLang(sMsgErrorBorrar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+          MessageBox.Show(LANG.GetTextoLang("sMsgErrorBorrar"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
           Exit Sub
         End If
         If ConfigBD.BDDemo Then
@@ -550,13 +541,11 @@ Partial Public Class frmMain
         ' message replaces the prompt.
         Dim fTurnosMod As New frmTurnosMod_BAK(Modo.Nuevo)
         If Turnos.puedoBorrarTurno(CInt(sCodigo)) Then
-          Dim sMsgBorrar As String = "sMsgBorrar"
-          If (MessageBox.Show(LANG.GetTextoLang(sMsgBorrar) & " " & sDescripcion & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
+          If (MessageBox.Show(LANG.GetTextoLang("sMsgBorrar") & " " & sDescripcion & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
             fTurnosMod.BorrarRegistroPorPK(sCodigo, Nothing, myADO.tBDLista.CynoLin)
           End If
         Else
-          Dim sMsgNoBorrarTurno As String = "sMsgNoBorrarTurno"
-          MessageBox.Show(LANG.GetTextoLang(sMsgNoBorrarTurno), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+          MessageBox.Show(LANG.GetTextoLang("sMsgNoBorrarTurno"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         SetTreeview(Secciones.Turno)
         fTurnos.cargarGrid()
@@ -573,7 +562,7 @@ Partial Public Class frmMain
         If Not tvMnuIzq.Tag Is Nothing Then
           Dim sValue As String() = tvMnuIzq.Tag.ToString().Split("|")
           sCodigo = sValue(0)
-          Dim sValue2 As String() = sCodigo.ToString.Split(":")
+          Dim sValue2 As String() = sCodigo.Split(":")
           Dim Datos As String = sValue2(0)
           If Datos = "Anyo" Then
             sDescripcion = sCodigo.Split(":")(1)
@@ -599,23 +588,21 @@ Partial Public Class frmMain
             cual = "2"
           End If
         Else
-          Dim sMsgErrorBorrar As String = "sMsgErrorBorrar"
-          MessageBox.Show(LANG.GetTextoLang(sMsgErrorBorrar), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+          MessageBox.Show(LANG.GetTextoLang("sMsgErrorBorrar"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
           Exit Sub
         End If
         Dim fCalendarioMod As New frmCalendarioMod(Modo.Nuevo)
-        Dim sMsgBorrar As String = "sMsgBorrar"
-        If (MessageBox.Show(LANG.GetTextoLang(sMsgBorrar) & " " & sDescripcion & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
+        If (MessageBox.Show(LANG.GetTextoLang("sMsgBorrar") & " " & sDescripcion & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
           ' cual picks the calendar level: "0" is the company year, "1" a department and "2" an
-          ' employee. Ids that do not apply to the level are passed as -1, and the same 0, 1 or 2
+          ' employee. Ids that do not apply to the level are passed as -1, and the matching Nivel
           ' goes as the last argument.
           Select Case cual
             Case "0"
-              fCalendarioMod.borrarRegistro(anyo, -1, -1, 0)
+              fCalendarioMod.borrarRegistro(anyo, -1, -1, Departamentos.Nivel.EMPRESA)
             Case "1"
-              fCalendarioMod.borrarRegistro(anyo, sDepartamento, -1, 1)
+              fCalendarioMod.borrarRegistro(anyo, sDepartamento, -1, Departamentos.Nivel.DEPARTAMENTO)
             Case "2"
-              fCalendarioMod.borrarRegistro(anyo, -1, sUsuario, 2)
+              fCalendarioMod.borrarRegistro(anyo, -1, sUsuario, Departamentos.Nivel.USUARIO)
           End Select
         End If
         SetTreeview(Secciones.Calendario)

@@ -3,7 +3,6 @@ Option Explicit On
 Imports Microsoft.Office.Interop
 Imports Microsoft.Reporting.WinForms
 Imports System.Windows.Forms
-Imports ctlIng.My.Resources
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
 Imports System.Drawing.Drawing2D
@@ -26,34 +25,34 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub lklbAccion1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lklbAccion1.LinkClicked
         Select Case seccionActiva
-            Case 0
+            Case Secciones.Usuario
                 Dim f As New frmUsuariosMod(Modo.Nuevo)
                 f.ShowDialog()
-                SetTreeview(0)
+                SetTreeview(Secciones.Usuario)
                 fUsuarios.cargarGrid()
-            Case 1
-                Dim sId As String
-                Dim nroControlador As Integer
+            Case Secciones.Dispositivo
+                Dim sNombre As String
+                Dim nIdDispositivo As Integer
                 ' A node chosen in the tree wins over a row chosen in the section grid. The tag is
                 ' cleared once read, so a later click goes back to the grid selection.
                 If Not tvMnuIzq.Tag Is Nothing Then
-                    ' Device tags read "controller|id". CInt throws if the first field is not
+                    ' Device tags read "id|nombre". CInt throws if the first field is not
                     ' numeric.
-                    nroControlador = CInt(tvMnuIzq.Tag.ToString().Split("|")(0))
-                    sId = tvMnuIzq.Tag.ToString().Split("|")(1)
+                    nIdDispositivo = CInt(tvMnuIzq.Tag.ToString().Split("|")(0))
+                    sNombre = tvMnuIzq.Tag.ToString().Split("|")(1)
                     tvMnuIzq.Tag = Nothing
                 ElseIf Not fDispositivo.selectedItem Is Nothing Then
-                    nroControlador = CInt(fDispositivo.selectedItem.Split("|")(0))
-                    sId = fDispositivo.selectedItem.Split("|")(1)
+                    nIdDispositivo = CInt(fDispositivo.selectedItem.Split("|")(0))
+                    sNombre = fDispositivo.selectedItem.Split("|")(1)
                     fDispositivo.selectedItem = Nothing
                 Else
                     MessageBox.Show(LANG.GetTextoLang("sMsgErrorEditar"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
-                Dim f As New frmDipositivosMod(Modo.Edicion, CStr(nroControlador), sId)
+                Dim f As New frmDipositivosMod(Modo.Edicion, CStr(nIdDispositivo), sNombre)
                 f.ShowDialog()
-                SetTreeview(1)
-            Case 2
+                SetTreeview(Secciones.Dispositivo)
+            Case Secciones.Turno
                 ' Adding shifts is refused outright on the demo database.
                 If ConfigBD.BDDemo = True Then
                     MessageBox.Show("En la demo no se pueden añadir turnos.", Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -61,29 +60,28 @@ Partial Public Class frmMain
                 End If
                 Dim f As New frmTurnosMod_BAK(Modo.Nuevo)
                 f.ShowDialog()
-                SetTreeview(2)
+                SetTreeview(Secciones.Turno)
                 fTurnos.cargarGrid()
-            Case 3
+            Case Secciones.Calendario
                 Dim f As frmCalendarioMod = Nothing
                 If Not tvMnuIzq.Tag Is Nothing Then
                     ' Only the first "|" field of the tree tag is used. It holds a ":"-separated
                     ' key whose first part names the level.
                     Dim sID As String = tvMnuIzq.Tag.ToString().Split("|")(0)
-                    Select Case sID.ToString.Split(":")(0)
+                    Select Case sID.Split(":")(0)
                         ' "Anyo:year" is the general calendar, so the owner id is -1 and the level
-                        ' argument is 0.
+                        ' is EMPRESA.
                         Case "Anyo"
-                            f = New frmCalendarioMod(Modo.Nuevo, CStr(-1), CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(0))
-                        ' "Dept:depId:year" is a department calendar at level 1.
+                            f = New frmCalendarioMod(Modo.Nuevo, -1, Convert.ToInt32(sID.Split(":")(1)), Departamentos.Nivel.EMPRESA)
+                        ' "Dept:depId:year" is a department calendar.
                         Case "Dept"
-                            f = New frmCalendarioMod(Modo.Nuevo, CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(Convert.ToInt32(sID.ToString.Split(":")(2))), CStr(1))
-                        ' "User:userId:...:year" takes the year from index 3, not index 2, and is
-                        ' level 2.
+                            f = New frmCalendarioMod(Modo.Nuevo, Convert.ToInt32(sID.Split(":")(1)), Convert.ToInt32(sID.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
+                        ' "User:userId:...:year" takes the year from index 3, not index 2.
                         Case "User"
-                            f = New frmCalendarioMod(Modo.Nuevo, CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(Convert.ToInt32(sID.ToString.Split(":")(3))), CStr(2))
+                            f = New frmCalendarioMod(Modo.Nuevo, Convert.ToInt32(sID.Split(":")(1)), Convert.ToInt32(sID.Split(":")(3)), Departamentos.Nivel.USUARIO)
                         ' The root, as in the tree menu's add: the company calendar of the current year.
                         Case LANG.GetTextoLang("tndCalendario")
-                            f = New frmCalendarioMod(Modo.Nuevo, CStr(-1), CStr(Now.Year), CStr(0))
+                            f = New frmCalendarioMod(Modo.Nuevo, -1, Now.Year, Departamentos.Nivel.EMPRESA)
                     End Select
                     tvMnuIzq.Tag = Nothing
                 ElseIf Not fCalendario.dgvCalendario.Tag Is Nothing Then
@@ -91,22 +89,22 @@ Partial Public Class frmMain
                     ' passed to frmCalendarioMod.
                     Select Case fCalendario.dgvCalendario.Tag.ToString().Split("|")(2)
                         Case "0"
-                            f = New frmCalendarioMod(Modo.Nuevo, CStr(-1), CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1))), CStr(0))
+                            f = New frmCalendarioMod(Modo.Nuevo, -1, Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1)), Departamentos.Nivel.EMPRESA)
                         Case "1"
-                            f = New frmCalendarioMod(Modo.Nuevo, CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(0))), CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1))), CStr(1))
+                            f = New frmCalendarioMod(Modo.Nuevo, Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(0)), Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1)), Departamentos.Nivel.DEPARTAMENTO)
                         Case "2"
-                            f = New frmCalendarioMod(Modo.Nuevo, CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(0))), CStr(Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1))), CStr(2))
+                            f = New frmCalendarioMod(Modo.Nuevo, Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(0)), Convert.ToInt32(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1)), Departamentos.Nivel.USUARIO)
                     End Select
                 Else
                     MessageBox.Show(LANG.GetTextoLang("sMsgErrorAdd"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
                 f.ShowDialog()
-                SetTreeview(3)
+                SetTreeview(Secciones.Calendario)
                 ' The calendar grid is reloaded for the current year, whatever year the new
                 ' calendar was added for.
                 fCalendario.cargarGrid(Now.Year, -1, -1)
-            Case 4
+            Case Secciones.ControlPresencia
                 Dim f As New frmExport("TB_EVENT_LOG_D2", LANG.GetTextoLang("titMarcajes"))
                 f.ShowDialog()
                 ' The cursor is reset here because the export dialog may have left it changed.
@@ -120,7 +118,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub lklbAccion2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lklbAccion2.LinkClicked
         Select Case seccionActiva
-            Case 0
+            Case Secciones.Usuario
                 Dim sId As String
                 If Not tvMnuIzq.Tag Is Nothing Then
                     sId = tvMnuIzq.Tag.ToString().Split("|")(0)
@@ -133,10 +131,10 @@ Partial Public Class frmMain
                     Exit Sub
                 End If
                 Dim f As frmUsuariosMod
-                ' Role 3 always gets read-only view mode. Other roles edit unless a later
+                ' The gestor always gets read-only view mode. Other roles edit unless a later
                 ' condition forces view mode.
                 Select Case Aplicacion.Rol
-                    Case 3
+                    Case roles.gestor
                         f = New frmUsuariosMod(Modo.Vista, sId)
                     Case Else
                         ' With Suprema input configured, users open read-only for every role.
@@ -154,8 +152,8 @@ Partial Public Class frmMain
                 f.ShowDialog()
                 Me.Cursor = Cursors.Default
                 fUsuarios.cargarGrid()
-                SetTreeview(0)
-            Case 2
+                SetTreeview(Secciones.Usuario)
+            Case Secciones.Turno
                 Dim sId As String
                 If Not tvMnuIzq.Tag Is Nothing Then
                     sId = tvMnuIzq.Tag.ToString().Split("|")(0)
@@ -169,7 +167,7 @@ Partial Public Class frmMain
                 End If
                 Dim f As frmTurnosMod_BAK
                 Select Case Aplicacion.Rol
-                    Case 3
+                    Case roles.gestor
                         f = New frmTurnosMod_BAK(Modo.Vista, sId)
                     Case Else
                         If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
@@ -184,40 +182,40 @@ Partial Public Class frmMain
                 f.ShowDialog()
                 Me.Cursor = Cursors.Default
                 fTurnos.cargarGrid()
-                SetTreeview(2)
-            Case 3
+                SetTreeview(Secciones.Turno)
+            Case Secciones.Calendario
                 Dim f As frmCalendarioMod = Nothing
                 If Not tvMnuIzq.Tag Is Nothing Then
                     Dim sID As String = tvMnuIzq.Tag.ToString().Split("|")(0)
-                    Select Case sID.ToString.Split(":")(0)
+                    Select Case sID.Split(":")(0)
                         Case "Anyo"
                             Select Case Aplicacion.Rol
-                                Case 3
-                                    f = New frmCalendarioMod(Modo.Vista, CStr(-1), CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(0))
+                                Case roles.gestor
+                                    f = New frmCalendarioMod(Modo.Vista, -1, Convert.ToInt32(sID.Split(":")(1)), Departamentos.Nivel.EMPRESA)
                                 Case Else
-                                    f = New frmCalendarioMod(Modo.Edicion, CStr(-1), CStr(Convert.ToInt32(sID.ToString.Split(":")(1))), CStr(0))
+                                    f = New frmCalendarioMod(Modo.Edicion, -1, Convert.ToInt32(sID.Split(":")(1)), Departamentos.Nivel.EMPRESA)
                             End Select
                         Case "Dept"
-                            Dim nullDepId As Integer
+                            Dim idDep As Integer
                             ' The department id is the second ":" field and the year is the third.
-                            nullDepId = Convert.ToInt32(sID.ToString.Split(":")(1))
+                            idDep = Convert.ToInt32(sID.Split(":")(1))
                             Select Case Aplicacion.Rol
-                                Case 3
-                                    f = New frmCalendarioMod(Modo.Vista, CStr(nullDepId), CStr(Convert.ToInt32(sID.ToString.Split(":")(2))), CStr(1))
+                                Case roles.gestor
+                                    f = New frmCalendarioMod(Modo.Vista, idDep, Convert.ToInt32(sID.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
                                 Case Else
-                                    f = New frmCalendarioMod(Modo.Edicion, CStr(nullDepId), CStr(Convert.ToInt32(sID.ToString.Split(":")(2))), CStr(1))
+                                    f = New frmCalendarioMod(Modo.Edicion, idDep, Convert.ToInt32(sID.Split(":")(2)), Departamentos.Nivel.DEPARTAMENTO)
                             End Select
 
                         Case "User"
-                            Dim nullUserId As Integer
+                            Dim idUser As Integer
                             ' The user id is the second ":" field, and the year comes from index
                             ' 3.
-                            nullUserId = Convert.ToInt32(sID.ToString.Split(":")(1))
+                            idUser = Convert.ToInt32(sID.Split(":")(1))
                             Select Case Aplicacion.Rol
-                                Case 3
-                                    f = New frmCalendarioMod(Modo.Vista, CStr(nullUserId), CStr(Convert.ToInt32(sID.ToString.Split(":")(3))), CStr(2))
+                                Case roles.gestor
+                                    f = New frmCalendarioMod(Modo.Vista, idUser, Convert.ToInt32(sID.Split(":")(3)), Departamentos.Nivel.USUARIO)
                                 Case Else
-                                    f = New frmCalendarioMod(Modo.Edicion, CStr(nullUserId), CStr(Convert.ToInt32(sID.ToString.Split(":")(3))), CStr(2))
+                                    f = New frmCalendarioMod(Modo.Edicion, idUser, Convert.ToInt32(sID.Split(":")(3)), Departamentos.Nivel.USUARIO)
                             End Select
                     End Select
                     tvMnuIzq.Tag = Nothing
@@ -230,28 +228,28 @@ Partial Public Class frmMain
                     Select Case fCalendario.dgvCalendario.Tag.ToString().Split("|")(2)
                         Case "0"
                             Select Case Aplicacion.Rol
-                                Case 3
-                                    f = New frmCalendarioMod(Modo.Vista, CStr(-1), CStr(idAnyo), CStr(0))
+                                Case roles.gestor
+                                    f = New frmCalendarioMod(Modo.Vista, -1, idAnyo, Departamentos.Nivel.EMPRESA)
                                 Case Else
-                                    f = New frmCalendarioMod(Modo.Edicion, CStr(-1), CStr(idAnyo), CStr(0))
+                                    f = New frmCalendarioMod(Modo.Edicion, -1, idAnyo, Departamentos.Nivel.EMPRESA)
                             End Select
 
                         Case "1"
                             idDep = CInt(fCalendario.dgvCalendario.Tag.ToString().Split("|")(0))
                             Select Case Aplicacion.Rol
-                                Case 3
-                                    f = New frmCalendarioMod(Modo.Vista, CStr(idDep), CStr(idAnyo), CStr(1))
+                                Case roles.gestor
+                                    f = New frmCalendarioMod(Modo.Vista, idDep, idAnyo, Departamentos.Nivel.DEPARTAMENTO)
                                 Case Else
-                                    f = New frmCalendarioMod(Modo.Edicion, CStr(idDep), CStr(idAnyo), CStr(1))
+                                    f = New frmCalendarioMod(Modo.Edicion, idDep, idAnyo, Departamentos.Nivel.DEPARTAMENTO)
                             End Select
 
                         Case "2"
                             idUser = CInt(fCalendario.dgvCalendario.Tag.ToString().Split("|")(0))
                             Select Case Aplicacion.Rol
-                                Case 3
-                                    f = New frmCalendarioMod(Modo.Vista, CStr(idUser), CStr(idAnyo), CStr(2))
+                                Case roles.gestor
+                                    f = New frmCalendarioMod(Modo.Vista, idUser, idAnyo, Departamentos.Nivel.USUARIO)
                                 Case Else
-                                    f = New frmCalendarioMod(Modo.Edicion, CStr(idUser), CStr(idAnyo), CStr(2))
+                                    f = New frmCalendarioMod(Modo.Edicion, idUser, idAnyo, Departamentos.Nivel.USUARIO)
                             End Select
                     End Select
                 Else
@@ -264,10 +262,10 @@ Partial Public Class frmMain
                 ' A cancelled dialog skips the refresh. After a save, the grid reloads the year
                 ' held in the grid tag, or the current year while the grid holds none.
                 If f.DialogResult <> DialogResult.Cancel Then
-                    SetTreeview(3)
+                    SetTreeview(Secciones.Calendario)
                     fCalendario.cargarGrid(If(fCalendario.dgvCalendario.Tag Is Nothing, Now.Year, CInt(fCalendario.dgvCalendario.Tag.ToString().Split("|")(1))), -1, -1)
                 End If
-            Case 4
+            Case Secciones.ControlPresencia
                 ' Each import covers the time from the previous import up to now, so repeated
                 ' clicks fetch only newer clock-ins.
                 Dim startDate As Date = Config.FechaUltimaImportacion

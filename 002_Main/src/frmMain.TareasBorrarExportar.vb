@@ -14,7 +14,7 @@ Partial Public Class frmMain
         Dim nivel As String
 
         Select Case seccionActiva
-            Case Is = 0
+            Case Is = Secciones.Usuario
                 ' A tree selection wins over a grid selection. The Tag is "id|name" and is cleared
                 ' once read, so the next delete needs a new selection. A Tag without "|" throws on
                 ' index 1.
@@ -27,7 +27,7 @@ Partial Public Class frmMain
                     id = fUsuarios.selectedItem.Split("|")(0)
                     fUsuarios.selectedItem = Nothing
                 Else
-                    MsgBox(LANG.GetTextoLang("sMsgErrorBorrar"), 48)
+                    MsgBox(LANG.GetTextoLang("sMsgErrorBorrar"), MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
 
@@ -45,9 +45,9 @@ Partial Public Class frmMain
 
                 ' The tree and grid reload whether or not the user confirmed, because the
                 ' selection was already cleared above.
-                SetTreeview(0)
+                SetTreeview(Secciones.Usuario)
                 fUsuarios.cargarGrid()
-            Case Is = 2
+            Case Is = Secciones.Turno
                 If tvMnuIzq.Tag IsNot Nothing Then
                     nombre = tvMnuIzq.Tag.ToString.Split("|")(1)
                     id = tvMnuIzq.Tag.ToString.Split("|")(0)
@@ -76,9 +76,9 @@ Partial Public Class frmMain
                     MessageBox.Show(LANG.GetTextoLang("sMsgNoBorrarTurno"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
 
-                SetTreeview(2)
+                SetTreeview(Secciones.Turno)
                 fTurnos.cargarGrid()
-            Case Is = 3
+            Case Is = Secciones.Calendario
                 If tvMnuIzq.Tag IsNot Nothing Then
                     nombre = tvMnuIzq.Tag.ToString.Split("|")(1)
                     idGrav = tvMnuIzq.Tag.ToString.Split("|")(0)
@@ -88,7 +88,7 @@ Partial Public Class frmMain
                     ' plus " 2024". For "User" the value comes from index 3, and index 2 is
                     ' skipped. An unknown prefix leaves nivel unset, so no branch below deletes
                     ' anything.
-                    Select Case idGrav.ToString.Split(":")(0)
+                    Select Case idGrav.Split(":")(0)
                         Case Is = "Anyo"
                             nombre = idGrav.Split(":")(1)
                             ' id is a String, so the Int32 is converted back to text. The parse
@@ -150,7 +150,7 @@ Partial Public Class frmMain
                     End Select
                 End If
 
-                SetTreeview(3)
+                SetTreeview(Secciones.Calendario)
                 ' Reloads the grid using the id of the entry just handled, whether or not the
                 ' deletion was confirmed.
                 fCalendario.cargarGrid(CInt(id), -1, -1)
@@ -159,20 +159,20 @@ Partial Public Class frmMain
 
     Private Sub lklbAccion4_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lklbAccion4.LinkClicked
         Select Case seccionActiva
-            Case Is = 0
+            Case Is = Secciones.Usuario
                 Dim fExport As New frmExport("TB_USER", LANG.GetTextoLang("frmUsuarios"))
                 fExport.ShowDialog()
                 fExport.Dispose()
                 Me.Cursor = Cursors.Default
-            Case Is = 2
+            Case Is = Secciones.Turno
                 ' There is no Try/Finally, so an exception from crearHorarioTurnos leaves the wait
                 ' cursor showing.
                 Me.Cursor = Cursors.WaitCursor
                 crearHorarioTurnos()
                 Me.Cursor = Cursors.Default
 
-            Case Is = 3
-                Dim fCalRPT As New frmCalendariosRpt(2)
+            Case Is = Secciones.Calendario
+                Dim fCalRPT As New frmCalendariosRpt(Departamentos.Nivel.USUARIO)
                 fCalRPT.ShowDialog()
                 fCalRPT.Dispose()
         End Select
@@ -180,14 +180,14 @@ Partial Public Class frmMain
 
     Private Sub lklbAccion5_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lklbAccion5.LinkClicked
         Select Case seccionActiva
-            Case Is = 0
+            Case Is = Secciones.Usuario
                 Dim fImport As New frmImport("TB_USER", LANG.GetTextoLang("frmUsuarios"))
                 fImport.ShowDialog()
                 fImport.Dispose()
                 Me.Cursor = Cursors.Default
                 ' Reloads the grid and tree after the import dialog, whatever its result.
                 fUsuarios.cargarGrid()
-                SetTreeview(0)
+                SetTreeview(Secciones.Usuario)
         End Select
     End Sub
 
@@ -203,20 +203,20 @@ Partial Public Class frmMain
         pb = sender
         If pb.Enabled Then
             Select Case seccionActiva
-                Case Is = 0
-                    pb.Image = imglTareas.Images(0)
-                Case Is = 2
-                    pb.Image = imglTareas.Images(2)
-                Case Is = 3
-                    pb.Image = imglTareas.Images(6)
+                Case Is = Secciones.Usuario
+                    pb.Image = imglTareas.Images(imgTareas.nuevo)
+                Case Is = Secciones.Turno
+                    pb.Image = imglTareas.Images(imgTareas.turnos)
+                Case Is = Secciones.Calendario
+                    pb.Image = imglTareas.Images(imgTareas.calendario)
             End Select
         Else
             Select Case seccionActiva
-                Case Is = 0
+                Case Is = Secciones.Usuario
                     pb.Image = My.Resources.nuevoUsuario_disabled
-                Case Is = 2
+                Case Is = Secciones.Turno
                     pb.Image = My.Resources.turnos_disabled
-                Case Is = 3
+                Case Is = Secciones.Calendario
                     pb.Image = My.Resources.calendar_disabled
             End Select
         End If
@@ -226,7 +226,7 @@ Partial Public Class frmMain
         Dim pb As PictureBox
         pb = sender
         If pb.Enabled Then
-            pb.Image = imglTareas.Images(3)
+            pb.Image = imglTareas.Images(imgTareas.edit)
         Else
             pb.Image = My.Resources.edit_disabled
         End If
@@ -236,7 +236,7 @@ Partial Public Class frmMain
         Dim pb As PictureBox
         pb = sender
         If pb.Enabled Then
-            pb.Image = imglTareas.Images(4)
+            pb.Image = imglTareas.Images(imgTareas.borrar)
         Else
             pb.Image = My.Resources.delete_disabled
         End If
@@ -246,7 +246,7 @@ Partial Public Class frmMain
         Dim pb As PictureBox
         pb = sender
         If pb.Enabled Then
-            pb.Image = imglTareas.Images(5)
+            pb.Image = imglTareas.Images(imgTareas.excel)
         Else
             pb.Image = My.Resources.excel_disabled
         End If
@@ -261,12 +261,12 @@ Partial Public Class frmMain
         pb = sender
         If pb.Enabled Then
             Select Case seccionActiva
-                Case Is = 0
-                    pb.Image = imglTareas.Images(1)
+                Case Is = Secciones.Usuario
+                    pb.Image = imglTareas.Images(imgTareas.transferir)
             End Select
         Else
             Select Case seccionActiva
-                Case Is = 0
+                Case Is = Secciones.Usuario
                     pb.Image = My.Resources.device_disabled
             End Select
         End If
