@@ -38,14 +38,14 @@ Public Class frmAdministracionMod
         BDInterfazLink.CargarTextoControles(Me, LANG.diccLANG, Nothing)
 
         Select Case modoForm
-            Case 1
+            Case BDInterfazLink.Modo.Edicion
                 Me.Text = LANG.GetTextoLang("sMsgModificarAdmin")
                 BDInterfazLink.ShowRegistroBD(Me, ObtenerRegistroPorPK(Nothing, myADO.tBDLista.CynoLin), Nothing)
                 tbPK.ReadOnly = True
                 tbPassword.Text = ""
                 tbPassword.Focus()
 
-            Case 2
+            Case BDInterfazLink.Modo.Nuevo
                 Me.Text = LANG.GetTextoLang("sMsgAnyadirAdmin")
         End Select
         cargarCombobox()
@@ -82,11 +82,11 @@ Public Class frmAdministracionMod
             tbPrivilege.Text = CStr(CType(cmbNivelAdmin.SelectedItem, ValueDescriptionPair).value)
             tbPass.Text = Admin.getMD5(tbPassword.Text)
             Select Case modoForm
-                Case 1
+                Case BDInterfazLink.Modo.Edicion
                     ActualizarRegistroPorPK(Nothing, myADO.tBDLista.CynoLin)
                     MessageBox.Show(LANG.GetTextoLang("sMsgRegAct"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Close()
-                Case 2
+                Case BDInterfazLink.Modo.Nuevo
                     InsertarRegistro(Nothing, myADO.tBDLista.CynoLin)
                     Idioma.insertarRegistro(tbPK.Text, LANG.LangApp)
                     MessageBox.Show(LANG.GetTextoLang("sMsgRegAdd"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -45,7 +45,7 @@ Public Class frmCalendario
     If Not Calendarios.ExisteCalendarioAño(Now.Year) Then
       MessageBox.Show(LANG.GetTextoLang("sMsgFalloCal"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-      Dim frmCalendarioMod As New frmCalendarioMod(Modo.Nuevo, -1, Now.Year, 0)
+      Dim frmCalendarioMod As New frmCalendarioMod(Modo.Nuevo, -1, Now.Year, Departamentos.Nivel.EMPRESA)
       Call frmCalendarioMod.ShowDialog()
       ' If the dialog was cancelled and the year still has no rows, cargarGrid falls back to the
       ' latest stored year.
@@ -62,16 +62,16 @@ Public Class frmCalendario
       ' Menu handlers act on selectedRow, so this makes the first row the target before any click.
       selectedRow = 0
 
-      Dim sAno As String
-      Dim sDeptId As String
+      Dim PK1 As String
+      Dim PK2 As String
       Dim nNivel As String
 
-      sAno = dgvCalendario.Rows(0).Cells(gCols.PK1).Value.ToString
-      sDeptId = dgvCalendario.Rows(0).Cells(gCols.PK2).Value.ToString
+      PK1 = dgvCalendario.Rows(0).Cells(gCols.PK1).Value.ToString
+      PK2 = dgvCalendario.Rows(0).Cells(gCols.PK2).Value.ToString
       nNivel = dgvCalendario.Rows(0).Cells(gCols.Nivel).Value.ToString
       ' Tag format is "PK1|PK2|Nivel". Other handlers split it on '|' and reload using field 1 as
       ' the year.
-      dgvCalendario.Tag = sAno & "|" & sDeptId & "|" & nNivel
+      dgvCalendario.Tag = PK1 & "|" & PK2 & "|" & nNivel
 
       deshabilitaLinkLabels()
       AddEntradasDiccFiltro()
@@ -98,10 +98,10 @@ Public Class frmCalendario
   ''' stays empty.
   ''' </summary>
   Public Sub cargarGrid(anyo As Integer, Optional nDeptId As Integer = -1, Optional nUserId As Integer = -1)
-    Dim ImgCol As New DataGridViewImageColumn()
+    Dim ImgCol As DataGridViewImageColumn
     ' Static in an instance method, so the flag lives once per form. The image column is inserted
     ' only on the first load, and a second insert would add another image column.
-    Static bCargasteCalendariHasta As Boolean = True
+    Static bPrimeraCarga As Boolean = True
     Dim frmMain As frmMain
 
     If Not Calendarios.ExisteCalendarioAño(anyo) Then
@@ -128,7 +128,7 @@ Public Class frmCalendario
     ImgCol.Image = My.Resources.calendar_disabled_2
 
 
-    If bCargasteCalendariHasta Then
+    If bPrimeraCarga Then
       dgvCalendario.Columns.Insert(0, ImgCol)
     End If
 
@@ -147,16 +147,16 @@ Public Class frmCalendario
       If frmMain.tvMnuIzq.Tag.ToString = "1" Then
         Dim dtDeptNombre As DataTable = Departamentos.CargarNombrePorPK(CStr(nDeptId))
 
-        TituloForm = LANG.GetTextoLang("titCalendario") & " - " & CStr(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)) & " - Dept. " & dtDeptNombre.Rows(0)(0).ToString
+        TituloForm = LANG.GetTextoLang("titCalendario") & " - " & dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1) & " - Dept. " & dtDeptNombre.Rows(0)(0).ToString
       Else
-        TituloForm = LANG.GetTextoLang("titCalendario") & " - " & CStr(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1))
+        TituloForm = LANG.GetTextoLang("titCalendario") & " - " & dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)
       End If
     End If
 
     ' These are reset only on success. If anything above throws, bBindingGrid stays True and
     ' CellFormatting keeps skipping.
     bBindingGrid = False
-    bCargasteCalendariHasta = False
+    bPrimeraCarga = False
     ' Mono makes new columns each time DataSource is set, so the style is applied again.
     estiloGrid()
 
@@ -183,7 +183,7 @@ Public Class frmCalendario
     Me.dgvCalendario.ColumnHeadersDefaultCellStyle.BackColor = Constantes.colorCabeceraGrid
 
     dgvCalendario.Columns(gCols.Imagen).HeaderText = ""
-    dgvCalendario.Columns(gCols.Imagen).Width = CInt("25")
+    dgvCalendario.Columns(gCols.Imagen).Width = 25
     dgvCalendario.Columns(gCols.Calendario).HeaderText = LANG.GetTextoLang("gvcCalendario")
     dgvCalendario.Columns(gCols.Calendario).Width = 300
     dgvCalendario.Columns(gCols.DiasVac).HeaderText = LANG.GetTextoLang("gvcDiasVac")
@@ -209,25 +209,25 @@ Public Class frmCalendario
   Private Sub deshabilitaLinkLabels()
     Dim frmMain As frmMain = DirectCast(Me.ParentForm, frmMain)
 
-    Dim nivel, PK, nDeptId As String
+    Dim nivel, PK1, PK2 As String
 
-    PK = dgvCalendario.Tag.ToString.Split("|".ToCharArray)(0)
-    nDeptId = dgvCalendario.Tag.ToString.Split("|".ToCharArray())(1)
+    PK1 = dgvCalendario.Tag.ToString.Split("|".ToCharArray)(0)
+    PK2 = dgvCalendario.Tag.ToString.Split("|".ToCharArray())(1)
     nivel = dgvCalendario.Tag.ToString.Split("|".ToCharArray())(2)
 
     Select Case nivel
       Case "0"
-        If Calendarios.ExisteCalendarioAño(CInt(nDeptId)) Then
+        If Calendarios.ExisteCalendarioAño(CInt(PK2)) Then
           frmMain.lklbAccion1.Enabled = False
         End If
 
       Case "1"
-        If Calendarios.ExisteCalendarioDept(CInt(nDeptId), CInt(PK)) Then
+        If Calendarios.ExisteCalendarioDept(CInt(PK2), CInt(PK1)) Then
           frmMain.lklbAccion1.Enabled = False
         End If
 
       Case "2"
-        If Calendarios.ExisteCalendarioUser(CInt(nDeptId), CInt(PK)) Then
+        If Calendarios.ExisteCalendarioUser(CInt(PK2), CInt(PK1)) Then
           frmMain.lklbAccion1.Enabled = False
         End If
 
@@ -269,7 +269,7 @@ Public Class frmCalendario
     ' A missing PK2 becomes the text "-1". Later comparisons with -1 are numeric, and the year is
     ' then taken from Tag.
     If dgvCalendario.Rows(e.RowIndex).Cells(gCols.PK2).Value Is System.DBNull.Value Then
-      PK2 = CInt(-1)
+      PK2 = -1
     Else
       PK2 = CStr(dgvCalendario.Rows(e.RowIndex).Cells(gCols.PK2).Value)
     End If
@@ -306,7 +306,7 @@ Public Class frmCalendario
         cargarGrid(CInt(dgvCalendario.Tag.ToString.Split("|".ToCharArray())(1)))
 
         Dim frmMain As frmMain = DirectCast(Me.ParentForm, frmMain)
-        frmMain.SetTreeview(3)
+        frmMain.SetTreeview(Global.Main.frmMain.Secciones.Calendario)
 
       End If
 
@@ -320,29 +320,29 @@ Public Class frmCalendario
   ''' </summary>
   Private Sub dgvCalendario_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles dgvCalendario.CellFormatting
 
-    Dim sAno As String
-    Dim sDeptId As String
+    Dim PK1 As String
+    Dim sNivel As String
     Dim nPK2, nivel As String
 
     If Me.bBindingGrid Then Return
     If dgvCalendario.Rows(e.RowIndex).Cells(gCols.Imagen).Tag = "x" Then Exit Sub
 
-    sAno = CStr(dgvCalendario.Rows(e.RowIndex).Cells(gCols.PK1).Value)
+    PK1 = CStr(dgvCalendario.Rows(e.RowIndex).Cells(gCols.PK1).Value)
 
     If dgvCalendario.Rows(e.RowIndex).Cells(gCols.PK2).Value Is System.DBNull.Value Then
-      nPK2 = CInt(-1)
+      nPK2 = -1
     Else
       nPK2 = CStr(dgvCalendario.Rows(e.RowIndex).Cells(gCols.PK2).Value)
     End If
 
 
-    sDeptId = CStr(dgvCalendario.Rows(e.RowIndex).Cells(gCols.Nivel).Value)
+    sNivel = CStr(dgvCalendario.Rows(e.RowIndex).Cells(gCols.Nivel).Value)
     ' The tag is set before the query, so a row whose query fails is not retried.
     dgvCalendario.Rows(e.RowIndex).Cells(gCols.Imagen).Tag = "x"
 
-    If sAno <> "" And nPK2 <> "" Then
+    If PK1 <> "" And nPK2 <> "" Then
 
-      nivel = sDeptId
+      nivel = sNivel
 
       Select Case nivel
         Case "0"
@@ -351,12 +351,12 @@ Public Class frmCalendario
           End If
 
         Case "1"
-          If Calendarios.ExisteCalendarioDept(nPK2, CInt(sAno)) Then
+          If Calendarios.ExisteCalendarioDept(nPK2, CInt(PK1)) Then
             dgvCalendario.Rows(e.RowIndex).Cells(gCols.Imagen).Value = My.Resources.calendar
           End If
 
         Case "2"
-          If Calendarios.ExisteCalendarioUser(nPK2, CInt(sAno)) Then
+          If Calendarios.ExisteCalendarioUser(nPK2, CInt(PK1)) Then
             dgvCalendario.Rows(e.RowIndex).Cells(gCols.Imagen).Value = My.Resources.calendar
           End If
 
@@ -505,7 +505,7 @@ Public Class frmCalendario
     PK1 = CStr(dgvCalendario.Rows(selectedRow).Cells(gCols.PK1).Value)
 
     If dgvCalendario.Rows(selectedRow).Cells(gCols.PK2).Value Is System.DBNull.Value Then
-      PK2 = CInt(-1)
+      PK2 = -1
     Else
       PK2 = CStr(dgvCalendario.Rows(selectedRow).Cells(gCols.PK2).Value)
     End If
@@ -519,24 +519,24 @@ Public Class frmCalendario
       Select Case nivel
 
         Case "0"
-          If PK2 = CInt(-1) Then
-            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, CInt(-1), Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), CInt(0))
+          If PK2 = -1 Then
+            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, -1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), Departamentos.Nivel.EMPRESA)
           Else
-            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, CInt(-1), PK2, CInt(0))
+            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, -1, PK2, Departamentos.Nivel.EMPRESA)
           End If
 
         Case "1"
-          If PK2 = CInt(-1) Then
-            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), CInt(1))
+          If PK2 = -1 Then
+            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), Departamentos.Nivel.DEPARTAMENTO)
           Else
-            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, PK2, CInt(1))
+            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, PK2, Departamentos.Nivel.DEPARTAMENTO)
           End If
 
         Case "2"
-          If PK2 = CInt(-1) Then
-            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), CInt(2))
+          If PK2 = -1 Then
+            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), Departamentos.Nivel.USUARIO)
           Else
-            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, PK2, CInt(2))
+            frmCalendarioMod = New frmCalendarioMod(Modo.Nuevo, PK1, PK2, Departamentos.Nivel.USUARIO)
           End If
       End Select
 
@@ -547,7 +547,7 @@ Public Class frmCalendario
       If Not frmCalendarioMod.DialogResult = DialogResult.Cancel Then
         cargarGrid(CInt(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)))
         Dim frmMain As frmMain = DirectCast(Me.ParentForm, frmMain)
-        frmMain.SetTreeview(3)
+        frmMain.SetTreeview(Global.Main.frmMain.Secciones.Calendario)
 
       End If
 
@@ -566,7 +566,7 @@ Public Class frmCalendario
     PK1 = CStr(dgvCalendario.Rows(selectedRow).Cells(gCols.PK1).Value)
 
     If dgvCalendario.Rows(selectedRow).Cells(gCols.PK2).Value Is System.DBNull.Value Then
-      PK2 = CInt(-1)
+      PK2 = -1
     Else
       PK2 = CStr(dgvCalendario.Rows(selectedRow).Cells(gCols.PK2).Value)
     End If
@@ -577,7 +577,7 @@ Public Class frmCalendario
     If PK1 <> "" And PK2 <> "" Then
 
       Dim frmCalendarioMod As frmCalendarioMod
-      If PK2 = CInt(-1) Then
+      If PK2 = -1 Then
         If Aplicacion.Rol = Aplicacion.roles.gestor Then
           frmCalendarioMod = New frmCalendarioMod(Modo.Vista, PK1, dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1), nivel)
         Else
@@ -600,7 +600,7 @@ Public Class frmCalendario
         cargarGrid(CInt(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)))
 
         Dim frmMain As frmMain = DirectCast(Me.ParentForm, frmMain)
-        frmMain.SetTreeview(3)
+        frmMain.SetTreeview(Global.Main.frmMain.Secciones.Calendario)
       End If
 
     End If
@@ -617,7 +617,7 @@ Public Class frmCalendario
 
 
     If dgvCalendario.Rows(selectedRow).Cells(gCols.PK2).Value Is System.DBNull.Value Then
-      sAnyo = CInt(-1)
+      sAnyo = -1
     Else
       sAnyo = CStr(dgvCalendario.Rows(selectedRow).Cells(gCols.PK2).Value)
     End If
@@ -666,25 +666,25 @@ Public Class frmCalendario
 
         Case "0"
           If sAnyo = -1 Then
-            frmCalendarioMod.borrarRegistro(Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), -1, -1, 0)
+            frmCalendarioMod.borrarRegistro(Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), -1, -1, Departamentos.Nivel.EMPRESA)
           Else
-            frmCalendarioMod.borrarRegistro(Convert.ToInt32(sAnyo), -1, -1, 0)
+            frmCalendarioMod.borrarRegistro(Convert.ToInt32(sAnyo), -1, -1, Departamentos.Nivel.EMPRESA)
           End If
 
         Case "1"
           nDeptId = CInt(dgvCalendario.Rows(selectedRow).Cells(gCols.PK1).Value)
           If sAnyo = -1 Then
-            frmCalendarioMod.borrarRegistro(Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), nDeptId, -1, 1)
+            frmCalendarioMod.borrarRegistro(Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), nDeptId, -1, Departamentos.Nivel.DEPARTAMENTO)
           Else
-            frmCalendarioMod.borrarRegistro(Convert.ToInt32(sAnyo), nDeptId, -1, 1)
+            frmCalendarioMod.borrarRegistro(Convert.ToInt32(sAnyo), nDeptId, -1, Departamentos.Nivel.DEPARTAMENTO)
           End If
 
         Case "2"
           nUserId = CInt(dgvCalendario.Rows(selectedRow).Cells(gCols.PK1).Value)
           If sAnyo = -1 Then
-            frmCalendarioMod.borrarRegistro(Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), -1, nUserId, 2)
+            frmCalendarioMod.borrarRegistro(Convert.ToInt32(dgvCalendario.Tag.ToString.Split("|".ToCharArray)(1)), -1, nUserId, Departamentos.Nivel.USUARIO)
           Else
-            frmCalendarioMod.borrarRegistro(Convert.ToInt32(sAnyo), -1, nUserId, 2)
+            frmCalendarioMod.borrarRegistro(Convert.ToInt32(sAnyo), -1, nUserId, Departamentos.Nivel.USUARIO)
           End If
 
       End Select
@@ -693,7 +693,7 @@ Public Class frmCalendario
 
     ' The tree refresh and grid reload run even when the user answers No.
     Dim frmMain As frmMain = DirectCast(Me.ParentForm, frmMain)
-    frmMain.SetTreeview(3)
+    frmMain.SetTreeview(Global.Main.frmMain.Secciones.Calendario)
 
     ' Reloading a year that no longer has rows falls back to the latest stored year.
     If sAnyo = -1 Then

@@ -187,7 +187,7 @@ Partial Class frmConfigBD
         Me.tbBDCynoLin.BDAutonumeric = False
         Me.tbBDCynoLin.BDCampo = Nothing
         Me.tbBDCynoLin.BDDefaultValue = Nothing
-        Me.tbBDCynoLin.BDTipo = CType(0, ctlIng.All.tBDTipo)
+        Me.tbBDCynoLin.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbBDCynoLin.BDValidated = True
         Me.tbBDCynoLin.BDValorModificado = False
         Me.tbBDCynoLin.BDValue = ""
@@ -215,7 +215,7 @@ Partial Class frmConfigBD
         Me.tbPassword.BDAutonumeric = False
         Me.tbPassword.BDCampo = Nothing
         Me.tbPassword.BDDefaultValue = Nothing
-        Me.tbPassword.BDTipo = CType(0, ctlIng.All.tBDTipo)
+        Me.tbPassword.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbPassword.BDValidated = True
         Me.tbPassword.BDValorModificado = False
         Me.tbPassword.BDValue = ""
@@ -234,7 +234,7 @@ Partial Class frmConfigBD
         Me.tbUsuario.BDAutonumeric = False
         Me.tbUsuario.BDCampo = Nothing
         Me.tbUsuario.BDDefaultValue = Nothing
-        Me.tbUsuario.BDTipo = CType(0, ctlIng.All.tBDTipo)
+        Me.tbUsuario.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbUsuario.BDValidated = True
         Me.tbUsuario.BDValorModificado = False
         Me.tbUsuario.BDValue = ""
@@ -252,7 +252,7 @@ Partial Class frmConfigBD
         Me.tbBDBiostar.BDAutonumeric = False
         Me.tbBDBiostar.BDCampo = Nothing
         Me.tbBDBiostar.BDDefaultValue = Nothing
-        Me.tbBDBiostar.BDTipo = CType(0, ctlIng.All.tBDTipo)
+        Me.tbBDBiostar.BDTipo = ctlIng.All.tBDTipo.Texto
         Me.tbBDBiostar.BDValidated = True
         Me.tbBDBiostar.BDValorModificado = False
         Me.tbBDBiostar.BDValue = ""

@@ -11,7 +11,7 @@ Public Class frmConfigBD
 
     End Sub
 
-    Private Sub frmConfigINI_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmConfigBD_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The timer defers the SQL Server instance search until after the form is shown, because
         ' GetDataSources blocks while it scans the network.
         TimerInstanciasSQL.Interval = 100
@@ -27,8 +27,8 @@ Public Class frmConfigBD
             Me.Text = "CONFIGURACIÓN SERVIDOR BASE DE DATOS"
         End If
 
-        'Permisos de Administrador
-        If Aplicacion.Rol = 3 Then
+        'Permisos de Gestor: solo lectura
+        If Aplicacion.Rol = Aplicacion.roles.gestor Then
             ControlesReadOnly(Me, True, Nothing)
         End If
 
@@ -67,15 +67,15 @@ Public Class frmConfigBD
         tbPassword.Text = ConfigBD.Password
 
         'Definimos la página de Ayuda del Sistema
-        Aplicacion.seccionAyuda = 1
-        Aplicacion.subSeccionAyuda = 1
+        Aplicacion.seccionAyuda = Aplicacion.seccionesAyuda.baseDatos
+        Aplicacion.subSeccionAyuda = Aplicacion.subSeccionesAyuda.baseDatos_configuracion
 
     End Sub
 
     Private Function ValidarForm() As Boolean
         Dim dMensaje As String
         Dim dMensajeBD As String
-        Dim dtMensajeBDD2 As String
+        Dim dMensajeBDCynoLin As String
         If cmbServidores.Text = "" Then
             If bIdioma Then
                 dMensaje = LANG.GetTextoLang("sMsgRutaBaseDatos")
@@ -98,12 +98,12 @@ Public Class frmConfigBD
             Return False
         ElseIf tbBDCynoLin.Text = "" Then
             If bIdioma Then
-                dtMensajeBDD2 = LANG.GetTextoLang("sMsgNombreBaseDatosD2")
+                dMensajeBDCynoLin = LANG.GetTextoLang("sMsgNombreBaseDatosD2")
             Else
-                dtMensajeBDD2 = "Debe indicar el nombre de la base de datos CynoLin"
+                dMensajeBDCynoLin = "Debe indicar el nombre de la base de datos CynoLin"
             End If
 
-            MessageBox.Show(dtMensajeBDD2, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(dMensajeBDCynoLin, Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             tbEstadoConexion.Clear()
             Return False
         Else
@@ -176,8 +176,8 @@ Public Class frmConfigBD
         Me.Cursor = Cursors.Default
         If bConectado Then
             tbEstadoConexion.Text = "Conectado al servidor " + ConfigBD.RutaBD
-            ' Role 3 is read-only and never gets OK enabled.
-            If Aplicacion.Rol <> 3 Then
+            ' The gestor role is read-only and never gets OK enabled.
+            If Aplicacion.Rol <> Aplicacion.roles.gestor Then
                 btnOK.Enabled = True
             End If
         Else
@@ -206,8 +206,8 @@ Public Class frmConfigBD
         tbUsuario.Text = ""
         tbPassword.Text = ""
         ' Windows authentication does not use the user and password, so those fields are disabled.
-        tbUsuario.Enabled = (cmbAutenticacion.SelectedIndex = 0)
-        tbPassword.Enabled = cmbAutenticacion.SelectedIndex = 0
+        tbUsuario.Enabled = (cmbAutenticacion.SelectedIndex = ConfigBD.tipoAutenticacion.SQL)
+        tbPassword.Enabled = cmbAutenticacion.SelectedIndex = ConfigBD.tipoAutenticacion.SQL
         btnOK.Enabled = False
     End Sub
 
@@ -215,10 +215,10 @@ Public Class frmConfigBD
         Dim nServidorLocalDefault As Integer = -1
         Me.Cursor = Cursors.WaitCursor
         Me.cmbServidores.Enabled = False
-        Dim dtMFT As Data.Sql.SqlDataSourceEnumerator = Data.Sql.SqlDataSourceEnumerator.Instance
+        Dim enumServidores As Data.Sql.SqlDataSourceEnumerator = Data.Sql.SqlDataSourceEnumerator.Instance
         'conexion con SQL Server y la enumeracion con GetDataSource() de cadenas de conexión a servidores de        instancia disponibles.
-        Dim tabla As New DataTable
-        tabla = dtMFT.GetDataSources
+        Dim tabla As DataTable
+        tabla = enumServidores.GetDataSources
 
         'LLenar Combobox
         cmbServidores.Items.Clear()

@@ -87,12 +87,12 @@ Public Class frmConfiguracion
 
         CargarTextoControles(Me, diccLANG, Nothing)
 
-        seccionAyuda = 1
-        subSeccionAyuda = 1
+        seccionAyuda = Aplicacion.seccionesAyuda.baseDatos
+        subSeccionAyuda = Aplicacion.subSeccionesAyuda.baseDatos_configuracion
 
-        ' Both conditions are evaluated. Only role 1 outside the demo may reconfigure the
+        ' Both conditions are evaluated. Only the administrador outside the demo may reconfigure the
         ' connection.
-        If Rol = 1 And Not BDDemo Then
+        If Rol = Aplicacion.roles.administrador And Not BDDemo Then
             btConfig.Enabled = True
         End If
 
@@ -102,15 +102,15 @@ Public Class frmConfiguracion
 
     Private Sub testConexion()
 
-        Dim cA As Boolean
-        Dim cP As Boolean
+        Dim bBiostar As Boolean
+        Dim bConectado As Boolean
 
-        cA = myADO.AbrirConexion(myADO.tBDLista.Biostar)
+        bBiostar = myADO.AbrirConexion(myADO.tBDLista.Biostar)
         ' VB's And does not short-circuit, so the CynoLin connection is tried even when
         ' Biostar fails. The status is green only when both open.
-        cP = cA And myADO.AbrirConexion(myADO.tBDLista.CynoLin)
+        bConectado = bBiostar And myADO.AbrirConexion(myADO.tBDLista.CynoLin)
 
-        If cP Then
+        If bConectado Then
             pbEstadoConexion.Image = My.Resources.green_button
             Me.lbEstadoConexion.Text = LANG.GetTextoLang("sMsgConexOK")
         Else
@@ -147,12 +147,12 @@ Public Class frmConfiguracion
             ControlesReadOnly(Me, True, tbpCuentasAdmin)
         End If
 
-        seccionAyuda = 0
-        subSeccionAyuda = 0
+        seccionAyuda = Aplicacion.seccionesAyuda.administracion
+        subSeccionAyuda = Aplicacion.subSeccionesAyuda.administracion_roles
 
-        ' Role 3 may view administrators but not add, modify or delete them.
+        ' The gestor may view administrators but not add, modify or delete them.
         Select Case Rol
-            Case Is = 3
+            Case Is = Aplicacion.roles.gestor
                 btAnyadir.Enabled = False
                 btModificar.Enabled = False
                 btBorrar.Enabled = False
@@ -176,20 +176,20 @@ Public Class frmConfiguracion
     End Sub
 
     Private Sub btAnyadir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAnyadir.Click
-        Dim oForm As New frmAdministracionMod(2)
+        Dim oForm As New frmAdministracionMod(BDInterfazLink.Modo.Nuevo)
         oForm.ShowDialog()
         cargarGridAdmin()
     End Sub
 
     Private Sub btModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btModificar.Click
-        Dim oForm As New frmAdministracionMod(1, sPK)
+        Dim oForm As New frmAdministracionMod(BDInterfazLink.Modo.Edicion, sPK)
         oForm.ShowDialog()
         cargarGridAdmin()
     End Sub
 
     Private Sub btBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btBorrar.Click
 
-        Dim oForm As New frmAdministracionMod(1, sPK)
+        Dim oForm As New frmAdministracionMod(BDInterfazLink.Modo.Edicion, sPK)
 
         For Each dgvRow As DataGridViewRow In dgvAdmin.Rows
 
@@ -233,9 +233,9 @@ Public Class frmConfiguracion
 
         Select Case Rol
 
-            ' Only role 1 opens the editor on double-click. Other roles just select the row.
-            Case Is = 1
-                Dim oForm As New frmAdministracionMod(1, sPK)
+            ' Only the administrador opens the editor on double-click. Other roles just select the row.
+            Case Is = Aplicacion.roles.administrador
+                Dim oForm As New frmAdministracionMod(BDInterfazLink.Modo.Edicion, sPK)
                 oForm.ShowDialog()
                 cargarGridAdmin()
 
@@ -245,7 +245,7 @@ Public Class frmConfiguracion
 
     'Help
 
-    Private Sub frmAdministracion_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
+    Private Sub frmConfiguracion_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
 
 
         Dim oForm As New frmAyuda()
@@ -269,8 +269,8 @@ Public Class frmConfiguracion
 
         CargarTextoControles(Me, diccLANG, Nothing)
 
-        seccionAyuda = 4
-        subSeccionAyuda = 6
+        seccionAyuda = Aplicacion.seccionesAyuda.correo
+        subSeccionAyuda = Aplicacion.subSeccionesAyuda.correo_configuracion
 
         ' The mail account is the single ConfigMAIL row with id 1. These must be set before
         ' cargarDatos reads it.
@@ -296,10 +296,10 @@ Public Class frmConfiguracion
         Dim dt As DataTable
 
         Select Case Rol
-            Case Is = 3
+            Case Is = Aplicacion.roles.gestor
                 dt = ObtenerRegistroPorPK(tbpCorreo, myADO.tBDLista.CynoLin)
                 ShowRegistroBD(Me, dt, tbpCorreo)
-                ' Role 3 sees the mail settings read-only and cannot save.
+                ' The gestor sees the mail settings read-only and cannot save.
                 ControlesReadOnly(Me, True, tbpCorreo)
                 btGuardar.Enabled = False
             Case Else

@@ -43,7 +43,7 @@ Public Class frmContainerGrid2
     ''' KeyPreview is True on the form, so keys pressed inside the child controls also arrive here
     ''' before the derived form's TeclaPresionada.
     ''' </summary>
-    Private Sub frmContainerGrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmContainerGrid2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Me.TeclaPresionada(e)
     End Sub
     ''' <summary>

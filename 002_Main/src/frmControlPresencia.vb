@@ -18,8 +18,7 @@ Public Class frmControlPresencia
         TipoMarcaje
     End Enum
     ''' <summary>
-    ''' Column positions in the informe table. Saldo must stay at 10 because estiloSaldo indexes
-    ''' that cell by number.
+    ''' Column positions in the informe table.
     ''' </summary>
     Private Enum gColsInforme
         Id
@@ -186,14 +185,14 @@ Public Class frmControlPresencia
         If cmbTrabajador.SelectedValue <> -1 Then
             str &= " AND CodUsuario = " & cmbTrabajador.SelectedValue
         ElseIf cmbDepartamento.SelectedValue <> 0 Then
-            Dim strMarcadores As String = cmbDepartamento.SelectedValue
+            Dim sIdDept As String = cmbDepartamento.SelectedValue
             ' The chosen id is ORed with every department id returned for it. A repeated id only
             ' adds a redundant term.
-            Dim dtDept As DataTable = Departamentos.cargarArbolDept(strMarcadores, Nothing)
-            str &= " AND (nDepartmentIdn = " & strMarcadores
+            Dim dtDept As DataTable = Departamentos.cargarArbolDept(sIdDept, Nothing)
+            str &= " AND (nDepartmentIdn = " & sIdDept
             For num = 0 To dtDept.Rows.Count - 1
-                strMarcadores = dtDept.Rows(num).Item("nDepartmentIdn").ToString
-                str &= " OR nDepartmentIdn = " & strMarcadores
+                sIdDept = dtDept.Rows(num).Item("nDepartmentIdn").ToString
+                str &= " OR nDepartmentIdn = " & sIdDept
             Next
             str &= ")"
         End If
@@ -215,12 +214,12 @@ Public Class frmControlPresencia
         If cmbTrabajador.SelectedValue <> -1 Then
             str &= " AND CodUsuario = " & cmbTrabajador.SelectedValue
         ElseIf cmbDepartamento.SelectedValue <> 0 Then
-            Dim strMarcadores As String = cmbDepartamento.SelectedValue
-            Dim dtDept As DataTable = Departamentos.cargarArbolDept(strMarcadores, Nothing)
-            str &= " AND (nDepartmentIdn = " & strMarcadores
+            Dim sIdDept As String = cmbDepartamento.SelectedValue
+            Dim dtDept As DataTable = Departamentos.cargarArbolDept(sIdDept, Nothing)
+            str &= " AND (nDepartmentIdn = " & sIdDept
             For num = 0 To dtDept.Rows.Count - 1
-                strMarcadores = dtDept.Rows(num).Item("nDepartmentIdn").ToString
-                str &= " OR nDepartmentIdn = " & strMarcadores
+                sIdDept = dtDept.Rows(num).Item("nDepartmentIdn").ToString
+                str &= " OR nDepartmentIdn = " & sIdDept
             Next
             str &= ")"
         End If
@@ -300,10 +299,9 @@ Public Class frmControlPresencia
     End Sub
     Private Sub estiloSaldo()
         For i = 0 To dgvMarcajes.Rows.Count - 1
-            ' Column 10 is gColsInforme.Saldo. Any balance text containing a minus sign is painted
-            ' red.
-            If dgvMarcajes.Rows(i).Cells(10).Value.ToString.Contains("-") Then
-                dgvMarcajes.Rows(i).Cells(10).Style.ForeColor = Color.Red
+            ' Any balance text containing a minus sign is painted red.
+            If dgvMarcajes.Rows(i).Cells(gColsInforme.Saldo).Value.ToString.Contains("-") Then
+                dgvMarcajes.Rows(i).Cells(gColsInforme.Saldo).Style.ForeColor = Color.Red
             End If
         Next
 
@@ -346,9 +344,9 @@ Public Class frmControlPresencia
 
             Case Keys.F2 'Editar
 
-                ' Mode 2 with a worker code adds a punch, and mode 1 with the record id edits one,
+                ' Nuevo with a worker code adds a punch, and Edicion with the record id edits one,
                 ' as in the context-menu handlers.
-                Dim frmEdicion As New frmMarcajesMod(2, codUser)
+                Dim frmEdicion As New frmMarcajesMod(Modo.Nuevo, codUser)
                 Me.Cursor = Cursors.WaitCursor
                 frmEdicion.ShowDialog()
                 Me.Cursor = Cursors.Default
@@ -358,7 +356,7 @@ Public Class frmControlPresencia
 
                 If idPK = "" Then Exit Sub
 
-                Dim frmEdicion As New frmMarcajesMod(1, idPK)
+                Dim frmEdicion As New frmMarcajesMod(Modo.Edicion, idPK)
                 Me.Cursor = Cursors.WaitCursor
                 frmEdicion.ShowDialog()
                 Me.Cursor = Cursors.Default
@@ -371,7 +369,7 @@ Public Class frmControlPresencia
 
                 ' The edit form is never shown here. It is used only to delete the record by its
                 ' id.
-                Dim frmEdicion As New frmMarcajesMod(1, idPK)
+                Dim frmEdicion As New frmMarcajesMod(Modo.Edicion, idPK)
                 frmEdicion.BorrarRegistroPorPK(idPK, Nothing, myADO.tBDLista.Biostar)
 
                 cargarGrid()
@@ -456,7 +454,7 @@ Public Class frmControlPresencia
         Dim idPK As String = dgvMarcajes.Rows(e.RowIndex).Cells(gColsMarcaje.Id).Value
         If idPK = "" Then Exit Sub
 
-        Dim frmEdicion As New frmMarcajesMod(1, idPK)
+        Dim frmEdicion As New frmMarcajesMod(Modo.Edicion, idPK)
         Me.Cursor = Cursors.WaitCursor
         frmEdicion.ShowDialog()
         Me.Cursor = Cursors.Default
@@ -488,7 +486,7 @@ Public Class frmControlPresencia
             codUser = NZERO(dgvMarcajes.Rows(selectedRow).Cells(gColsMarcaje.CodUsuario).Value, 0)
         End If
 
-        Dim frmEdicion As New frmMarcajesMod(2, codUser)
+        Dim frmEdicion As New frmMarcajesMod(Modo.Nuevo, codUser)
         Me.Cursor = Cursors.WaitCursor
         frmEdicion.ShowDialog()
         Me.Cursor = Cursors.Default
@@ -504,7 +502,7 @@ Public Class frmControlPresencia
         Dim idPK As String = dgvMarcajes.Rows(selectedRow).Cells(gColsMarcaje.Id).Value
         If idPK = "" Then Exit Sub
 
-        Dim frmEdicion As New frmMarcajesMod(1, idPK)
+        Dim frmEdicion As New frmMarcajesMod(Modo.Edicion, idPK)
         Me.Cursor = Cursors.WaitCursor
         frmEdicion.ShowDialog()
         Me.Cursor = Cursors.Default
@@ -520,7 +518,7 @@ Public Class frmControlPresencia
         Dim txtDescrip As String = dgvMarcajes.Rows(selectedRow).Cells(gColsMarcaje.NombreUsuario).Value & " " & dgvMarcajes.Rows(selectedRow).Cells(gColsMarcaje.Fecha).Value
         If MsgBox(LANG.GetTextoLang("sMsgBorrar") & " " & txtDescrip & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, APPName) = MsgBoxResult.No Then Exit Sub
 
-        Dim frmEdicion As New frmMarcajesMod(1, idPK)
+        Dim frmEdicion As New frmMarcajesMod(Modo.Edicion, idPK)
         frmEdicion.BorrarRegistroPorPK(idPK, Nothing, myADO.tBDLista.Biostar)
 
         cargarGrid()

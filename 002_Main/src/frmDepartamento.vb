@@ -42,12 +42,12 @@ Public Class frmDepartamento
 
     Private Sub estiloGridDept()
         dgvDepartamento.Columns(gridDept.id).HeaderText = LANG.GetTextoLang("gvcIdDept")
-        dgvDepartamento.Columns(gridDept.id).Width = CInt("50")
+        dgvDepartamento.Columns(gridDept.id).Width = 50
         dgvDepartamento.Columns(gridDept.nombre).HeaderText = LANG.GetTextoLang("gvcNombreDept")
     End Sub
 
     Private Sub btAnyadir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAnyadirDept.Click
-        Dim mDPTO As New frmDepartamentoMod(2)
+        Dim mDPTO As New frmDepartamentoMod(Modo.Nuevo)
 
         mDPTO.ShowDialog()
         mDPTO.Dispose()
@@ -55,7 +55,7 @@ Public Class frmDepartamento
     End Sub
 
     Private Sub btModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btModificarDept.Click
-        Dim mDPTO As New frmDepartamentoMod(1, sPK)
+        Dim mDPTO As New frmDepartamentoMod(Modo.Edicion, sPK)
 
         mDPTO.ShowDialog()
         mDPTO.Dispose()
@@ -67,7 +67,7 @@ Public Class frmDepartamento
         Dim mSN As String
         Dim iRes As Integer
         Dim ctrlAnt As Control
-        Dim mDPTO As New frmDepartamentoMod(1, sPK)
+        Dim mDPTO As New frmDepartamentoMod(Modo.Edicion, sPK)
 
         ' A department that still has users is refused before any confirmation is asked.
         If Departamentos.HayUsuariosEnDept(sPK) Then
@@ -94,7 +94,6 @@ Public Class frmDepartamento
         Dim dgvDept As DataGridView
 
         dgvDept = sender
-        ' Cell 0 is the id column, so sPK always holds the key of the row last entered.
-        sPK = dgvDept.Rows.Item(e.RowIndex).Cells(0).Value.ToString
+        sPK = dgvDept.Rows.Item(e.RowIndex).Cells(gridDept.id).Value.ToString
     End Sub
 End Class

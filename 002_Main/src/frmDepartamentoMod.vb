@@ -55,7 +55,7 @@ Public Class frmDepartamentoMod
     End Sub
     Private Sub cargarComboBox()
         Dim dtNotificables As DataTable
-        Dim sUserNameResposableDepartamento As String
+        Dim sIdResponsableDept As String
 
         If modoForm = Modo.Nuevo Then
             dtNotificables = Usuarios.CargarComboUsuarios(-1)
@@ -69,12 +69,12 @@ Public Class frmDepartamentoMod
         cmbResponsableDept.ValueMember = "nUserIdn"
 
         If modoForm = Modo.Edicion Then
-            sUserNameResposableDepartamento = Departamentos.ObtenerResposableDepartamento(valorPK)
+            sIdResponsableDept = Departamentos.ObtenerResposableDepartamento(valorPK)
 
-            If sUserNameResposableDepartamento = "" Then
+            If sIdResponsableDept = "" Then
                 cmbResponsableDept.SelectedIndex = 0
             Else
-                cmbResponsableDept.SelectedValue = sUserNameResposableDepartamento
+                cmbResponsableDept.SelectedValue = sIdResponsableDept
             End If
         Else
             cmbResponsableDept.SelectedIndex = 0

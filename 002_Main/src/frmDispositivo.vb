@@ -50,9 +50,9 @@ Public Class frmDispositivo
             If ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
                 ' The reader's own devices are brought in first.
                 Dispositivos.ImportarDispositivosBioStar()
-                dvGrid = Dispositivos.cargarGridDispositivos(1, -1).DefaultView
+                dvGrid = Dispositivos.cargarGridDispositivos(frmMain.tiposDispositivos.suprema, -1).DefaultView
             ElseIf ConfigAPP.configInput = ConfigAPP.eConfigInput.BiominiTeclado Then
-                dvGrid = Dispositivos.cargarGridDispositivos(2, 3).DefaultView
+                dvGrid = Dispositivos.cargarGridDispositivos(frmMain.tiposDispositivos.biomini, frmMain.tiposDispositivos.teclado).DefaultView
             End If
         End If
         dgvDispositivos.DataSource = dvGrid 'se añade aqui porque con Fill no visualiza el grid
@@ -77,9 +77,9 @@ Public Class frmDispositivo
         dgvDispositivos.ColumnHeadersDefaultCellStyle.BackColor = colorCabeceraGrid
         dgvDispositivos.Columns(gCols.id).Visible = False 'id oculto
         dgvDispositivos.Columns(gCols.codigo).HeaderText = LANG.GetTextoLang("gvcCodigo") 'Nº interno
-        dgvDispositivos.Columns(gCols.codigo).Width = "80"
+        dgvDispositivos.Columns(gCols.codigo).Width = 80
         dgvDispositivos.Columns(gCols.tipo).HeaderText = LANG.GetTextoLang("gvcTipo") 'Tipo
-        dgvDispositivos.Columns(gCols.tipo).Width = "90"
+        dgvDispositivos.Columns(gCols.tipo).Width = 90
         dgvDispositivos.Columns(gCols.nombre).HeaderText = LANG.GetTextoLang("gvcNombre") 'Descripcion
     End Sub
 
@@ -95,13 +95,13 @@ Public Class frmDispositivo
     'al cargar la ventana , selecciona el primer item del grid
     Private Sub selectIniItem()
         Dim id As String
-        Dim campoAll As String
+        Dim nombre As String
         ' With no rows, selectedItem and selectedRow keep their previous values.
         If dgvDispositivos.Rows.Count = 0 Then Exit Sub
         id = dgvDispositivos.Rows(0).Cells(gCols.id).Value.ToString
-        campoAll = dgvDispositivos.Rows(0).Cells(gCols.nombre).Value.ToString
+        nombre = dgvDispositivos.Rows(0).Cells(gCols.nombre).Value.ToString
         ' Stored as id and name joined by "|", e.g. "7|Entrada".
-        selectedItem = id & "|" & campoAll
+        selectedItem = id & "|" & nombre
         selectedRow = 0
     End Sub
 
@@ -125,30 +125,30 @@ Public Class frmDispositivo
         Dim id As String = dgvDispositivos.Rows(e.RowIndex).Cells(gCols.id).Value
         Dim nombre As String = dgvDispositivos.Rows(e.RowIndex).Cells(gCols.nombre).Value
         If id <> "" Then
-            Dim frmErr As frmDipositivosMod
+            Dim frmMod As frmDipositivosMod
             ' Only the gestor role opens the dialog in Vista mode.
             If Aplicacion.Rol = roles.gestor Then
-                frmErr = New frmDipositivosMod(Modo.Vista, id, nombre)
+                frmMod = New frmDipositivosMod(Modo.Vista, id, nombre)
             Else
-                frmErr = New frmDipositivosMod(Modo.Edicion, id, nombre)
+                frmMod = New frmDipositivosMod(Modo.Edicion, id, nombre)
             End If
             Cursor = Cursors.WaitCursor
-            frmErr.ShowDialog()
-            frmErr.Dispose()
+            frmMod.ShowDialog()
+            frmMod.Dispose()
             Cursor = Cursors.Default
             ' The grid reloads after the dialog closes, whatever the user did in it.
             cargarGrid()
             Dim frmPadre As frmMain = Me.ParentForm
-            frmPadre.SetTreeview(1)
+            frmPadre.SetTreeview(frmMain.Secciones.Dispositivo)
         End If
     End Sub
 #Region "cms"
     Private Sub tsmiAñadirGrid_Click(sender As System.Object, e As System.EventArgs) Handles tsmiAñadirGrid.Click
-        Dim frmErr As New frmDipositivosMod(Modo.Nuevo)
-        frmErr.ShowDialog()
+        Dim frmMod As New frmDipositivosMod(Modo.Nuevo)
+        frmMod.ShowDialog()
         cargarGrid()
         Dim frmPadre As frmMain = Me.ParentForm
-        frmPadre.SetTreeview(0)
+        frmPadre.SetTreeview(frmMain.Secciones.Usuario)
     End Sub
 
     Private Sub tsmiEditarGrid_Click(sender As System.Object, e As System.EventArgs) Handles tsmiEditarGrid.Click
@@ -156,18 +156,18 @@ Public Class frmDispositivo
         Dim id As String = dgvDispositivos.Rows(selectedRow).Cells(gCols.id).Value
         Dim nombre As String = dgvDispositivos.Rows(selectedRow).Cells(gCols.nombre).Value
         If id <> "" Then
-            Dim frmErr As frmDipositivosMod
+            Dim frmMod As frmDipositivosMod
             If Aplicacion.Rol = roles.gestor Then
-                frmErr = New frmDipositivosMod(Modo.Vista, id, nombre)
+                frmMod = New frmDipositivosMod(Modo.Vista, id, nombre)
             Else
-                frmErr = New frmDipositivosMod(Modo.Edicion, id, nombre)
+                frmMod = New frmDipositivosMod(Modo.Edicion, id, nombre)
             End If
             Cursor = Cursors.WaitCursor
-            frmErr.ShowDialog()
+            frmMod.ShowDialog()
             Cursor = Cursors.Default
             cargarGrid()
             Dim frmPadre As frmMain = Me.ParentForm
-            frmPadre.SetTreeview(1)
+            frmPadre.SetTreeview(frmMain.Secciones.Dispositivo)
         End If
     End Sub
 

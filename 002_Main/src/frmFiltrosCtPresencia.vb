@@ -11,16 +11,16 @@ Public Class frmFiltrosCtPresencia
         cmbDepartamento.ValueMember = "nDepartmentIdn"
         cmbDepartamento.DisplayMember = "sName"
 
-        Dim dt_var As DataTable
-        Dim dr_var As DataRow
-        dt_var = Departamentos.cargarArbolDept("0", Nothing)
-        dr_var = dt_var.NewRow()
-        dr_var.Item("nDepartmentIdn") = 0
-        dr_var.Item("sName") = LANG.GetTextoLang("sMsgTodos")
+        Dim dtDept As DataTable
+        Dim drDept As DataRow
+        dtDept = Departamentos.cargarArbolDept("0", Nothing)
+        drDept = dtDept.NewRow()
+        drDept.Item("nDepartmentIdn") = 0
+        drDept.Item("sName") = LANG.GetTextoLang("sMsgTodos")
         ' The id 0 row at index 0 means all departments; binding below selects it and fills the
         ' worker list.
-        dt_var.Rows.InsertAt(dr_var, 0)
-        cmbDepartamento.DataSource = dt_var
+        dtDept.Rows.InsertAt(drDept, 0)
+        cmbDepartamento.DataSource = dtDept
 
     End Sub
 

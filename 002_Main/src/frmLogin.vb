@@ -64,7 +64,6 @@ Public Class frmLogin
     Private Sub AbrirApp()
         Dim oFrm As New frmMain()
 
-        Dim sTextoLang As String = "sMsgLogin"
         LANG.CargarIdioma()
         If Admin.ComprobarLoginPass(tbIdUsuario.Text, Admin.getMD5(tbPassword.Text)) Then
             Aplicacion.Rol = Admin.cargarRol(tbIdUsuario.Text)
@@ -78,7 +77,7 @@ Public Class frmLogin
                 Config.PrimeraEjecucion = False
             End If
         Else
-            MessageBox.Show(LANG.GetTextoLang(sTextoLang), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(LANG.GetTextoLang("sMsgLogin"), Aplicacion.APPName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
     End Sub
 

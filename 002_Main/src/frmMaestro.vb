@@ -3,7 +3,7 @@ Public Class frmMaestro
     ''' Shared so the caller can read the choice after the form closes; every Load resets both.
     ''' </summary>
     Public Shared pkMaestro As String
-    Public Shared rowMaestro As String
+    Public Shared rowMaestro As Integer
 	Private Datos As DataTable
 	Private sQueryName As String
 
@@ -58,7 +58,7 @@ Public Class frmMaestro
 	End Sub
 
 
-    Private Sub frmMaestro_KeyDown1(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmMaestro_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyCode.ToString
             Case "Escape"
                 Close()

@@ -31,7 +31,7 @@ Public Class frmMarcajesMod
         cargarComboBox()
 
         Select Case modoForm
-            Case 1 'Editar
+            Case Modo.Edicion
                 BDInterfazLink.ShowRegistroBD(Me, ObtenerRegistroPorPK(Nothing, myADO.tBDLista.Biostar), Nothing)
                 ' The stored date and time are split back into the picker and the two spinners,
                 ' which the save joins again.
@@ -40,7 +40,7 @@ Public Class frmMarcajesMod
                 nudMin.Value = CDate(tbFecha.Text).Minute
                 Me.Text = LANG.GetTextoLang("titMarcajesModEdicion")
 
-            Case 2 'Insertar
+            Case Modo.Nuevo
                 Me.Text = LANG.GetTextoLang("titMarcajesModNuevo")
                 ' A code of 0 means no employee was passed, so the combo keeps its own selection.
                 If liCodUsuario <> 0 Then
@@ -91,12 +91,12 @@ Public Class frmMarcajesMod
         tbFecha.Text = Format(dtpFecha.Value, "dd/MM/yyyy") & " " & Format(nudHora.Value, "00") & ":" & Format(nudMin.Value, "00")
 
         Select Case modoForm
-            Case 1
+            Case Modo.Edicion
                 ActualizarRegistroPorPK(Nothing, myADO.tBDLista.Biostar)
-            Case 2
+            Case Modo.Nuevo
                 InsertarRegistro(Nothing, myADO.tBDLista.Biostar)
         End Select
-        ' The form closes after either save, and also when the mode is neither 1 nor 2.
+        ' The form closes after either save, and also in any other mode.
         Me.Close()
     End Sub
 

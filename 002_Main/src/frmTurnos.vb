@@ -209,11 +209,11 @@ Public Class frmTurnos
         If formMod.DialogResult = DialogResult.Cancel Then Exit Sub
         cargarGrid()
         Dim fMain As frmMain = Me.ParentForm
-        fMain.SetTreeview(2)
+        fMain.SetTreeview(frmMain.Secciones.Turno)
     End Sub
 
     Private Sub dgvTurnos_CellMouseDown(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvTurnos.CellMouseDown
-        Dim field As String
+        Dim id As String
         Dim nombre As String
         Dim fMain As frmMain
         Dim color As Color
@@ -254,10 +254,10 @@ Public Class frmTurnos
             End Select
         End If
 
-        field = dgvTurnos.Rows(e.RowIndex).Cells(gCols.IdTurno).Value.ToString
+        id = dgvTurnos.Rows(e.RowIndex).Cells(gCols.IdTurno).Value.ToString
         nombre = dgvTurnos.Rows(e.RowIndex).Cells(gCols.Nombre).Value.ToString
         ' Stored as "id|name", the same format selectIniItem uses.
-        selectedItem = field & "|" & nombre
+        selectedItem = id & "|" & nombre
         fMain.tvMnuIzq.Tag = Nothing
 
         ' Establecemos el color de fondo "seleccionado"
@@ -282,7 +282,7 @@ Public Class frmTurnos
         frmMod.Dispose()
         cargarGrid()
         Dim fMain As frmMain = Me.ParentForm
-        fMain.SetTreeview(2)
+        fMain.SetTreeview(frmMain.Secciones.Turno)
     End Sub
 
     Private Sub tsmiEditarGrid_Click(sender As Object, e As EventArgs) Handles tsmiEditarGrid.Click
@@ -309,7 +309,7 @@ Public Class frmTurnos
         If fMod.DialogResult = DialogResult.Cancel Then Exit Sub
         cargarGrid()
         Dim fMain As frmMain = Me.ParentForm
-        fMain.SetTreeview(2)
+        fMain.SetTreeview(frmMain.Secciones.Turno)
     End Sub
 
     Private Sub tsmiBorrarGrid_Click(sender As Object, e As EventArgs) Handles tsmiBorrarGrid.Click
@@ -341,7 +341,7 @@ Public Class frmTurnos
         End If
         ' The tree and grid are refreshed whatever the outcome, including No or a refusal.
         fMain = Me.ParentForm
-        fMain.SetTreeview(2)
+        fMain.SetTreeview(frmMain.Secciones.Turno)
         cargarGrid()
     End Sub
 

@@ -221,16 +221,16 @@ Public Class frmUsuarios
         If sIdUsuario <> "" Then
             Dim frmUsuariosMod As frmUsuariosMod
 
-            ' Basic role, Suprema input and demo accounts on a demo database open in mode 0. Every
-            ' other case opens in mode 1.
+            ' Basic role, Suprema input and demo accounts on a demo database open read-only. Every
+            ' other case opens for editing.
             If Aplicacion.Rol = roles.gestor Then
-                frmUsuariosMod = New frmUsuariosMod(0, sIdUsuario)
+                frmUsuariosMod = New frmUsuariosMod(Modo.Vista, sIdUsuario)
             ElseIf ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
-                frmUsuariosMod = New frmUsuariosMod(0, sIdUsuario)
+                frmUsuariosMod = New frmUsuariosMod(Modo.Vista, sIdUsuario)
             ElseIf ConfigBD.BDDemo AndAlso Usuarios.EsUsuarioDemo(Usuarios.ObtenerSUserId(sIdUsuario)) Then
-                frmUsuariosMod = New frmUsuariosMod(0, sIdUsuario)
+                frmUsuariosMod = New frmUsuariosMod(Modo.Vista, sIdUsuario)
             Else
-                frmUsuariosMod = New frmUsuariosMod(1, sIdUsuario)
+                frmUsuariosMod = New frmUsuariosMod(Modo.Edicion, sIdUsuario)
             End If
 
             ' The wait cursor stays until the modal dialog closes.
@@ -242,7 +242,7 @@ Public Class frmUsuarios
             ' reapplied.
             cargarGrid()
             Dim frmParent As frmMain = Me.ParentForm
-            frmParent.SetTreeview(0)
+            frmParent.SetTreeview(frmMain.Secciones.Usuario)
         End If
     End Sub
 
@@ -325,13 +325,13 @@ Public Class frmUsuarios
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub tsmiAñadirGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiAñadirGrid.Click
-        ' Mode 2 with no id is used for a new user.
-        Dim frmUsuariosMod As New frmUsuariosMod(2)
+        ' No id is passed for a new user.
+        Dim frmUsuariosMod As New frmUsuariosMod(Modo.Nuevo)
         frmUsuariosMod.ShowDialog()
 
         cargarGrid()
         Dim frmParent As frmMain = Me.ParentForm
-        frmParent.SetTreeview(0)
+        frmParent.SetTreeview(frmMain.Secciones.Usuario)
 
     End Sub
 
@@ -352,13 +352,13 @@ Public Class frmUsuarios
 
             ' As on double click: basic role, Suprema input and demo accounts open read-only.
             If Aplicacion.Rol = roles.gestor Then
-                modo = 0
+                modo = BDInterfazLink.Modo.Vista
             ElseIf ConfigAPP.configInput = ConfigAPP.eConfigInput.Suprema Then
-                modo = 0
+                modo = BDInterfazLink.Modo.Vista
             ElseIf ConfigBD.BDDemo AndAlso Usuarios.EsUsuarioDemo(Usuarios.ObtenerSUserId(sCodUsuario)) Then
-                modo = 0
+                modo = BDInterfazLink.Modo.Vista
             Else
-                modo = 1
+                modo = BDInterfazLink.Modo.Edicion
             End If
 
             Dim frmUsuariosMod As New frmUsuariosMod(modo, sCodUsuario)
@@ -368,7 +368,7 @@ Public Class frmUsuarios
 
             cargarGrid()
             Dim frmParent As frmMain = Me.ParentForm
-            frmParent.SetTreeview(0)
+            frmParent.SetTreeview(frmMain.Secciones.Usuario)
         End If
     End Sub
 
@@ -393,7 +393,7 @@ Public Class frmUsuarios
         End If
 
         ' This instance is only used to call BorrarRegistroPorPK and is never shown.
-        Dim frmUsuariosMod As New frmUsuariosMod(1)
+        Dim frmUsuariosMod As New frmUsuariosMod(Modo.Edicion)
 
         'MENSAJE DE BORRADO
         If MessageBox.Show(LANG.GetTextoLang("sMsgBorrar") & " " & sNomUser & "?", Aplicacion.APPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
@@ -404,7 +404,7 @@ Public Class frmUsuarios
 
         ' The tree and grid are refreshed even when the user answers No.
         Dim frmParent As frmMain = Me.ParentForm
-        frmParent.SetTreeview(0)
+        frmParent.SetTreeview(frmMain.Secciones.Usuario)
 
         cargarGrid()
 
