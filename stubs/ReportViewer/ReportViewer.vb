@@ -33,8 +33,7 @@ Namespace Microsoft.Reporting.WinForms
                 If origen Is Nothing Then Throw New InvalidOperationException("No data source named " & nombre)
                 Dim campos = dataSet.Descendants().Where(Function(e) e.Name.LocalName = "DataField").Select(Function(e) e.Value).ToList()
                 Dim datos As DataTable = TablaDe(origen.Value)
-                Dim vista As DataTable = New DataView(datos).ToTable(False, campos.ToArray())
-                Grid.DataSource = vista
+                Grid.DataSource = New DataView(datos).ToTable(False, campos.ToArray())
             Catch ex As Exception
                 Mensaje.Text = ex.Message
             End Try

@@ -25,9 +25,9 @@ Public Class CalendariosTests
 
     Private Shared Sub Borrar(anyo As Integer, ids As Integer())
         Dim f As New frmCalendarioMod(BDInterfazLink.Modo.Nuevo)
-        f.borrarRegistro(anyo, -1, -1, 0)
-        f.borrarRegistro(anyo, ids(0), -1, 1)
-        f.borrarRegistro(anyo, -1, ids(1), 2)
+        f.borrarRegistro(anyo, -1, -1, Departamentos.Nivel.EMPRESA)
+        f.borrarRegistro(anyo, ids(0), -1, Departamentos.Nivel.DEPARTAMENTO)
+        f.borrarRegistro(anyo, -1, ids(1), Departamentos.Nivel.USUARIO)
         myADO.RunSQL("DELETE FROM TB_USER WHERE nUserIdn = @u", CynoLin, New Hashtable From {{"@u", ids(1)}})
         myADO.RunSQL("DELETE FROM TB_USER_DEPT WHERE nDepartmentIdn = @d", CynoLin, New Hashtable From {{"@d", ids(0)}})
     End Sub
@@ -52,12 +52,12 @@ Public Class CalendariosTests
         Dim ids As Integer() = AltaEmpleado("Cal J10 " & Now.ToString("HHmmssfff"), #7/1/2033#)
         Try
             ' A leap year has 366 days.
-            Dim bisiesto As frmCalendarioMod = Abrir(BDInterfazLink.Modo.Nuevo, -1, 2032, 0)
+            Dim bisiesto As frmCalendarioMod = Abrir(BDInterfazLink.Modo.Nuevo, -1, 2032, Departamentos.Nivel.EMPRESA)
             Assert.Equal(366, bisiesto.tbCadLab.Text.Split(";"c).Length)
             bisiesto.Close()
 
             ' New company calendar: L on weekdays, FS on weekends; the holiday shift on 3 and 4 January (Monday, Tuesday).
-            Dim empresa As frmCalendarioMod = Abrir(BDInterfazLink.Modo.Nuevo, -1, 2033, 0)
+            Dim empresa As frmCalendarioMod = Abrir(BDInterfazLink.Modo.Nuevo, -1, 2033, Departamentos.Nivel.EMPRESA)
             Dim dias As String() = empresa.tbCadLab.Text.Split(";"c)
             Assert.Equal(365, dias.Length)
             For d As Integer = 0 To 364
@@ -75,7 +75,7 @@ Public Class CalendariosTests
             Guardar(empresa, "sMsgRegAdd")
 
             Dim idGeneral As Integer = Calendarios.getIdCalendarioGeneral(2033)
-            Assert.True(Calendarios.existeCalendarioTurno(Calendarios.getIdTurnoVacaciones(), 0, idGeneral))
+            Assert.True(Calendarios.existeCalendarioTurno(Calendarios.getIdTurnoVacaciones(), Departamentos.Nivel.EMPRESA, idGeneral))
 
             ' The grid: the company with its holidays, the department and employee without a calendar yet (PK2 NULL).
             Dim grid As DataTable = Calendarios.CargarGridCalendarios(CynoLin, 2033, ids(0), -1)
@@ -84,12 +84,12 @@ Public Class CalendariosTests
             Assert.True(grid.Rows.Cast(Of DataRow).Skip(1).All(Function(r) IsDBNull(r("PK2"))))
 
             ' Edit keeps the days and saves the comment; the restricted role's view is read-only.
-            Dim edicion As frmCalendarioMod = Abrir(BDInterfazLink.Modo.Edicion, -1, 2033, 0)
+            Dim edicion As frmCalendarioMod = Abrir(BDInterfazLink.Modo.Edicion, -1, 2033, Departamentos.Nivel.EMPRESA)
             Assert.Equal("V", edicion.dgvCalendario(2, 0).Value)
             edicion.tbComentario.Text = "Convenio"
             edicion.tbHorasConv.Text = "1750,5"
             Guardar(edicion, "sMsgRegAct")
-            Dim vista As frmCalendarioMod = Abrir(BDInterfazLink.Modo.Vista, -1, 2033, 0)
+            Dim vista As frmCalendarioMod = Abrir(BDInterfazLink.Modo.Vista, -1, 2033, Departamentos.Nivel.EMPRESA)
             Assert.Equal({"Convenio", "2"}, {vista.tbComentario.Text, vista.tbDiasVacDisfrutadas.Text})
             Assert.Equal(1750.5D, CDec(Valor("SELECT nHorasConv FROM CALENDARIO_GENERAL WHERE Anyo = 2033", Nothing)))
             Assert.True(vista.tbDiasVac.ReadOnly)
@@ -98,14 +98,14 @@ Public Class CalendariosTests
 
             ' Department and employee calendars; the employee's holidays are the department's prorated
             ' from 1 July: 30 * 184 / 365, rounded up.
-            Guardar(Abrir(BDInterfazLink.Modo.Nuevo, ids(0), 2033, 1), "sMsgRegAdd")
-            Guardar(Abrir(BDInterfazLink.Modo.Nuevo, ids(1), 2033, 2), "sMsgRegAdd")
+            Guardar(Abrir(BDInterfazLink.Modo.Nuevo, ids(0), 2033, Departamentos.Nivel.DEPARTAMENTO), "sMsgRegAdd")
+            Guardar(Abrir(BDInterfazLink.Modo.Nuevo, ids(1), 2033, Departamentos.Nivel.USUARIO), "sMsgRegAdd")
             Dim empleado As DataTable = Calendarios.cargarCalendarioUserPorPK(2033, ids(1))
             Assert.Equal({16, 16}, {CInt(empleado.Rows(0)("nDiasVac")), CInt(empleado.Rows(0)("nDiasVacPendientes"))})
 
             ' Deleting the employee's calendar takes its CALENDARIO_TURNO rows with it.
             Dim idUser As Integer = Calendarios.getIdCalendarioUser(ids(1), 2033)
-            Call New frmCalendarioMod(BDInterfazLink.Modo.Nuevo).borrarRegistro(2033, -1, ids(1), 2)
+            Call New frmCalendarioMod(BDInterfazLink.Modo.Nuevo).borrarRegistro(2033, -1, ids(1), Departamentos.Nivel.USUARIO)
             Assert.False(Calendarios.ExisteCalendarioUser(2033, ids(1)))
             Assert.Equal(0L, CLng(Valor("SELECT count(*) FROM CALENDARIO_TURNO WHERE nivel = 2 AND id = @id", New Hashtable From {{"@id", idUser}})))
             Assert.True(Calendarios.ExisteCalendarioDept(2033, ids(0)))
@@ -133,10 +133,10 @@ Public Class CalendariosTests
         Dim nombre As String = "Cal J11 " & Now.ToString("HHmmssfff")
         Dim ids As Integer() = AltaEmpleado(nombre, #1/1/2020#)
         Try
-            Guardar(Abrir(BDInterfazLink.Modo.Nuevo, -1, 2034, 0), "sMsgRegAdd")
-            Guardar(Abrir(BDInterfazLink.Modo.Nuevo, ids(1), 2034, 2), "sMsgRegAdd")
+            Guardar(Abrir(BDInterfazLink.Modo.Nuevo, -1, 2034, Departamentos.Nivel.EMPRESA), "sMsgRegAdd")
+            Guardar(Abrir(BDInterfazLink.Modo.Nuevo, ids(1), 2034, Departamentos.Nivel.USUARIO), "sMsgRegAdd")
 
-            Dim rpt As New frmCalendariosRpt(2)
+            Dim rpt As New frmCalendariosRpt(Departamentos.Nivel.USUARIO)
             rpt.Show()
             rpt.cmbAnyo.SelectedValue = 2034
             rpt.cmbDepartamento.SelectedValue = ids(0)

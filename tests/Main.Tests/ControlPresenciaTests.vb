@@ -52,12 +52,12 @@ Public Class ControlPresenciaTests
         LANG.CargarIdioma()
         Dim emp As Integer = EmpleadoDePrueba()
 
-        Dim sinEmpleado As New frmMarcajesMod(2, 0)
+        Dim sinEmpleado As New frmMarcajesMod(BDInterfazLink.Modo.Nuevo, 0)
         sinEmpleado.Show()
         Assert.Equal({LANG.GetTextoLang("msgSelEmp")}, TestBD.Mensajes(Sub() sinEmpleado.btGuardar.PerformClick()))
         sinEmpleado.Close()
 
-        Dim alta As New frmMarcajesMod(2, emp)
+        Dim alta As New frmMarcajesMod(BDInterfazLink.Modo.Nuevo, emp)
         alta.Show()
         alta.dtpFecha.Value = New Date(2019, 1, 21)
         ' The hour spinner at its top is the day's last hour.
@@ -67,7 +67,7 @@ Public Class ControlPresenciaTests
         Assert.Equal({"21/01/2019 23:05 1"}, Marcajes(emp))
 
         Dim id As String = myADO.getSQL("SELECT Id FROM TB_EVENT_LOG_D2 WHERE CodUsuario = " & emp, myADO.tBDLista.CynoLin).Rows(0)(0).ToString
-        Dim edicion As New frmMarcajesMod(1, id)
+        Dim edicion As New frmMarcajesMod(BDInterfazLink.Modo.Edicion, id)
         edicion.Show()
         Assert.Equal(emp, CInt(edicion.cmbUsuario.SelectedValue))
         Assert.Equal(5, CInt(edicion.nudMin.Value))
@@ -93,7 +93,7 @@ Public Class ControlPresenciaTests
         End Try
 
         ' Deleting from Attendance (Delete key, menu) goes through the edit form by the row's id.
-        Assert.True(New frmMarcajesMod(1, id).BorrarRegistroPorPK(id, Nothing, myADO.tBDLista.Biostar))
+        Assert.True(New frmMarcajesMod(BDInterfazLink.Modo.Edicion, id).BorrarRegistroPorPK(id, Nothing, myADO.tBDLista.Biostar))
         Assert.Empty(Marcajes(emp))
     End Sub
 

@@ -127,7 +127,7 @@ Public Class LoginTests
         Aplicacion.Rol = Aplicacion.roles.administrador
         Dim usuario As String = "prueba" & Now.ToString("HHmmssfff")
 
-        Dim alta As New frmAdministracionMod(2)
+        Dim alta As New frmAdministracionMod(BDInterfazLink.Modo.Nuevo)
         alta.Show()
         alta.tbPK.Text = usuario
         alta.tbPassword.Text = "uno"
@@ -140,7 +140,7 @@ Public Class LoginTests
         Assert.Equal(Aplicacion.roles.gestor, CType(Admin.cargarRol(usuario), Aplicacion.roles))
         Assert.Equal("ES", Idioma.cargarIdiomaUsuario(usuario))
 
-        Dim modificacion As New frmAdministracionMod(1, usuario)
+        Dim modificacion As New frmAdministracionMod(BDInterfazLink.Modo.Edicion, usuario)
         modificacion.Show()
         ' A Gestor account opens as Gestor and stays one when only its password changes.
         Assert.Equal(2, modificacion.cmbNivelAdmin.SelectedIndex)

@@ -107,7 +107,7 @@ Public Class SeccionesTests
         ' There its "new calendar" link opens this year's company calendar.
         Assert.True(principal.lklbAccion1.Enabled)
         ConDialogo(Of frmCalendarioMod)(Sub() Invocar(principal, "lklbAccion1_LinkClicked"), Sub(f) Assert.Equal(Now.Year.ToString, f.tbAnyo.Text))
-        If Not habiaCalendario Then Call New frmCalendarioMod(BDInterfazLink.Modo.Nuevo).borrarRegistro(Now.Year, -1, -1, 0)
+        If Not habiaCalendario Then Call New frmCalendarioMod(BDInterfazLink.Modo.Nuevo).borrarRegistro(Now.Year, -1, -1, Departamentos.Nivel.EMPRESA)
 
         ' Exit asks first: No keeps the window, Yes closes it.
         Assert.Equal({LANG.GetTextoLang("sMsgCerrarApp")}, Mensajes(Sub() principal.tsbSalir.PerformClick(), DialogResult.No))
@@ -311,14 +311,14 @@ Public Class SeccionesTests
     Public Sub J7_DispositivosRejillaArbolYPropiedades()
         Dim principal = AbrirPrincipal(Aplicacion.roles.administrador)
         principal.btnMnuAccion2.PerformClick()
-        Dim teclados = Dispositivos.cargaNombreDispositivos(3)
+        Dim teclados = Dispositivos.cargaNombreDispositivos(frmMain.tiposDispositivos.teclado)
         Assert.Equal(teclados.Rows.Count, principal.fDispositivo.dgvDispositivos.Rows.Count)
         Dim nodoTeclado = principal.tvMnuIzq.Nodes(0).Nodes(0)
         Assert.Equal(LANG.GetTextoLang("tndTeclado"), nodoTeclado.Text)
         Dim nodo = nodoTeclado.Nodes(0)
         Dim id As New Collections.Hashtable From {{"@id", CInt(nodo.Name)}}
         Dim incluido As Boolean = myADO.getSQL("SELECT incluir FROM DISPOSITIVOS WHERE id = @id", myADO.tBDLista.CynoLin, id).Rows(0)(0)
-        Assert.Equal(If(incluido, 8, 11), nodo.ImageIndex)
+        Assert.Equal(CInt(If(incluido, frmMain.imgNodos.Keyboard, frmMain.imgNodos.Keyboard_off)), nodo.ImageIndex)
 
         ' Edit from the tree: the device's check boxes are saved.
         Assert.Equal({False, True, False}, ClicDerecho(principal, nodo))

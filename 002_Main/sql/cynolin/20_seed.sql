@@ -1,4 +1,4 @@
--- Rows a fresh install needs to run every job. Re-runnable: nothing already there is touched.
+-- Rows a fresh install needs. Re-runnable: nothing already there is touched.
 
 -- Administrator account admin / admin (MD5 hex of the password, as Admin.getMD5 stores it).
 INSERT INTO TB_OPERATOR (sUserId, sPassword, nPrivilegeIdn, especial)

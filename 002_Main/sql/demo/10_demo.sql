@@ -32,5 +32,5 @@ SELECT t.*
   FROM (VALUES ('M', 'Mañana', '255|255|153', 1, '08:00', '06:00', '06:15', '14:00', '13:45', NULL, NULL, NULL, NULL),
                ('T', 'Tarde', '153|204|255', 1, '08:00', '14:00', '14:15', '22:00', '21:45', NULL, NULL, NULL, NULL),
                ('P', 'Partido', '255|204|153', 2, '08:00', '08:00', '08:15', '13:00', '12:45', '14:00', '14:15', '17:00', '16:45'))
-       AS t (codigo, nombre, color, nTramos, horas, a, b, c, d, e, f, g, h)
+       AS t (codigo, nombre, color, nTramos, horas, h1e, q1e, h1s, q1s, h2e, q2e, h2s, q2s)
  WHERE NOT EXISTS (SELECT 1 FROM TURNOS WHERE TURNOS.codigo = t.codigo);
