@@ -3,7 +3,7 @@ Public Class IfaceConfig
     'Botones Menú Izquierdo
     Public Const fntBtnMenuIzq As String = "Microsoft Sans Serif"
     ''' <summary>
-    ''' Point size for the left menu buttons, the same 8.25 used for the selected btnMnu font.
+    ''' Point size of the left menu buttons' font (btnMnu), selected or not.
     ''' </summary>
     Public Const tamBtnMenuIzq As Single = 8.25F
 
